@@ -1,0 +1,51 @@
+Partial Class Dialog8
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+    Friend WithEvents Label57 As System.Windows.Forms.Label
+    Friend WithEvents Txt_0114 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_0113 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_0112 As System.Windows.Forms.TextBox
+    Friend WithEvents Pic_二重矢板3 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic_二重矢板2 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic_自立矢板3 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic_自立矢板2 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic_控え組杭3 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic_控え組杭2 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic_控え直杭3 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic_控え直杭2 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic_係船岸3 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic_係船岸2 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic_防波堤 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic_セル式2 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic_セル式3 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic_漁港 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic_二重矢板1 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic_自立矢板1 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic_控え組杭1 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic_控え直杭1 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic_係船岸土留め As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic_係船岸1 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic_防波堤マット有 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic_セル式1 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic_防波堤マット無 As System.Windows.Forms.PictureBox
+    Friend WithEvents Gpb_港湾 As System.Windows.Forms.GroupBox
+    Friend WithEvents Cmb_0100 As System.Windows.Forms.ComboBox
+    Friend WithEvents Tab_P002 As System.Windows.Forms.TabPage
+    Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents Btn_0106 As System.Windows.Forms.Button
+    Friend WithEvents GardeNia_GRID2 As Vb_DYNEQ7_SUB.GARDENIA_GRID
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents Btn_0105 As System.Windows.Forms.Button
+    Friend WithEvents GardeNia_GRID1 As Vb_DYNEQ7_SUB.GARDENIA_GRID
+    Friend WithEvents Pic_漁港係船岸 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic_漁港控え直杭1 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic_漁港控え直杭2 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic_漁港控え直杭3 As System.Windows.Forms.PictureBox
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Txt_0138 As System.Windows.Forms.TextBox
+End Class

@@ -1,0 +1,61 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Gpb_0504 As System.Windows.Forms.GroupBox
+    Friend WithEvents Btn_0502 As System.Windows.Forms.Button
+    Friend WithEvents Gpb_0503 As System.Windows.Forms.GroupBox
+    Friend WithEvents Btn_0501 As System.Windows.Forms.Button
+    Friend WithEvents Btn_0500 As System.Windows.Forms.Button
+    Friend WithEvents Gpb_0501 As System.Windows.Forms.GroupBox
+    Friend WithEvents Chk_0500 As System.Windows.Forms.CheckBox
+    Friend WithEvents Txt_0503 As System.Windows.Forms.TextBox
+    Friend WithEvents Gpb_0500 As System.Windows.Forms.GroupBox
+    Friend WithEvents Lbl_0502 As System.Windows.Forms.Label
+    Friend WithEvents Lbl_0501 As System.Windows.Forms.Label
+    Friend WithEvents Txt_0502 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_0501 As System.Windows.Forms.TextBox
+    Friend WithEvents Lbl_0500 As System.Windows.Forms.Label
+    Friend WithEvents Txt_0500 As System.Windows.Forms.TextBox
+    Friend WithEvents TabPage10 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage11 As System.Windows.Forms.TabPage
+    Friend WithEvents lbl_title As System.Windows.Forms.Label
+    Friend WithEvents Tab_06 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage12 As System.Windows.Forms.TabPage
+    Friend WithEvents Label153 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox26 As System.Windows.Forms.GroupBox
+    Friend WithEvents Txt_0608 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_0607 As System.Windows.Forms.TextBox
+    Friend WithEvents Label155 As System.Windows.Forms.Label
+    Friend WithEvents Label154 As System.Windows.Forms.Label
+    Friend WithEvents Label149 As System.Windows.Forms.Label
+    Friend WithEvents Label150 As System.Windows.Forms.Label
+    Friend WithEvents Label152 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox21 As System.Windows.Forms.GroupBox
+    Friend WithEvents Btn_0603 As System.Windows.Forms.Button
+    Friend WithEvents Btn_0602 As System.Windows.Forms.Button
+    Friend WithEvents Btn_0601 As System.Windows.Forms.Button
+    Friend WithEvents GroupBox25 As System.Windows.Forms.GroupBox
+    Friend WithEvents Btn_0614 As System.Windows.Forms.Button
+    Friend WithEvents Btn_0613 As System.Windows.Forms.Button
+    Friend WithEvents Btn_0612 As System.Windows.Forms.Button
+    Friend WithEvents GroupBox24 As System.Windows.Forms.GroupBox
+    Friend WithEvents Btn_0611 As System.Windows.Forms.Button
+    Friend WithEvents Btn_0610 As System.Windows.Forms.Button
+    Friend WithEvents Btn_0609 As System.Windows.Forms.Button
+    Friend WithEvents GroupBox23 As System.Windows.Forms.GroupBox
+    Friend WithEvents Btn_0608 As System.Windows.Forms.Button
+    Friend WithEvents Btn_0607 As System.Windows.Forms.Button
+    Friend WithEvents GroupBox22 As System.Windows.Forms.GroupBox
+    Friend WithEvents Btn_0606 As System.Windows.Forms.Button
+    Friend WithEvents Btn_0605 As System.Windows.Forms.Button
+    Friend WithEvents Btn_0604 As System.Windows.Forms.Button
+    Friend WithEvents AeC_GRID8 As AEC_GRID
+    Friend WithEvents Label151 As System.Windows.Forms.Label
+    Friend WithEvents Label148 As System.Windows.Forms.Label
+    Friend WithEvents Label147 As System.Windows.Forms.Label
+    Friend WithEvents Label146 As System.Windows.Forms.Label
+    Friend WithEvents Label145 As System.Windows.Forms.Label
+    Friend WithEvents Label144 As System.Windows.Forms.Label
+    Friend WithEvents Label143 As System.Windows.Forms.Label
+
+End Class

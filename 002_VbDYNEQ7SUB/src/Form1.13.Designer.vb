@@ -1,0 +1,57 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TabPage15 As System.Windows.Forms.TabPage
+    Friend WithEvents Panel8 As System.Windows.Forms.Panel
+    Friend WithEvents Label98 As System.Windows.Forms.Label
+    Friend WithEvents Label134 As System.Windows.Forms.Label
+    Friend WithEvents Label135 As System.Windows.Forms.Label
+    Friend WithEvents Label136 As System.Windows.Forms.Label
+    Friend WithEvents AeC_GRID6 As Vb_DYNEQ7_SUB.AEC_GRID
+    Friend WithEvents Tab_08 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents Gpb_d1501 As System.Windows.Forms.GroupBox
+    Friend WithEvents Lbl_d1501 As System.Windows.Forms.Label
+    Friend WithEvents Opb_d1502 As System.Windows.Forms.RadioButton
+    Friend WithEvents Opb_d1501 As System.Windows.Forms.RadioButton
+    Friend WithEvents Cmb_d1501 As System.Windows.Forms.ComboBox
+    Friend WithEvents Gpb_d1502 As System.Windows.Forms.GroupBox
+    Friend WithEvents Lbl_d1504 As System.Windows.Forms.Label
+    Friend WithEvents Lbl_d1503 As System.Windows.Forms.Label
+    Friend WithEvents Lbl_d1502 As System.Windows.Forms.Label
+    Friend WithEvents Txt_d1502 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_d1501 As System.Windows.Forms.TextBox
+    Friend WithEvents Chk_d1501 As System.Windows.Forms.CheckBox
+    Friend WithEvents Btn_d1501 As System.Windows.Forms.Button
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Pic_せん断時刻歴 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic_せん断時刻歴軸値 As System.Windows.Forms.PictureBox
+    Friend WithEvents フィルター処理ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SMACB2フィルタToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 速度のPSI値ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 成分合成波角度補正ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 加速度応答スペクトルToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 加速度フーリエスペクトルToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents AeC_GRID9 As Vb_DYNEQ7_SUB.AEC_GRID
+    Friend WithEvents AeC_GRID10 As Vb_DYNEQ7_SUB.AEC_GRID
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Tsb_09 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Tab_09 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
+    Friend WithEvents Lbl_0105 As System.Windows.Forms.Label
+    Friend WithEvents Pic_漁港係船岸 As System.Windows.Forms.PictureBox
+    Friend WithEvents Chk_0104 As System.Windows.Forms.CheckBox
+    Friend WithEvents Lbl_0103 As System.Windows.Forms.Label
+    Friend WithEvents Lbl_0104 As System.Windows.Forms.Label
+    Friend WithEvents Gpb_港湾 As System.Windows.Forms.GroupBox
+    Friend WithEvents Cmb_0100 As System.Windows.Forms.ComboBox
+    Friend WithEvents Gpb_漁港 As System.Windows.Forms.GroupBox
+    Friend WithEvents Opt_0111 As System.Windows.Forms.RadioButton
+    Friend WithEvents Opt_0110 As System.Windows.Forms.RadioButton
+    Friend WithEvents Pic_二重矢板3 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic_二重矢板2 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic_自立矢板3 As System.Windows.Forms.PictureBox
+End Class

@@ -1,0 +1,57 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton6 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip3 As System.Windows.Forms.ToolStrip
+    Friend WithEvents Tsb_01 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Tsb_02 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Tsb_03 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Tsb_04 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Tsb_05 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Tsb_06 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Pic_柱状図 As System.Windows.Forms.PictureBox
+    Friend WithEvents Tab_01 As System.Windows.Forms.TabControl
+    Friend WithEvents Tab_P000 As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Gpb_0102 As System.Windows.Forms.GroupBox
+    Friend WithEvents Opt_0106 As System.Windows.Forms.RadioButton
+    Friend WithEvents Txt_0101 As System.Windows.Forms.TextBox
+    Friend WithEvents wave_fname As System.Windows.Forms.TextBox
+    Friend WithEvents Opt_0107 As System.Windows.Forms.RadioButton
+    Friend WithEvents Opt_0109 As System.Windows.Forms.RadioButton
+    Friend WithEvents Opt_0108 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Txt_0100 As System.Windows.Forms.TextBox
+    Friend WithEvents Gpb_0104 As System.Windows.Forms.GroupBox
+    Friend WithEvents Chk_0106 As System.Windows.Forms.CheckBox
+    Friend WithEvents Gpb_0101 As System.Windows.Forms.GroupBox
+    Friend WithEvents Chk_0105 As System.Windows.Forms.CheckBox
+    Friend WithEvents Chk_0102 As System.Windows.Forms.CheckBox
+    Friend WithEvents Chk_0101 As System.Windows.Forms.CheckBox
+    Friend WithEvents Gpb_0103 As System.Windows.Forms.GroupBox
+    Friend WithEvents Opt_0105 As System.Windows.Forms.RadioButton
+    Friend WithEvents Opt_0104 As System.Windows.Forms.RadioButton
+    Friend WithEvents Gpb_gm0001 As System.Windows.Forms.GroupBox
+    Friend WithEvents Opt_0103 As System.Windows.Forms.RadioButton
+    Friend WithEvents Opt_0102 As System.Windows.Forms.RadioButton
+    Friend WithEvents Opt_0101 As System.Windows.Forms.RadioButton
+    Friend WithEvents Btn_0101 As System.Windows.Forms.Button
+    Friend WithEvents Lbl_0102 As System.Windows.Forms.Label
+    Friend WithEvents Lbl_0101 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Btn_0103 As System.Windows.Forms.Button
+    Friend WithEvents Btn_0102 As System.Windows.Forms.Button
+    Friend WithEvents Btn_0100 As System.Windows.Forms.Button
+    Friend WithEvents Tab_02 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents Txt_0203 As System.Windows.Forms.TextBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Txt_0201 As System.Windows.Forms.TextBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Txt_0204 As System.Windows.Forms.TextBox
+End Class
