@@ -92,11 +92,11 @@ Friend Partial Class Form1
 
         '日付
         W_Cell0.Value = mdate
-        DataGridView1.Item(0, R) = W_Cell0
+        DataGridView1.Item(0, R).Value = W_Cell0.Value
 
         'Ver
         W_Cell1.Value = version.Replace("Ver", "")
-        DataGridView1.Item(1, R) = W_Cell1
+        DataGridView1.Item(1, R).Value = W_Cell1.Value
 
         'タイトル
         If (code.Equals("1")) Then
@@ -104,31 +104,31 @@ Friend Partial Class Form1
         End If
 
         W_Cell2.Value = title
-        DataGridView1.Item(2, R) = W_Cell2
+        DataGridView1.Item(2, R).Value = W_Cell2.Value
 
         '詳細ボタン
         W_Cell3.Value = "表示"
-        DataGridView1.Item(3, R) = W_Cell3
+        DataGridView1.Item(3, R).Value = W_Cell3.Value
 
         'URL
         W_Cell5.Value = t_url
-        DataGridView1.Item(5, R) = W_Cell5
+        DataGridView1.Item(5, R).Value = W_Cell5.Value
         'Code
         W_Cell6.Value = code
-        DataGridView1.Item(6, R) = W_Cell6
+        DataGridView1.Item(6, R).Value = W_Cell6.Value
         'ID
         W_Cell7.Value = version
-        DataGridView1.Item(7, R) = W_Cell7
+        DataGridView1.Item(7, R).Value = W_Cell7.Value
 
         version = CStr(version).Replace("Ver", "")
         If (VerNo < version) Then
             Dim W_Cell10 As New DataGridViewTextBoxCell             '状態ボタン
             W_Cell10.Value = "未更新"
-            DataGridView1.Item(4, R) = W_Cell10
+            DataGridView1.Item(4, R).Value = W_Cell10.Value
         Else
             Dim W_Cell10 As New DataGridViewTextBoxCell             '状態ボタン
             W_Cell10.Value = "更新済"
-            DataGridView1.Item(4, R) = W_Cell10
+            DataGridView1.Item(4, R).Value = W_Cell10.Value
         End If
 
         If (VerNo < version) And code.Equals("1") Then
@@ -171,24 +171,24 @@ Friend Partial Class Form1
 
         '日付
         W_Cell0.Value = mdate
-        DataGridView2.Item(0, R) = W_Cell0
+        DataGridView2.Item(0, R).Value = W_Cell0.Value
         'タイトル
         W_Cell2.Value = title
-        DataGridView2.Item(2, R) = W_Cell2
+        DataGridView2.Item(2, R).Value = W_Cell2.Value
 
         '詳細ボタン
         W_Cell3.Value = "表示"
-        DataGridView2.Item(3, R) = W_Cell3
+        DataGridView2.Item(3, R).Value = W_Cell3.Value
 
         'URL
         W_Cell5.Value = m_url
-        DataGridView2.Item(5, R) = W_Cell5
+        DataGridView2.Item(5, R).Value = W_Cell5.Value
         'Code
         W_Cell6.Value = code
-        DataGridView2.Item(6, R) = W_Cell6
+        DataGridView2.Item(6, R).Value = W_Cell6.Value
         'Ver
         W_Cell1.Value = version
-        DataGridView2.Item(1, R) = W_Cell1
+        DataGridView2.Item(1, R).Value = W_Cell1.Value
 
         DataGridView2.Rows(R).DefaultCellStyle.ForeColor = System.Drawing.Color.Black
         DataGridView2.Rows(R).DefaultCellStyle.BackColor = System.Drawing.Color.White

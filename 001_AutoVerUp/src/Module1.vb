@@ -46,11 +46,11 @@ Module Module1
         VerNo = des.ReadLine()
         des.Close()
 
-        If My.Computer.FileSystem.FileExists("autoverup.inf") = False Then
+        If My.Computer.FileSystem.FileExists("AutoVerUp.inf") = False Then
             Exit Sub
         End If
 
-        des = My.Computer.FileSystem.OpenTextFileReader("autoverup.inf", System.Text.Encoding.GetEncoding("shift_jis"))
+        des = My.Computer.FileSystem.OpenTextFileReader("AutoVerUp.inf", System.Text.Encoding.GetEncoding("shift_jis"))
         S_name = des.ReadLine()
         S_name = S_name.Replace("for Windows", "")
         PROID = des.ReadLine()
@@ -237,7 +237,7 @@ Module Module1
         Else
             Dim urlTrim As String
             urlTrim = Trim(p_URL)
-            ShellExecute(p_Form.Handle.ToInt32, "Open", urlTrim, Nothing, "", SW_SHOWNORMAL)
+            ShellExecute(p_Form.Handle.ToInt32, "Open", urlTrim, "", "", SW_SHOWNORMAL)
         End If
 
     End Function

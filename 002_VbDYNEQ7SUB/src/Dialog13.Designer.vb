@@ -30,9 +30,9 @@ Partial Class Dialog13
         Me.OK_Button = New System.Windows.Forms.Button()
         Me.Cancel_Button = New System.Windows.Forms.Button()
         Me.Label1 = New System.Windows.Forms.Label()
-        Me.GardeNia_GRID3 = New Vb_DYNEQ7_SUB.GARDENIA_GRID()
+        Me.AeC_GRID3 = New Vb_DYNEQ7_SUB.AEC_GRID()
         Me.TableLayoutPanel1.SuspendLayout()
-        CType(Me.GardeNia_GRID3, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.AeC_GRID3, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'TableLayoutPanel1
@@ -83,37 +83,37 @@ Partial Class Dialog13
     "あります。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "せん断波速度Vsは照査用震度を求める際のフィルター処理（" &
     "地盤の固有" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "周期算出）において使用します。固有周期を直接入力する場合は使用し" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "ません。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10)
         '
-        'GardeNia_GRID3
+        'AeC_GRID3
         '
-        Me.GardeNia_GRID3.GARDENIA_Cell_Col_Flg = True
-        Me.GardeNia_GRID3.GARDENIA_Cell_EditFlg = True
-        Me.GardeNia_GRID3.GARDENIA_Cell_MAX_Value = 0R
-        Me.GardeNia_GRID3.GARDENIA_Cell_MIN_Value = 0R
-        Me.GardeNia_GRID3.GARDENIA_CellBackColorNotEdit = System.Drawing.Color.LightGray
-        Me.GardeNia_GRID3.GARDENIA_CellColorCheckOn = System.Drawing.Color.LightGreen
-        Me.GardeNia_GRID3.GARDENIA_CellForeColorNotEdit = System.Drawing.Color.Black
-        Me.GardeNia_GRID3.GARDENIA_CellPst_ReadOnlyFlg = False
-        Me.GardeNia_GRID3.GARDENIA_EnterFlg = False
-        Me.GardeNia_GRID3.GARDENIA_GridName = ""
-        Me.GardeNia_GRID3.GARDENIA_Gyo_CFlg = False
-        Me.GardeNia_GRID3.GARDENIA_Gyo_Nmax = 0
-        Me.GardeNia_GRID3.GARDENIA_HelpMsgCtl = Nothing
-        Me.GardeNia_GRID3.GARDENIA_HelpMsgFlag = False
-        Me.GardeNia_GRID3.Gardenia_Img_Click_Flg = True
-        Me.GardeNia_GRID3.GARDENIA_Img_Enb_Change = 0
-        Me.GardeNia_GRID3.GARDENIA_KeyCmdDelFlg = False
-        Me.GardeNia_GRID3.GARDENIA_LeaveEv_Flg = 0
-        Me.GardeNia_GRID3.GARDENIA_LineMenuFlag = False
-        Me.GardeNia_GRID3.GARDENIA_LineNoFlag = False
-        Me.GardeNia_GRID3.GARDENIA_ReadOnly_Flg = False
-        Me.GardeNia_GRID3.GARDENIA_RowCount = 0
-        Me.GardeNia_GRID3.GARDENIA_SelectCellColor_Flg = False
-        Me.GardeNia_GRID3.GARDENIA_Txt_Enb_Change = 0
-        Me.GardeNia_GRID3.AllowUserToAddRows = False
-        Me.GardeNia_GRID3.AllowUserToDeleteRows = False
-        Me.GardeNia_GRID3.AllowUserToResizeColumns = False
-        Me.GardeNia_GRID3.AllowUserToResizeRows = False
-        Me.GardeNia_GRID3.ClipboardCopyMode = System.Windows.Forms.DataGridViewClipboardCopyMode.EnableWithoutHeaderText
+        Me.AeC_GRID3.AEC_Cell_Col_Flg = True
+        Me.AeC_GRID3.AEC_Cell_EditFlg = True
+        Me.AeC_GRID3.AEC_Cell_MAX_Value = 0R
+        Me.AeC_GRID3.AEC_Cell_MIN_Value = 0R
+        Me.AeC_GRID3.AEC_CellBackColorNotEdit = System.Drawing.Color.LightGray
+        Me.AeC_GRID3.AEC_CellColorCheckOn = System.Drawing.Color.LightGreen
+        Me.AeC_GRID3.AEC_CellForeColorNotEdit = System.Drawing.Color.Black
+        Me.AeC_GRID3.AEC_CellPst_ReadOnlyFlg = False
+        Me.AeC_GRID3.AEC_EnterFlg = False
+        Me.AeC_GRID3.AEC_GridName = ""
+        Me.AeC_GRID3.AEC_Gyo_CFlg = False
+        Me.AeC_GRID3.AEC_Gyo_Nmax = 0
+        Me.AeC_GRID3.AEC_HelpMsgCtl = Nothing
+        Me.AeC_GRID3.AEC_HelpMsgFlag = False
+        Me.AeC_GRID3.Aec_Img_Click_Flg = True
+        Me.AeC_GRID3.AEC_Img_Enb_Change = 0
+        Me.AeC_GRID3.AEC_KeyCmdDelFlg = False
+        Me.AeC_GRID3.AEC_LeaveEv_Flg = 0
+        Me.AeC_GRID3.AEC_LineMenuFlag = False
+        Me.AeC_GRID3.AEC_LineNoFlag = False
+        Me.AeC_GRID3.AEC_ReadOnly_Flg = False
+        Me.AeC_GRID3.AEC_RowCount = 0
+        Me.AeC_GRID3.AEC_SelectCellColor_Flg = False
+        Me.AeC_GRID3.AEC_Txt_Enb_Change = 0
+        Me.AeC_GRID3.AllowUserToAddRows = False
+        Me.AeC_GRID3.AllowUserToDeleteRows = False
+        Me.AeC_GRID3.AllowUserToResizeColumns = False
+        Me.AeC_GRID3.AllowUserToResizeRows = False
+        Me.AeC_GRID3.ClipboardCopyMode = System.Windows.Forms.DataGridViewClipboardCopyMode.EnableWithoutHeaderText
         DataGridViewCellStyle1.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         DataGridViewCellStyle1.BackColor = System.Drawing.SystemColors.Control
         DataGridViewCellStyle1.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
@@ -121,8 +121,8 @@ Partial Class Dialog13
         DataGridViewCellStyle1.SelectionBackColor = System.Drawing.SystemColors.Highlight
         DataGridViewCellStyle1.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle1.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
-        Me.GardeNia_GRID3.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle1
-        Me.GardeNia_GRID3.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.AeC_GRID3.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle1
+        Me.AeC_GRID3.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle2.BackColor = System.Drawing.Color.White
         DataGridViewCellStyle2.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
@@ -130,9 +130,9 @@ Partial Class Dialog13
         DataGridViewCellStyle2.SelectionBackColor = System.Drawing.Color.Navy
         DataGridViewCellStyle2.SelectionForeColor = System.Drawing.Color.White
         DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
-        Me.GardeNia_GRID3.DefaultCellStyle = DataGridViewCellStyle2
-        Me.GardeNia_GRID3.Location = New System.Drawing.Point(36, 126)
-        Me.GardeNia_GRID3.Name = "GardeNia_GRID3"
+        Me.AeC_GRID3.DefaultCellStyle = DataGridViewCellStyle2
+        Me.AeC_GRID3.Location = New System.Drawing.Point(36, 126)
+        Me.AeC_GRID3.Name = "AeC_GRID3"
         DataGridViewCellStyle3.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         DataGridViewCellStyle3.BackColor = System.Drawing.SystemColors.Control
         DataGridViewCellStyle3.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
@@ -140,14 +140,14 @@ Partial Class Dialog13
         DataGridViewCellStyle3.SelectionBackColor = System.Drawing.SystemColors.Highlight
         DataGridViewCellStyle3.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle3.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
-        Me.GardeNia_GRID3.RowHeadersDefaultCellStyle = DataGridViewCellStyle3
-        Me.GardeNia_GRID3.RowHeadersWidthSizeMode = System.Windows.Forms.DataGridViewRowHeadersWidthSizeMode.DisableResizing
+        Me.AeC_GRID3.RowHeadersDefaultCellStyle = DataGridViewCellStyle3
+        Me.AeC_GRID3.RowHeadersWidthSizeMode = System.Windows.Forms.DataGridViewRowHeadersWidthSizeMode.DisableResizing
         DataGridViewCellStyle4.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.GardeNia_GRID3.RowsDefaultCellStyle = DataGridViewCellStyle4
-        Me.GardeNia_GRID3.RowTemplate.Height = 18
-        Me.GardeNia_GRID3.ShowCellToolTips = False
-        Me.GardeNia_GRID3.Size = New System.Drawing.Size(432, 306)
-        Me.GardeNia_GRID3.TabIndex = 30
+        Me.AeC_GRID3.RowsDefaultCellStyle = DataGridViewCellStyle4
+        Me.AeC_GRID3.RowTemplate.Height = 18
+        Me.AeC_GRID3.ShowCellToolTips = False
+        Me.AeC_GRID3.Size = New System.Drawing.Size(432, 306)
+        Me.AeC_GRID3.TabIndex = 30
         '
         'Dialog13
         '
@@ -156,7 +156,7 @@ Partial Class Dialog13
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.Cancel_Button
         Me.ClientSize = New System.Drawing.Size(501, 496)
-        Me.Controls.Add(Me.GardeNia_GRID3)
+        Me.Controls.Add(Me.AeC_GRID3)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.TableLayoutPanel1)
         Me.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
@@ -169,7 +169,7 @@ Partial Class Dialog13
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "せん断波速度Vsの編集"
         Me.TableLayoutPanel1.ResumeLayout(False)
-        CType(Me.GardeNia_GRID3, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.AeC_GRID3, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
@@ -178,5 +178,5 @@ Partial Class Dialog13
     Friend WithEvents OK_Button As System.Windows.Forms.Button
     Friend WithEvents Cancel_Button As System.Windows.Forms.Button
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents GardeNia_GRID3 As GARDENIA_GRID
+    Friend WithEvents AeC_GRID3 As AEC_GRID
 End Class

@@ -1706,8 +1706,8 @@ continu4:
         Dim s As String
         s = SaveFileDialog1.FileName
 
-        ' Copies WAVE_ANS from DYN_PATH to the chosen name.
-        FileCopy(DYN_PATH & "\WAVE_ANS", s)
+        ' Copies wave_ans from DYN_PATH to the chosen name.
+        FileCopy(DYN_PATH & "\wave_ans", s)
         MsgBox(s & "を作成しました", MsgBoxStyle.Information Or MsgBoxStyle.MsgBoxSetForeground, "確認")
         Exit Sub
 err_nx:

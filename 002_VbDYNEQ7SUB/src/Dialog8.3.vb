@@ -9,114 +9,114 @@ Partial Public Class Dialog8
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    Private Sub Dialog8_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Dialog8_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         '透明 
-        GardeNia_GRID1.BorderStyle = Windows.Forms.BorderStyle.None
+        AeC_GRID1.BorderStyle = Windows.Forms.BorderStyle.None
 
         'マウスのカーソル動きなし
-        GardeNia_GRID1.GARDENIA_LineMenuFlag = True '行追加削除
+        AeC_GRID1.AEC_LineMenuFlag = True '行追加削除
 
         '行数、列数
-        GardeNia_GRID1.Set_GridofRowCount_TxtAll(2)
+        AeC_GRID1.Set_GridofRowCount_TxtAll(2)
 
-        GardeNia_GRID1.Columns(0).HeaderText = "層厚(m)"          '項目名
-        GardeNia_GRID1.Columns(1).HeaderText = "せん断波速度(m/sec)"    '項目名
+        AeC_GRID1.Columns(0).HeaderText = "層厚(m)"          '項目名
+        AeC_GRID1.Columns(1).HeaderText = "せん断波速度(m/sec)"    '項目名
 
-        GardeNia_GRID1.RowHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
-        GardeNia_GRID1.ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing ' ユーザーによる変更用止
-        GardeNia_GRID1.RowHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
-        GardeNia_GRID1.ColumnHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
-        GardeNia_GRID1.ColumnHeadersHeight = 40                  '列の高さ
+        AeC_GRID1.RowHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
+        AeC_GRID1.ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing ' ユーザーによる変更用止
+        AeC_GRID1.RowHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
+        AeC_GRID1.ColumnHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
+        AeC_GRID1.ColumnHeadersHeight = 40                  '列の高さ
 
-        For i As Integer = 0 To CInt(GardeNia_GRID1.ColumnCount) - 1 '列幅
-            GardeNia_GRID1.Columns(i).Width = 90
+        For i As Integer = 0 To CInt(AeC_GRID1.ColumnCount) - 1 '列幅
+            AeC_GRID1.Columns(i).Width = 90
         Next
         ' The clearing loops later in this class hard-code 100 and must be kept equal to this
         ' value.
-        GardeNia_GRID1.RowCount = 100                            '行数
+        AeC_GRID1.RowCount = 100                            '行数
 
-        For i As Integer = 0 To CInt(GardeNia_GRID1.RowCount) - 1 '行の高さ
-            GardeNia_GRID1.Rows(i).Height = 20
+        For i As Integer = 0 To CInt(AeC_GRID1.RowCount) - 1 '行の高さ
+            AeC_GRID1.Rows(i).Height = 20
         Next
 
-        GardeNia_GRID1.RowHeadersWidth = 60                      '行のヘッダーの幅
+        AeC_GRID1.RowHeadersWidth = 60                      '行のヘッダーの幅
 
-        GardeNia_GRID1.BorderStyle = Windows.Forms.BorderStyle.None
+        AeC_GRID1.BorderStyle = Windows.Forms.BorderStyle.None
 
         ' For example, 60 + 2 × 90 + 18 gives a width of 258 pixels.
-        GardeNia_GRID1.Width = GardeNia_GRID1.RowHeadersWidth + (GardeNia_GRID1.ColumnCount * 90) + 18         'グリッドの横幅の設定
+        AeC_GRID1.Width = AeC_GRID1.RowHeadersWidth + (AeC_GRID1.ColumnCount * 90) + 18         'グリッドの横幅の設定
 
-        GardeNia_GRID1.Set_KetaMoji(0, "#0.000", True)           'コントロールの10進数
-        GardeNia_GRID1.Set_KetaMoji(1, "#0.000", True)           'コントロールの10進数
+        AeC_GRID1.Set_KetaMoji(0, "#0.000", True)           'コントロールの10進数
+        AeC_GRID1.Set_KetaMoji(1, "#0.000", True)           'コントロールの10進数
 
-        GardeNia_GRID1.GARDENIA_LineNoFlag = True '行番号を行ヘッダーに表示
-        GardeNia_GRID1.GARDENIA_EnterFlg = True '最終セルでEnter→先頭行に移動
+        AeC_GRID1.AEC_LineNoFlag = True '行番号を行ヘッダーに表示
+        AeC_GRID1.AEC_EnterFlg = True '最終セルでEnter→先頭行に移動
 
         '最初の行を選択状態から外す
         '最初のセルをフォーカス
         Try
             ' Any exception from setting the current cell is ignored, and loading continues.
-            GardeNia_GRID1.CurrentCell = GardeNia_GRID1(0, 0)
-            GardeNia_GRID1.CurrentCell.Selected = False
-            GardeNia_GRID1.CurrentRow.Selected = False
+            AeC_GRID1.CurrentCell = AeC_GRID1(0, 0)
+            AeC_GRID1.CurrentCell.Selected = False
+            AeC_GRID1.CurrentRow.Selected = False
         Catch ex As Exception
 
         End Try
-        ' GARDENIA_RowCount counts filled data rows and is separate from RowCount, which stays at
+        ' AEC_RowCount counts filled data rows and is separate from RowCount, which stays at
         ' 100 display rows.
-        GardeNia_GRID1.GARDENIA_RowCount = 0
+        AeC_GRID1.AEC_RowCount = 0
 
         '透明 
-        GardeNia_GRID2.BorderStyle = Windows.Forms.BorderStyle.None
+        AeC_GRID2.BorderStyle = Windows.Forms.BorderStyle.None
 
         'マウスのカーソル動きなし
-        GardeNia_GRID2.GARDENIA_LineMenuFlag = True '行追加削除
+        AeC_GRID2.AEC_LineMenuFlag = True '行追加削除
 
         '行数、列数
-        GardeNia_GRID2.Set_GridofRowCount_TxtAll(2)
+        AeC_GRID2.Set_GridofRowCount_TxtAll(2)
 
-        GardeNia_GRID2.Columns(0).HeaderText = "層厚(m)"          '項目名
-        GardeNia_GRID2.Columns(1).HeaderText = "せん断波速度(m/sec)"    '項目名
+        AeC_GRID2.Columns(0).HeaderText = "層厚(m)"          '項目名
+        AeC_GRID2.Columns(1).HeaderText = "せん断波速度(m/sec)"    '項目名
 
-        GardeNia_GRID2.RowHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
-        GardeNia_GRID2.ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing ' ユーザーによる変更用止
-        GardeNia_GRID2.RowHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
-        GardeNia_GRID2.ColumnHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
-        GardeNia_GRID2.ColumnHeadersHeight = 40                  '列の高さ
+        AeC_GRID2.RowHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
+        AeC_GRID2.ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing ' ユーザーによる変更用止
+        AeC_GRID2.RowHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
+        AeC_GRID2.ColumnHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
+        AeC_GRID2.ColumnHeadersHeight = 40                  '列の高さ
 
-        For i As Integer = 0 To CInt(GardeNia_GRID2.ColumnCount) - 1 '列幅
-            GardeNia_GRID2.Columns(i).Width = 90
+        For i As Integer = 0 To CInt(AeC_GRID2.ColumnCount) - 1 '列幅
+            AeC_GRID2.Columns(i).Width = 90
         Next
-        GardeNia_GRID2.RowCount = 100                            '行数
+        AeC_GRID2.RowCount = 100                            '行数
 
-        For i As Integer = 0 To CInt(GardeNia_GRID2.RowCount) - 1 '行の高さ
-            GardeNia_GRID2.Rows(i).Height = 20
+        For i As Integer = 0 To CInt(AeC_GRID2.RowCount) - 1 '行の高さ
+            AeC_GRID2.Rows(i).Height = 20
         Next
 
-        GardeNia_GRID2.RowHeadersWidth = 60                      '行のヘッダーの幅
+        AeC_GRID2.RowHeadersWidth = 60                      '行のヘッダーの幅
 
-        GardeNia_GRID2.BorderStyle = Windows.Forms.BorderStyle.None
+        AeC_GRID2.BorderStyle = Windows.Forms.BorderStyle.None
 
-        GardeNia_GRID2.Width = GardeNia_GRID2.RowHeadersWidth + (GardeNia_GRID2.ColumnCount * 90) + 18         'グリッドの横幅の設定
+        AeC_GRID2.Width = AeC_GRID2.RowHeadersWidth + (AeC_GRID2.ColumnCount * 90) + 18         'グリッドの横幅の設定
 
 
-        GardeNia_GRID2.Set_KetaMoji(0, "#0.000", True)           'コントロールの10進数
-        GardeNia_GRID2.Set_KetaMoji(1, "#0.000", True)           'コントロールの10進数
+        AeC_GRID2.Set_KetaMoji(0, "#0.000", True)           'コントロールの10進数
+        AeC_GRID2.Set_KetaMoji(1, "#0.000", True)           'コントロールの10進数
 
-        GardeNia_GRID2.GARDENIA_LineNoFlag = True '行番号を行ヘッダーに表示
-        GardeNia_GRID2.GARDENIA_EnterFlg = True '最終セルでEnter→先頭行に移動
+        AeC_GRID2.AEC_LineNoFlag = True '行番号を行ヘッダーに表示
+        AeC_GRID2.AEC_EnterFlg = True '最終セルでEnter→先頭行に移動
 
         '最初の行を選択状態から外す
         '最初のセルをフォーカス
         Try
-            GardeNia_GRID2.CurrentCell = GardeNia_GRID2(0, 0)
-            GardeNia_GRID2.CurrentCell.Selected = False
-            GardeNia_GRID2.CurrentRow.Selected = False
+            AeC_GRID2.CurrentCell = AeC_GRID2(0, 0)
+            AeC_GRID2.CurrentCell.Selected = False
+            AeC_GRID2.CurrentRow.Selected = False
         Catch ex As Exception
 
         End Try
-        GardeNia_GRID2.GARDENIA_RowCount = 0
+        AeC_GRID2.AEC_RowCount = 0
 
         '勾配
         Txt_0124.Text = Format(dfil_F.mg2, "###0.000")
@@ -224,46 +224,46 @@ Partial Public Class Dialog8
 
         '' 固有周期
         For i As Integer = 0 To 100 - 1
-            GardeNia_GRID1.Rows(i).HeaderCell.Value = ""
-            GardeNia_GRID1.Rows(i).Cells(0).Value = ""
-            GardeNia_GRID1.Rows(i).Cells(1).Value = ""
+            AeC_GRID1.Rows(i).HeaderCell.Value = ""
+            AeC_GRID1.Rows(i).Cells(0).Value = ""
+            AeC_GRID1.Rows(i).Cells(1).Value = ""
         Next
-        GardeNia_GRID1.GARDENIA_RowCount = 0
+        AeC_GRID1.AEC_RowCount = 0
         '地下の固有周期
         For i As Integer = 0 To 100 - 1
-            GardeNia_GRID2.Rows(i).HeaderCell.Value = ""
-            GardeNia_GRID2.Rows(i).Cells(0).Value = ""
-            GardeNia_GRID2.Rows(i).Cells(1).Value = ""
+            AeC_GRID2.Rows(i).HeaderCell.Value = ""
+            AeC_GRID2.Rows(i).Cells(0).Value = ""
+            AeC_GRID2.Rows(i).Cells(1).Value = ""
         Next
-        GardeNia_GRID2.GARDENIA_RowCount = 0
+        AeC_GRID2.AEC_RowCount = 0
         ' tu_ds must not exceed 100, the number of rows created in the grid. Otherwise Rows(i) is
         ' out of range.
         For i As Integer = 0 To dcnt_F.tu_ds - 1
-            GardeNia_GRID1.Rows(i).HeaderCell.Value = CStr(i + 1)
-            GardeNia_GRID1.Rows(i).Cells(0).Value = Format(d_tu_F(i).hl, "##0.000")
-            GardeNia_GRID1.Rows(i).Cells(1).Value = Format(d_tu_F(i).vs, "##0.000")
+            AeC_GRID1.Rows(i).HeaderCell.Value = CStr(i + 1)
+            AeC_GRID1.Rows(i).Cells(0).Value = Format(d_tu_F(i).hl, "##0.000")
+            AeC_GRID1.Rows(i).Cells(1).Value = Format(d_tu_F(i).vs, "##0.000")
             ' Edits go only to the dmy_ copies. d_tu_F and dcnt_F are read but never written in
             ' this dialog, so the dmy_ copies start out equal to the stored data.
             dmy_tu_F(i).hl = d_tu_F(i).hl
             dmy_tu_F(i).vs = d_tu_F(i).vs
         Next i
         dmy_cnt_F.tu_ds = dcnt_F.tu_ds
-        GardeNia_GRID1.GARDENIA_RowCount = dcnt_F.tu_ds
+        AeC_GRID1.AEC_RowCount = dcnt_F.tu_ds
         '現在のグリッドの状態を保存
-        GardeNia_GRID1.Set_GridofCellEditData()
+        AeC_GRID1.Set_GridofCellEditData()
 
         '' 地下の固有周期
         For i As Integer = 0 To dcnt_F.tb_ds - 1
-            GardeNia_GRID2.Rows(i).HeaderCell.Value = CStr(i + 1)
-            GardeNia_GRID2.Rows(i).Cells(0).Value = Format(d_tb_F(i).hl, "##0.000")
-            GardeNia_GRID2.Rows(i).Cells(1).Value = Format(d_tb_F(i).vs, "##0.000")
+            AeC_GRID2.Rows(i).HeaderCell.Value = CStr(i + 1)
+            AeC_GRID2.Rows(i).Cells(0).Value = Format(d_tb_F(i).hl, "##0.000")
+            AeC_GRID2.Rows(i).Cells(1).Value = Format(d_tb_F(i).vs, "##0.000")
             dmy_tb_F(i).hl = d_tb_F(i).hl
             dmy_tb_F(i).vs = d_tb_F(i).vs
         Next i
         dmy_cnt_F.tb_ds = dcnt_F.tb_ds
-        GardeNia_GRID2.GARDENIA_RowCount = dcnt_F.tb_ds
+        AeC_GRID2.AEC_RowCount = dcnt_F.tb_ds
         '現在のグリッドの状態を保存
-        GardeNia_GRID2.Set_GridofCellEditData()
+        AeC_GRID2.Set_GridofCellEditData()
 
         ' 地盤の固有周期を直接入力する
         If dfil_F.tg_sw = 1 Then
@@ -414,24 +414,24 @@ Partial Public Class Dialog8
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    Private Sub GardeNia_GRID2_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles GardeNia_GRID2.CellEndEdit
+    Private Sub GardeNia_GRID2_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles AeC_GRID2.CellEndEdit
 
         ' EndEdit commits the cell being typed in, so its Value holds the new text before it is
         ' read below.
-        GardeNia_GRID2.EndEdit()
+        AeC_GRID2.EndEdit()
 
         'OKボタンを押すまで Now_cellには保存できないので
         'ダミーのデータで値を保持する
-        For i As Integer = 0 To GardeNia_GRID2.GARDENIA_RowCount - 1
+        For i As Integer = 0 To AeC_GRID2.AEC_RowCount - 1
             ' Val returns 0 for blank or non-numeric text, so empty cells are stored as 0. Only
-            ' the first GARDENIA_RowCount rows are copied, and later dmy_tb_F entries keep their
+            ' the first AEC_RowCount rows are copied, and later dmy_tb_F entries keep their
             ' old values.
-            dmy_tb_F(i).hl = Val(GardeNia_GRID2.Rows(i).Cells(0).Value)
-            dmy_tb_F(i).vs = Val(GardeNia_GRID2.Rows(i).Cells(1).Value)
+            dmy_tb_F(i).hl = Val(AeC_GRID2.Rows(i).Cells(0).Value)
+            dmy_tb_F(i).vs = Val(AeC_GRID2.Rows(i).Cells(1).Value)
         Next i
         ' The count is updated even when rows were deleted, so entries past it are ignored by
         ' count but not cleared.
-        dmy_cnt_F.tb_ds = CInt(GardeNia_GRID2.GARDENIA_RowCount)
+        dmy_cnt_F.tb_ds = CInt(AeC_GRID2.AEC_RowCount)
 
     End Sub
 
@@ -440,19 +440,19 @@ Partial Public Class Dialog8
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    Private Sub GardeNia_GRID1_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles GardeNia_GRID1.CellEndEdit
+    Private Sub GardeNia_GRID1_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles AeC_GRID1.CellEndEdit
 
-        GardeNia_GRID1.EndEdit()
+        AeC_GRID1.EndEdit()
 
         'OKボタンを押すまで Now_cellには保存できないので
         'ダミーのデータで値を保持する
-        For i As Integer = 0 To GardeNia_GRID1.GARDENIA_RowCount - 1
+        For i As Integer = 0 To AeC_GRID1.AEC_RowCount - 1
             ' GRID1 feeds dmy_tu_F and GRID2 feeds dmy_tb_F. The same pairing is used in the load
             ' and tab handlers.
-            dmy_tu_F(i).hl = Val(GardeNia_GRID1.Rows(i).Cells(0).Value)
-            dmy_tu_F(i).vs = Val(GardeNia_GRID1.Rows(i).Cells(1).Value)
+            dmy_tu_F(i).hl = Val(AeC_GRID1.Rows(i).Cells(0).Value)
+            dmy_tu_F(i).vs = Val(AeC_GRID1.Rows(i).Cells(1).Value)
         Next i
-        dmy_cnt_F.tu_ds = CInt(GardeNia_GRID1.GARDENIA_RowCount)
+        dmy_cnt_F.tu_ds = CInt(AeC_GRID1.AEC_RowCount)
 
     End Sub
 
@@ -471,25 +471,25 @@ Partial Public Class Dialog8
 
                 ' Both grids are copied into the dmy_ arrays before the periods are read below, so
                 ' edits still pending at this point are already reflected in those arrays.
-                GardeNia_GRID2.EndEdit()
+                AeC_GRID2.EndEdit()
 
                 'OKボタンを押すまで Now_cellには保存できないので
                 'ダミーのデータで値を保持する
-                For i As Integer = 0 To GardeNia_GRID2.GARDENIA_RowCount - 1
-                    dmy_tb_F(i).hl = Val(GardeNia_GRID2.Rows(i).Cells(0).Value)
-                    dmy_tb_F(i).vs = Val(GardeNia_GRID2.Rows(i).Cells(1).Value)
+                For i As Integer = 0 To AeC_GRID2.AEC_RowCount - 1
+                    dmy_tb_F(i).hl = Val(AeC_GRID2.Rows(i).Cells(0).Value)
+                    dmy_tb_F(i).vs = Val(AeC_GRID2.Rows(i).Cells(1).Value)
                 Next i
-                dmy_cnt_F.tb_ds = CInt(GardeNia_GRID2.GARDENIA_RowCount)
+                dmy_cnt_F.tb_ds = CInt(AeC_GRID2.AEC_RowCount)
 
-                GardeNia_GRID1.EndEdit()
+                AeC_GRID1.EndEdit()
 
                 'OKボタンを押すまで Now_cellには保存できないので
                 'ダミーのデータで値を保持する
-                For i As Integer = 0 To GardeNia_GRID1.GARDENIA_RowCount - 1
-                    dmy_tu_F(i).hl = Val(GardeNia_GRID1.Rows(i).Cells(0).Value)
-                    dmy_tu_F(i).vs = Val(GardeNia_GRID1.Rows(i).Cells(1).Value)
+                For i As Integer = 0 To AeC_GRID1.AEC_RowCount - 1
+                    dmy_tu_F(i).hl = Val(AeC_GRID1.Rows(i).Cells(0).Value)
+                    dmy_tu_F(i).vs = Val(AeC_GRID1.Rows(i).Cells(1).Value)
                 Next i
-                dmy_cnt_F.tu_ds = CInt(GardeNia_GRID1.GARDENIA_RowCount)
+                dmy_cnt_F.tu_ds = CInt(AeC_GRID1.AEC_RowCount)
 
 
                 '画面上での地盤条件を非表示（計算結果を表示）
@@ -618,22 +618,22 @@ Partial Public Class Dialog8
         ' All 100 rows are blanked before refilling, so rows left over from a longer earlier list
         ' do not remain visible.
         For i As Integer = 0 To 100 - 1
-            GardeNia_GRID1.Rows(i).HeaderCell.Value = ""
-            GardeNia_GRID1.Rows(i).Cells(0).Value = ""
-            GardeNia_GRID1.Rows(i).Cells(1).Value = ""
+            AeC_GRID1.Rows(i).HeaderCell.Value = ""
+            AeC_GRID1.Rows(i).Cells(0).Value = ""
+            AeC_GRID1.Rows(i).Cells(1).Value = ""
         Next
-        GardeNia_GRID1.GARDENIA_RowCount = 0
+        AeC_GRID1.AEC_RowCount = 0
 
         '固有周期（地表）グリッドに設定
         For i As Integer = 0 To dmy_cnt_F.tu_ds - 1
-            GardeNia_GRID1.Rows(i).HeaderCell.Value = CStr(i + 1)
-            GardeNia_GRID1.Rows(i).Cells(0).Value = Format(dmy_tu_F(i).hl, "##0.000")
-            GardeNia_GRID1.Rows(i).Cells(1).Value = Format(dmy_tu_F(i).vs, "##0.000")
+            AeC_GRID1.Rows(i).HeaderCell.Value = CStr(i + 1)
+            AeC_GRID1.Rows(i).Cells(0).Value = Format(dmy_tu_F(i).hl, "##0.000")
+            AeC_GRID1.Rows(i).Cells(1).Value = Format(dmy_tu_F(i).vs, "##0.000")
         Next i
-        GardeNia_GRID1.GARDENIA_RowCount = dmy_cnt_F.tu_ds
+        AeC_GRID1.AEC_RowCount = dmy_cnt_F.tu_ds
 
         '現在のグリッドの状態を保存
-        GardeNia_GRID1.Set_GridofCellEditData()
+        AeC_GRID1.Set_GridofCellEditData()
 
     End Sub
 End Class

@@ -37,10 +37,8 @@ Partial Class Dialog8
     Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
     Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
     Friend WithEvents Btn_0106 As System.Windows.Forms.Button
-    Friend WithEvents GardeNia_GRID2 As Vb_DYNEQ7_SUB.GARDENIA_GRID
     Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
     Friend WithEvents Btn_0105 As System.Windows.Forms.Button
-    Friend WithEvents GardeNia_GRID1 As Vb_DYNEQ7_SUB.GARDENIA_GRID
     Friend WithEvents Pic_漁港係船岸 As System.Windows.Forms.PictureBox
     Friend WithEvents Pic_漁港控え直杭1 As System.Windows.Forms.PictureBox
     Friend WithEvents Pic_漁港控え直杭2 As System.Windows.Forms.PictureBox

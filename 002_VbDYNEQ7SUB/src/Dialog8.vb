@@ -16,13 +16,12 @@ Partial Public Class Dialog8
     Friend WithEvents AeC_GRID1 As AEC_GRID
 
     '---構造体定義
-    Dim dmy_tu_F() As dyn_tub
+    Dim dmy_tu_F(D_DTS) As dyn_tub
     ''' <summary>
-    ''' Declared without bounds, dmy_tu_F and dmy_tb_F hold Nothing until a ReDim or an array
-    ''' assignment, so indexing either one before that throws a NullReferenceException. Both use the
+    ''' dmy_tu_F and dmy_tb_F hold indexes 0 to D_DTS, as d_tu_F and d_tb_F do. Both use the
     ''' element type dyn_tub, so one array can be assigned to the other.
     ''' </summary>
-    Dim dmy_tb_F() As dyn_tub
+    Dim dmy_tb_F(D_DTS) As dyn_tub
     ''' <summary>
     ''' Dim at class level makes these fields Private to Dialog8, so other forms and modules cannot
     ''' reach them; any data they need from here must come through members of this class.

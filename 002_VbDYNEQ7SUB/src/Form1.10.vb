@@ -127,14 +127,14 @@ Partial Public Class Form1
                 If Dir("SOEP_ANS") <> "" Then
                     Kill("SOEP_ANS")
                 End If
-                If Dir("WAVE_ANS") <> "" Then
-                    Kill("WAVE_ANS")
+                If Dir("wave_ans") <> "" Then
+                    Kill("wave_ans")
                 End If
                 If Dir("SMAC_OUT") <> "" Then
                     Kill("SMAC_OUT")
                 End If
-                If Dir("WAVE_IN") <> "" Then
-                    Kill("WAVE_IN")
+                If Dir("wave_in") <> "" Then
+                    Kill("wave_in")
                 End If
                 If Dir("加速度フーリエスペクトル1.BMP") <> "" Then
                     Kill("加速度フーリエスペクトル1.BMP")

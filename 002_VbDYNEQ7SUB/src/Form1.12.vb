@@ -664,12 +664,12 @@ ErrHandler:
     ' 読込みフォルダは 'DYN_PATH'に移動して読込む
     '
     Private Sub trans_read()
-        ' The file name "trans" has no extension and is resolved in DYN_PATH.
+        ' The file name "TRANS" has no extension and is resolved in DYN_PATH.
         ChDrive(DYN_PATH)
         ChDir(DYN_PATH)
         Dim file As String
         Dim til As Integer
-        file = "trans"
+        file = "TRANS"
 
         Dim d As System.IO.StreamReader
         Dim s As String

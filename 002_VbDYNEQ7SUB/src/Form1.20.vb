@@ -373,7 +373,7 @@ Partial Public Class Form1
         Dim p As Process
         Dim ret As Integer
 
-        p = Diagnostics.Process.Start("AutoVerUp.exe ")
+        p = Diagnostics.Process.Start("AutoVerUp.exe")
 
         Do
             If p.HasExited = True Then

@@ -20,7 +20,7 @@ Partial Public Class Form1
         ' コマンドラインの取得
         CmdLine = Trim(Command())
         ' Created before the licence Select because the NetMode 2 branch calls it.
-        g_WebLicense = New GARDENIALicense2.Class1()
+        g_WebLicense = New AECLicense2.Class1()
 
         ' KEYファイルの読込み
         Dim pdir As String = Dir("AECPRO.KEY")
@@ -220,9 +220,9 @@ Partial Public Class Form1
 
         ' The setup pattern repeats for every grid: column count, headers, widths, rows, total
         ' width, number formats, then the cursor placed on the first cell.
-        With GardeNia_GRID1
+        With AeC_GRID1
             .BorderStyle = BorderStyle.None      '外枠無し
-            .GARDENIA_LineMenuFlag = True
+            .AEC_LineMenuFlag = True
             ' Gridの列数設定
             Call .Set_GridofRowCount_TxtAll(2)
 
@@ -275,8 +275,8 @@ Partial Public Class Form1
             ' Windows7にて日本語入力(IME)がOFFになる不具合が発生した為、下記対応にて処置
             ' 参考　http://www.codeproject.com/KB/vb/Unexpected_IMEmode.aspx?df=90&fid=2007&mpp=25&noise=1&prof=False&sort=Position&view=Normal
             ' シーケンス番号
-            .GARDENIA_LineNoFlag = True         '列のシーケンス番号　Ver1.5.1
-            .GARDENIA_EnterFlg = True           'Enter
+            .AEC_LineNoFlag = True         '列のシーケンス番号　Ver1.5.1
+            .AEC_EnterFlg = True           'Enter
             ' Any exception from moving the current cell is swallowed, so the rest of the load
             ' still runs.
             Try
@@ -289,18 +289,18 @@ Partial Public Class Form1
             End Try
 
             ' 現在行の反転表示の修復
-            .GARDENIA_RowCount = 0
+            .AEC_RowCount = 0
         End With
 
-        With GardeNia_GRID2
+        With AeC_GRID2
             .BorderStyle = BorderStyle.None      '外枠無し
-            .GARDENIA_LineMenuFlag = True
+            .AEC_LineMenuFlag = True
             ' Gridの列数設定
             Call .Set_GridofRowCount_TxtAll(2)
 
             ' ヘッダ設定
             .Columns(0).HeaderText = "層厚(m)"
-            ' Same two-column layout as GardeNia_GRID1, also 258 px wide.
+            ' Same two-column layout as AeC_GRID1, also 258 px wide.
             .Columns(1).HeaderText = "せん断波速度(m/sec)"
 
             'ヘッダーセルの中央表示
@@ -343,8 +343,8 @@ Partial Public Class Form1
             ' Windows7にて日本語入力(IME)がOFFになる不具合が発生した為、下記対応にて処置
             ' 参考　http://www.codeproject.com/KB/vb/Unexpected_IMEmode.aspx?df=90&fid=2007&mpp=25&noise=1&prof=False&sort=Position&view=Normal
             ' シーケンス番号
-            .GARDENIA_LineNoFlag = True         '列のシーケンス番号　Ver1.5.1
-            .GARDENIA_EnterFlg = True           'Enter
+            .AEC_LineNoFlag = True         '列のシーケンス番号　Ver1.5.1
+            .AEC_EnterFlg = True           'Enter
             Try
                 .CurrentCell = .Item(0, 0)       ' F方向 Y3
                 .CurrentCell.Selected = False
@@ -353,12 +353,12 @@ Partial Public Class Form1
             End Try
 
             ' 現在行の反転表示の修復
-            .GARDENIA_RowCount = 0
+            .AEC_RowCount = 0
         End With
 
-        With GardeNia_GRID3
+        With AeC_GRID3
             .BorderStyle = BorderStyle.None      '外枠無し
-            .GARDENIA_LineMenuFlag = True
+            .AEC_LineMenuFlag = True
             ' Gridの列数設定
             Call .Set_GridofRowCount_TxtAll(10)     ' Ver1.6.2 2010.06.12
 
@@ -425,8 +425,8 @@ Partial Public Class Form1
             ' Windows7にて日本語入力(IME)がOFFになる不具合が発生した為、下記対応にて処置
             ' 参考　http://www.codeproject.com/KB/vb/Unexpected_IMEmode.aspx?df=90&fid=2007&mpp=25&noise=1&prof=False&sort=Position&view=Normal
             ' シーケンス番号
-            .GARDENIA_LineNoFlag = True         '列のシーケンス番号　Ver1.5.1
-            .GARDENIA_EnterFlg = True           'Enter
+            .AEC_LineNoFlag = True         '列のシーケンス番号　Ver1.5.1
+            .AEC_EnterFlg = True           'Enter
             Try
                 .CurrentCell = .Item(0, 0)       ' F方向 Y3
                 .CurrentCell.Selected = False
@@ -435,12 +435,12 @@ Partial Public Class Form1
             End Try
 
             ' 現在行の反転表示の修復
-            .GARDENIA_RowCount = 0
+            .AEC_RowCount = 0
         End With
 
-        With GardeNia_GRID4
+        With AeC_GRID4
             .BorderStyle = BorderStyle.None      '外枠無し
-            .GARDENIA_LineMenuFlag = True
+            .AEC_LineMenuFlag = True
             ' Gridの列数設定
             Call .Set_GridofRowCount_TxtAll(3)
 
@@ -491,8 +491,8 @@ Partial Public Class Form1
             ' Windows7にて日本語入力(IME)がOFFになる不具合が発生した為、下記対応にて処置
             ' 参考　http://www.codeproject.com/KB/vb/Unexpected_IMEmode.aspx?df=90&fid=2007&mpp=25&noise=1&prof=False&sort=Position&view=Normal
             ' シーケンス番号
-            .GARDENIA_LineNoFlag = True         '列のシーケンス番号　Ver1.5.1
-            .GARDENIA_EnterFlg = True           'Enter
+            .AEC_LineNoFlag = True         '列のシーケンス番号　Ver1.5.1
+            .AEC_EnterFlg = True           'Enter
             Try
                 .CurrentCell = .Item(0, 0)       ' F方向 Y3
                 .CurrentCell.Selected = False
@@ -501,12 +501,12 @@ Partial Public Class Form1
             End Try
 
             ' 現在行の反転表示の修復
-            .GARDENIA_RowCount = 0
+            .AEC_RowCount = 0
         End With
 
-        With GardeNia_GRID5
+        With AeC_GRID5
             .BorderStyle = BorderStyle.None      '外枠無し
-            .GARDENIA_LineMenuFlag = True
+            .AEC_LineMenuFlag = True
             ' Gridの列数設定
             Call .Set_GridofRowCount_TxtAll(5)
 
@@ -568,8 +568,8 @@ Partial Public Class Form1
             ' Windows7にて日本語入力(IME)がOFFになる不具合が発生した為、下記対応にて処置
             ' 参考　http://www.codeproject.com/KB/vb/Unexpected_IMEmode.aspx?df=90&fid=2007&mpp=25&noise=1&prof=False&sort=Position&view=Normal
             ' シーケンス番号
-            .GARDENIA_LineNoFlag = True         '列のシーケンス番号　Ver1.5.1
-            .GARDENIA_EnterFlg = True           'Enter
+            .AEC_LineNoFlag = True         '列のシーケンス番号　Ver1.5.1
+            .AEC_EnterFlg = True           'Enter
             Try
                 .CurrentCell = .Item(0, 0)       ' F方向 Y3
                 .CurrentCell.Selected = False
@@ -578,16 +578,16 @@ Partial Public Class Form1
             End Try
 
             ' 現在行の反転表示の修復
-            .GARDENIA_RowCount = 0
+            .AEC_RowCount = 0
         End With
 
         ' データグリッドビュー生成
         Dim font As New Font("ＭＳ ゴシック", 11.25F)
-        ' The single font instance is shared by GardeNia_GRID6 to GardeNia_GRID10. These five grids
+        ' The single font instance is shared by AeC_GRID6 to AeC_GRID10. These five grids
         ' are also set ReadOnly and only display results.
-        With GardeNia_GRID6
+        With AeC_GRID6
             .BorderStyle = BorderStyle.None      '外枠無し
-            .GARDENIA_LineMenuFlag = True
+            .AEC_LineMenuFlag = True
             ' Gridの列数設定
             Call .Set_GridofRowCount_TxtAll(11)     ' Ver1.6.2 2010.06.12
             .DefaultCellStyle.Font = font
@@ -664,8 +664,8 @@ Partial Public Class Form1
             ' Windows7にて日本語入力(IME)がOFFになる不具合が発生した為、下記対応にて処置
             ' 参考　http://www.codeproject.com/KB/vb/Unexpected_IMEmode.aspx?df=90&fid=2007&mpp=25&noise=1&prof=False&sort=Position&view=Normal
             ' シーケンス番号
-            .GARDENIA_LineNoFlag = True         '列のシーケンス番号　Ver1.5.1
-            .GARDENIA_EnterFlg = True           'Enter
+            .AEC_LineNoFlag = True         '列のシーケンス番号　Ver1.5.1
+            .AEC_EnterFlg = True           'Enter
             Try
                 .CurrentCell = .Item(0, 0)       ' F方向 Y3
                 .CurrentCell.Selected = False
@@ -674,15 +674,15 @@ Partial Public Class Form1
             End Try
 
             ' 現在行の反転表示の修復
-            .GARDENIA_RowCount = 0
+            .AEC_RowCount = 0
 
             ' 入力不可
             .ReadOnly = True
         End With
 
-        With GardeNia_GRID7
+        With AeC_GRID7
             .BorderStyle = BorderStyle.None      '外枠無し
-            .GARDENIA_LineMenuFlag = True
+            .AEC_LineMenuFlag = True
             ' Gridの列数設定
             Call .Set_GridofRowCount_TxtAll(9)     ' Ver1.6.2 2010.06.12
             .DefaultCellStyle.Font = font
@@ -746,8 +746,8 @@ Partial Public Class Form1
             ' Windows7にて日本語入力(IME)がOFFになる不具合が発生した為、下記対応にて処置
             ' 参考　http://www.codeproject.com/KB/vb/Unexpected_IMEmode.aspx?df=90&fid=2007&mpp=25&noise=1&prof=False&sort=Position&view=Normal
             ' シーケンス番号
-            .GARDENIA_LineNoFlag = True         '列のシーケンス番号　Ver1.5.1
-            .GARDENIA_EnterFlg = True           'Enter
+            .AEC_LineNoFlag = True         '列のシーケンス番号　Ver1.5.1
+            .AEC_EnterFlg = True           'Enter
             Try
                 .CurrentCell = .Item(0, 0)       ' F方向 Y3
                 .CurrentCell.Selected = False
@@ -756,15 +756,15 @@ Partial Public Class Form1
             End Try
 
             ' 現在行の反転表示の修復
-            .GARDENIA_RowCount = 0
+            .AEC_RowCount = 0
 
             ' 入力不可
             .ReadOnly = True
         End With
 
-        With GardeNia_GRID8
+        With AeC_GRID8
             .BorderStyle = BorderStyle.None      '外枠無し
-            .GARDENIA_LineMenuFlag = True
+            .AEC_LineMenuFlag = True
             ' Gridの列数設定
             Call .Set_GridofRowCount_TxtAll(7)     ' Ver1.6.2 2010.06.12
             .DefaultCellStyle.Font = font
@@ -833,8 +833,8 @@ Partial Public Class Form1
             ' Windows7にて日本語入力(IME)がOFFになる不具合が発生した為、下記対応にて処置
             ' 参考　http://www.codeproject.com/KB/vb/Unexpected_IMEmode.aspx?df=90&fid=2007&mpp=25&noise=1&prof=False&sort=Position&view=Normal
             ' シーケンス番号
-            .GARDENIA_LineNoFlag = True         '列のシーケンス番号　Ver1.5.1
-            .GARDENIA_EnterFlg = True           'Enter
+            .AEC_LineNoFlag = True         '列のシーケンス番号　Ver1.5.1
+            .AEC_EnterFlg = True           'Enter
             Try
                 .CurrentCell = .Item(0, 0)       ' F方向 Y3
                 .CurrentCell.Selected = False
@@ -843,15 +843,15 @@ Partial Public Class Form1
             End Try
 
             ' 現在行の反転表示の修復
-            .GARDENIA_RowCount = 0
+            .AEC_RowCount = 0
 
             ' 入力不可
             .ReadOnly = True
         End With
 
-        With GardeNia_GRID9
+        With AeC_GRID9
             .BorderStyle = BorderStyle.None      '外枠無し
-            .GARDENIA_LineMenuFlag = True
+            .AEC_LineMenuFlag = True
             ' Gridの列数設定
             Call .Set_GridofRowCount_TxtAll(2)   ' Ver1.6.2 2010.06.12
             .DefaultCellStyle.Font = font
@@ -902,8 +902,8 @@ Partial Public Class Form1
             ' Windows7にて日本語入力(IME)がOFFになる不具合が発生した為、下記対応にて処置
             ' 参考　http://www.codeproject.com/KB/vb/Unexpected_IMEmode.aspx?df=90&fid=2007&mpp=25&noise=1&prof=False&sort=Position&view=Normal
             ' シーケンス番号
-            .GARDENIA_LineNoFlag = True         '列のシーケンス番号　Ver1.5.1
-            .GARDENIA_EnterFlg = True           'Enter
+            .AEC_LineNoFlag = True         '列のシーケンス番号　Ver1.5.1
+            .AEC_EnterFlg = True           'Enter
             Try
                 .CurrentCell = .Item(0, 0)       ' F方向 Y3
                 .CurrentCell.Selected = False
@@ -912,22 +912,22 @@ Partial Public Class Form1
             End Try
 
             ' 現在行の反転表示の修復
-            .GARDENIA_RowCount = 0
+            .AEC_RowCount = 0
 
             ' 入力不可
             .ReadOnly = True
         End With
 
-        With GardeNia_GRID10
+        With AeC_GRID10
             .BorderStyle = BorderStyle.None      '外枠無し
-            .GARDENIA_LineMenuFlag = True
+            .AEC_LineMenuFlag = True
             ' Gridの列数設定
             Call .Set_GridofRowCount_TxtAll(2)    ' Ver1.6.2 2010.06.12
             .DefaultCellStyle.Font = font
 
             ' ヘッダ設定
             .Columns(0).HeaderText = "周期" & ControlChars.Cr & ControlChars.Lf & "（秒）"
-            ' Same layout as GardeNia_GRID9: two columns, 991 rows, 288 px wide.
+            ' Same layout as AeC_GRID9: two columns, 991 rows, 288 px wide.
             .Columns(1).HeaderText = "加速度応答" & ControlChars.Cr & ControlChars.Lf & "スペクトル" & ControlChars.Cr & ControlChars.Lf & "（gal）"
 
             'ヘッダーセルの中央表示
@@ -970,8 +970,8 @@ Partial Public Class Form1
             ' Windows7にて日本語入力(IME)がOFFになる不具合が発生した為、下記対応にて処置
             ' 参考　http://www.codeproject.com/KB/vb/Unexpected_IMEmode.aspx?df=90&fid=2007&mpp=25&noise=1&prof=False&sort=Position&view=Normal
             ' シーケンス番号
-            .GARDENIA_LineNoFlag = True         '列のシーケンス番号　Ver1.5.1
-            .GARDENIA_EnterFlg = True           'Enter
+            .AEC_LineNoFlag = True         '列のシーケンス番号　Ver1.5.1
+            .AEC_EnterFlg = True           'Enter
             Try
                 .CurrentCell = .Item(0, 0)       ' F方向 Y3
                 .CurrentCell.Selected = False
@@ -980,7 +980,7 @@ Partial Public Class Form1
             End Try
 
             ' 現在行の反転表示の修復
-            .GARDENIA_RowCount = 0
+            .AEC_RowCount = 0
 
             ' 入力不可
             .ReadOnly = True

@@ -184,11 +184,11 @@ Partial Public Class Form1
         End If
         ifile.Close()
 
-        ' A bare file name with no backslash is made absolute under the FLIP解析 folder and written
+        ' A bare file name with no backslash or slash is made absolute under the FLIP解析 folder and written
         ' back, together with the bit setting, so the next read finds a full path. This rewrite
         ' uses UTF-8 without a byte-order mark, while the placeholder file is written with one.
         If Txt_0608.Text.Equals("未設定") = False Then
-            If Txt_0608.Text.IndexOf("\") < 0 Then
+            If Txt_0608.Text.IndexOf("\") < 0 And Txt_0608.Text.IndexOf("/") < 0 Then
                 Txt_0608.Text = DYN_PATH + "\FLIP解析" + "\" + Txt_0608.Text
                 ofile = My.Computer.FileSystem.OpenTextFileWriter(DYN_PATH + "\FLIP解析" + "\EXE_NAME.DAT", False, New UTF8Encoding(False))
 

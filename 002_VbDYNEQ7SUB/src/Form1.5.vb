@@ -18,10 +18,10 @@ Partial Public Class Form1
 
         '表示クリア
 
-        For j = 0 To GardeNia_GRID3.RowCount - 1
-            GardeNia_GRID3.Rows(j).HeaderCell.Value = ""
-            For i = 0 To GardeNia_GRID3.ColumnCount - 1
-                GardeNia_GRID3.Rows(j).Cells(i).Value = ""
+        For j = 0 To AeC_GRID3.RowCount - 1
+            AeC_GRID3.Rows(j).HeaderCell.Value = ""
+            For i = 0 To AeC_GRID3.ColumnCount - 1
+                AeC_GRID3.Rows(j).Cells(i).Value = ""
             Next i
         Next j
 
@@ -29,40 +29,40 @@ Partial Public Class Form1
 
         For j = 0 To dcnt.ds - 1
             ' Row headers are 1-based while dsou is 0-based.
-            GardeNia_GRID3.Rows(j).HeaderCell.Value = CStr(j + 1)
+            AeC_GRID3.Rows(j).HeaderCell.Value = CStr(j + 1)
 
-            GardeNia_GRID3.Rows(j).Cells(0).Value = Format(dsou(j).hl, "##0.000")
-            GardeNia_GRID3.Rows(j).Cells(1).Value = Format(dsou(j).ra, "##0.000")
-            GardeNia_GRID3.Rows(j).Cells(2).Value = Format(dsou(j).rs, "##0.000")
-            GardeNia_GRID3.Rows(j).Cells(3).Value = Format(dsou(j).vs, "##0.000")
-            GardeNia_GRID3.Rows(j).Cells(4).Value = Format(dsou(j).mv, "##0")
-            GardeNia_GRID3.Rows(j).Cells(5).Value = Format(dsou(j).gs, "##0.000")
-            GardeNia_GRID3.Rows(j).Cells(6).Value = Format(dsou(j).ar, "##0.000")
-            GardeNia_GRID3.Rows(j).Cells(7).Value = Format(dsou(j).bt, "0.00000")
-            GardeNia_GRID3.Rows(j).Cells(8).Value = Format(dsou(j).kk, "##0.000")
-            GardeNia_GRID3.Rows(j).Cells(9).Value = Format(dsou(j).sb, "##0.000")
+            AeC_GRID3.Rows(j).Cells(0).Value = Format(dsou(j).hl, "##0.000")
+            AeC_GRID3.Rows(j).Cells(1).Value = Format(dsou(j).ra, "##0.000")
+            AeC_GRID3.Rows(j).Cells(2).Value = Format(dsou(j).rs, "##0.000")
+            AeC_GRID3.Rows(j).Cells(3).Value = Format(dsou(j).vs, "##0.000")
+            AeC_GRID3.Rows(j).Cells(4).Value = Format(dsou(j).mv, "##0")
+            AeC_GRID3.Rows(j).Cells(5).Value = Format(dsou(j).gs, "##0.000")
+            AeC_GRID3.Rows(j).Cells(6).Value = Format(dsou(j).ar, "##0.000")
+            AeC_GRID3.Rows(j).Cells(7).Value = Format(dsou(j).bt, "0.00000")
+            AeC_GRID3.Rows(j).Cells(8).Value = Format(dsou(j).kk, "##0.000")
+            AeC_GRID3.Rows(j).Cells(9).Value = Format(dsou(j).sb, "##0.000")
         Next j
 
         ' Only mode 1 (剛性比) shows the ratio column and Txt_0201; modes 0 and 2 both hide them.
         If dinf.keisan = 1 Then
-            GardeNia_GRID3.Columns(5).Visible = True '剛性比
+            AeC_GRID3.Columns(5).Visible = True '剛性比
             Gpb_0200.Visible = False
             Gpb_0201.Visible = True
             Label25.Enabled = True
             Txt_0201.Enabled = True
         Else
-            GardeNia_GRID3.Columns(5).Visible = False '剛性比
+            AeC_GRID3.Columns(5).Visible = False '剛性比
             Gpb_0200.Visible = True
             Gpb_0201.Visible = False
             Label25.Enabled = False
             Txt_0201.Enabled = False
         End If
-        ' put_dosou_jk reads dcnt.ds back from GARDENIA_RowCount, so it must be set to the number
+        ' put_dosou_jk reads dcnt.ds back from AEC_RowCount, so it must be set to the number
         ' of rows filled above.
-        GardeNia_GRID3.GARDENIA_RowCount = dcnt.ds    'GARDENIA 必須！！！！
+        AeC_GRID3.AEC_RowCount = dcnt.ds    'GARDENIA 必須！！！！
 
 
-        GardeNia_GRID3.Set_GridofCellEditData()
+        AeC_GRID3.Set_GridofCellEditData()
 
 
         '全応力解析
@@ -100,26 +100,26 @@ Partial Public Class Form1
 
         '主ばね特性
         For j = 0 To 99
-            GardeNia_GRID4.Rows(j).HeaderCell.Value = ""
-            GardeNia_GRID4.Rows(j).Cells(0).Value = ""
-            GardeNia_GRID4.Rows(j).Cells(1).Value = ""
-            GardeNia_GRID4.Rows(j).Cells(2).Value = ""
+            AeC_GRID4.Rows(j).HeaderCell.Value = ""
+            AeC_GRID4.Rows(j).Cells(0).Value = ""
+            AeC_GRID4.Rows(j).Cells(1).Value = ""
+            AeC_GRID4.Rows(j).Cells(2).Value = ""
         Next
 
         ' Row count is reset to 0 before refilling so the count matches only the rows of doms(0).
-        GardeNia_GRID4.GARDENIA_RowCount = 0
+        AeC_GRID4.AEC_RowCount = 0
 
 
         For j = 0 To doms(0).ms - 1
-            GardeNia_GRID4.Rows(j).HeaderCell.Value = CStr(j + 1)
-            GardeNia_GRID4.Rows(j).Cells(0).Value = Format(doms(0).hz(j), "##0.000000")
-            GardeNia_GRID4.Rows(j).Cells(1).Value = Format(doms(0).st(j), "##0.000")
-            GardeNia_GRID4.Rows(j).Cells(2).Value = Format(doms(0).gt(j), "##0.000")
+            AeC_GRID4.Rows(j).HeaderCell.Value = CStr(j + 1)
+            AeC_GRID4.Rows(j).Cells(0).Value = Format(doms(0).hz(j), "##0.000000")
+            AeC_GRID4.Rows(j).Cells(1).Value = Format(doms(0).st(j), "##0.000")
+            AeC_GRID4.Rows(j).Cells(2).Value = Format(doms(0).gt(j), "##0.000")
         Next
 
-        GardeNia_GRID4.GARDENIA_RowCount = doms(0).ms
+        AeC_GRID4.AEC_RowCount = doms(0).ms
 
-        GardeNia_GRID4.Set_GridofCellEditData()
+        AeC_GRID4.Set_GridofCellEditData()
 
         grap = Graphics.FromImage(Pic_材料特性.Image)
         myPainting_材料特性(grap)
@@ -134,7 +134,7 @@ Partial Public Class Form1
         grap.Dispose()
 
         ' AG4_cnt follows the row count just set, i.e. doms(0).ms.
-        AG4_cnt = GardeNia_GRID4.GARDENIA_RowCount
+        AG4_cnt = AeC_GRID4.AEC_RowCount
 
     End Sub
 
@@ -155,33 +155,33 @@ Partial Public Class Form1
 
         '表示クリア
 
-        For j = 0 To GardeNia_GRID5.RowCount - 1
-            GardeNia_GRID5.Rows(j).HeaderCell.Value = ""
-            For i = 0 To GardeNia_GRID5.ColumnCount - 1
-                GardeNia_GRID5.Rows(j).Cells(i).Value = ""
+        For j = 0 To AeC_GRID5.RowCount - 1
+            AeC_GRID5.Rows(j).HeaderCell.Value = ""
+            For i = 0 To AeC_GRID5.ColumnCount - 1
+                AeC_GRID5.Rows(j).Cells(i).Value = ""
             Next i
         Next j
 
         '液状化特性表示
 
         For j = 0 To dcnt.ns - 1
-            GardeNia_GRID5.Rows(j).HeaderCell.Value = CStr(j + 1)
+            AeC_GRID5.Rows(j).HeaderCell.Value = CStr(j + 1)
 
-            GardeNia_GRID5.Rows(j).Cells(0).Value = Format(deki(j).snd, "##0.000")
-            GardeNia_GRID5.Rows(j).Cells(1).Value = Format(deki(j).nti, "##0.0")
-            GardeNia_GRID5.Rows(j).Cells(2).Value = Format(deki(j).sg, "##0.000")
-            GardeNia_GRID5.Rows(j).Cells(3).Value = Format(deki(j).ip, "##0.000")
+            AeC_GRID5.Rows(j).Cells(0).Value = Format(deki(j).snd, "##0.000")
+            AeC_GRID5.Rows(j).Cells(1).Value = Format(deki(j).nti, "##0.0")
+            AeC_GRID5.Rows(j).Cells(2).Value = Format(deki(j).sg, "##0.000")
+            AeC_GRID5.Rows(j).Cells(3).Value = Format(deki(j).ip, "##0.000")
             ' esw 0 shows "する", anything else "しない"; put_ekijyo_jk maps this text back.
             If deki(j).esw = 0 Then
-                GardeNia_GRID5.Rows(j).Cells(4).Value = "する"
+                AeC_GRID5.Rows(j).Cells(4).Value = "する"
             Else
-                GardeNia_GRID5.Rows(j).Cells(4).Value = "しない"
+                AeC_GRID5.Rows(j).Cells(4).Value = "しない"
             End If
 
         Next j
 
-        GardeNia_GRID5.GARDENIA_RowCount = dcnt.ns    'GARDENIA 必須！！！！
-        GardeNia_GRID5.Set_GridofCellEditData()
+        AeC_GRID5.AEC_RowCount = dcnt.ns    'GARDENIA 必須！！！！
+        AeC_GRID5.Set_GridofCellEditData()
 
         '有効応力解析の設定
 
@@ -463,32 +463,32 @@ Partial Public Class Form1
         '-------------------------------------------------------------------------------
         '-------------------------------------------------------------------------------
         'Grid1
-        GardeNia_GRID1.EndEdit()
+        AeC_GRID1.EndEdit()
 
         '補正後土槽特性
         '-------------------------------------------------------------------------------
-        For i = 0 To GardeNia_GRID1.GARDENIA_RowCount - 1
-            d_tu(i).hl = Val(GardeNia_GRID1.Rows(i).Cells(0).Value)
-            d_tu(i).vs = Val(GardeNia_GRID1.Rows(i).Cells(1).Value)
+        For i = 0 To AeC_GRID1.AEC_RowCount - 1
+            d_tu(i).hl = Val(AeC_GRID1.Rows(i).Cells(0).Value)
+            d_tu(i).vs = Val(AeC_GRID1.Rows(i).Cells(1).Value)
         Next
 
         ' The count is taken from the same row count the loop used, so d_tu must have room for
         ' that many rows.
-        dcnt.tu_ds = GardeNia_GRID1.GARDENIA_RowCount
+        dcnt.tu_ds = AeC_GRID1.AEC_RowCount
 
         'Grid2
-        GardeNia_GRID2.EndEdit()
+        AeC_GRID2.EndEdit()
 
         '補正後土槽特性
         '-------------------------------------------------------------------------------
-        For i = 0 To GardeNia_GRID2.GARDENIA_RowCount - 1
+        For i = 0 To AeC_GRID2.AEC_RowCount - 1
 
-            d_tb(i).hl = Val(GardeNia_GRID2.Rows(i).Cells(0).Value)
-            d_tb(i).vs = Val(GardeNia_GRID2.Rows(i).Cells(1).Value)
+            d_tb(i).hl = Val(AeC_GRID2.Rows(i).Cells(0).Value)
+            d_tb(i).vs = Val(AeC_GRID2.Rows(i).Cells(1).Value)
 
         Next
 
-        dcnt.tb_ds = GardeNia_GRID2.GARDENIA_RowCount
+        dcnt.tb_ds = AeC_GRID2.AEC_RowCount
 
         If Chk_0104.Checked Then
             dfil.tg_sw = 1
@@ -509,23 +509,23 @@ Partial Public Class Form1
         Dim i As Integer
 
         'Grid3
-        GardeNia_GRID3.EndEdit()
+        AeC_GRID3.EndEdit()
 
         '土槽特性
 
-        dcnt.ds = GardeNia_GRID3.GARDENIA_RowCount
+        dcnt.ds = AeC_GRID3.AEC_RowCount
         For i = 0 To dcnt.ds - 1
 
-            dsou(i).hl = Val(GardeNia_GRID3.Rows(i).Cells(0).Value)
-            dsou(i).ra = Val(GardeNia_GRID3.Rows(i).Cells(1).Value)
-            dsou(i).rs = Val(GardeNia_GRID3.Rows(i).Cells(2).Value)
-            dsou(i).vs = Val(GardeNia_GRID3.Rows(i).Cells(3).Value)
-            dsou(i).mv = Val(GardeNia_GRID3.Rows(i).Cells(4).Value)
-            dsou(i).gs = Val(GardeNia_GRID3.Rows(i).Cells(5).Value)
-            dsou(i).ar = Val(GardeNia_GRID3.Rows(i).Cells(6).Value)
-            dsou(i).bt = Val(GardeNia_GRID3.Rows(i).Cells(7).Value)
-            dsou(i).kk = Val(GardeNia_GRID3.Rows(i).Cells(8).Value)
-            dsou(i).sb = Val(GardeNia_GRID3.Rows(i).Cells(9).Value)
+            dsou(i).hl = Val(AeC_GRID3.Rows(i).Cells(0).Value)
+            dsou(i).ra = Val(AeC_GRID3.Rows(i).Cells(1).Value)
+            dsou(i).rs = Val(AeC_GRID3.Rows(i).Cells(2).Value)
+            dsou(i).vs = Val(AeC_GRID3.Rows(i).Cells(3).Value)
+            dsou(i).mv = Val(AeC_GRID3.Rows(i).Cells(4).Value)
+            dsou(i).gs = Val(AeC_GRID3.Rows(i).Cells(5).Value)
+            dsou(i).ar = Val(AeC_GRID3.Rows(i).Cells(6).Value)
+            dsou(i).bt = Val(AeC_GRID3.Rows(i).Cells(7).Value)
+            dsou(i).kk = Val(AeC_GRID3.Rows(i).Cells(8).Value)
+            dsou(i).sb = Val(AeC_GRID3.Rows(i).Cells(9).Value)
 
         Next
 
@@ -542,20 +542,20 @@ Partial Public Class Form1
         Dim i As Integer
 
         'Grid5
-        GardeNia_GRID5.EndEdit()
+        AeC_GRID5.EndEdit()
         '液状化特性
 
-        dcnt.ns = GardeNia_GRID5.GARDENIA_RowCount
+        dcnt.ns = AeC_GRID5.AEC_RowCount
         For i = 0 To dcnt.ns - 1
 
-            deki(i).snd = Val(GardeNia_GRID5.Rows(i).Cells(0).Value)
-            deki(i).nti = Val(GardeNia_GRID5.Rows(i).Cells(1).Value)
-            deki(i).sg = Val(GardeNia_GRID5.Rows(i).Cells(2).Value)
-            deki(i).ip = Val(GardeNia_GRID5.Rows(i).Cells(3).Value)
+            deki(i).snd = Val(AeC_GRID5.Rows(i).Cells(0).Value)
+            deki(i).nti = Val(AeC_GRID5.Rows(i).Cells(1).Value)
+            deki(i).sg = Val(AeC_GRID5.Rows(i).Cells(2).Value)
+            deki(i).ip = Val(AeC_GRID5.Rows(i).Cells(3).Value)
             ' Only the exact text "しない" reads back as esw 1; anything else, including the ""
             ' written by the clearing loop, becomes 0. Every cell in this column must hold a
             ' value, since Equals is called on it directly.
-            If GardeNia_GRID5.Rows(i).Cells(4).Value.Equals("しない") Then
+            If AeC_GRID5.Rows(i).Cells(4).Value.Equals("しない") Then
                 deki(i).esw = 1
             Else
                 deki(i).esw = 0

@@ -29,7 +29,6 @@ Partial Class Form1
     Friend WithEvents Label27 As System.Windows.Forms.Label
     Friend WithEvents Label26 As System.Windows.Forms.Label
     Friend WithEvents Label23 As System.Windows.Forms.Label
-    Friend WithEvents GardeNia_GRID3 As GARDENIA_GRID
     Friend WithEvents Gpb_0201 As System.Windows.Forms.GroupBox
     Friend WithEvents Panel3 As System.Windows.Forms.Panel
     Friend WithEvents Label97 As System.Windows.Forms.Label
@@ -41,7 +40,6 @@ Partial Class Form1
     Friend WithEvents Label106 As System.Windows.Forms.Label
     Friend WithEvents Label107 As System.Windows.Forms.Label
     Friend WithEvents Label108 As System.Windows.Forms.Label
-    Friend WithEvents GardeNia_GRID4 As GARDENIA_GRID
     Friend WithEvents Panel4 As System.Windows.Forms.Panel
     Friend WithEvents Label90 As System.Windows.Forms.Label
     Friend WithEvents Label91 As System.Windows.Forms.Label

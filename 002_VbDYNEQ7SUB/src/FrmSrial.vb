@@ -166,10 +166,10 @@ Public Class FrmSrial
 
             If SP_MODE > 0 Then
                 Dim err As Integer
-                err = SetRegValue("Software\AEC Applications\AECLicense2", "NAME", g_UserName)
-                err = SetRegValue("Software\AEC Applications\AECLicense2\Wdyn_xxx", "UID", g_UserID)
-                err = SetRegWORD("Software\AEC Applications\AECLicense2\Wdyn_xxx", "PDC", g_PDC)
-                err = SetRegValue("Software\AEC Applications\AECLicense2\Wdyn_xxx", "PKEY", g_UserPass)
+                err = SetRegValue("Software\GARDENIA Applications\GARDENIALicense2", "NAME", g_UserName)
+                err = SetRegValue("Software\GARDENIA Applications\GARDENIALicense2\Wdyn_xxx", "UID", g_UserID)
+                err = SetRegWORD("Software\GARDENIA Applications\GARDENIALicense2\Wdyn_xxx", "PDC", g_PDC)
+                err = SetRegValue("Software\GARDENIA Applications\GARDENIALicense2\Wdyn_xxx", "PKEY", g_UserPass)
             End If
 
 

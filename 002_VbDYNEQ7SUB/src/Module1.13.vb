@@ -408,4 +408,25 @@ Partial Module Module1
         Next
         chk_data = flg
     End Function
+
+    '柱状図の色（768段階）　0:青 → 255:水色 → 511:黄 → 767:赤
+    Public Function GetColor(ByVal index As Integer) As Colors
+        Dim cs As Colors
+        If index < 0 Then index = 0
+        If index > 767 Then index = 767
+        If index < 256 Then                 '青→水色
+            cs.Red = 0
+            cs.Green = index
+            cs.Blue = 255
+        ElseIf index < 512 Then             '水色→黄
+            cs.Red = index - 256
+            cs.Green = 255
+            cs.Blue = 511 - index
+        Else                                '黄→赤
+            cs.Red = 255
+            cs.Green = 767 - index
+            cs.Blue = 0
+        End If
+        Return cs
+    End Function
 End Module

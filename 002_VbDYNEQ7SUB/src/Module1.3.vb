@@ -13,8 +13,8 @@ Partial Module Module1
         Form1.Tsb_01.PerformClick()             '//コマンドボタンをクリック
 
 
-        ' The caller passes the name without an extension; .DYN is appended here.
-        Wk_data = name & ".DYN"                 '//条件ファイルポイント
+        ' The caller passes the name without an extension; .dyn is appended here (the extension the open and save dialogs use).
+        Wk_data = name & ".dyn"                 '//条件ファイルポイント
         ' From here on, any runtime error jumps to Read_Error. The two reset calls above run
         ' outside this handler.
         On Error GoTo Read_Error

@@ -363,9 +363,9 @@ Partial Module Module1
         writer.WriteLine(buf)
         writer.WriteLine("$N0 入力条件チェックリスト")
 
-        ' This is the same file as chk_list.tmp, since Windows file names ignore case. It must
-        ' already be closed at 325 before it is opened for reading here.
-        fn = "CHK_LIST.TMP"
+        ' This is chk_list.tmp written above. It must already be closed at 325 before it is
+        ' opened for reading here.
+        fn = "chk_list.tmp"
         reader = My.Computer.FileSystem.OpenTextFileReader(fn, System.Text.Encoding.GetEncoding("shift_jis"))
         ' At most 100 page files, C_LIST00 to C_LIST99, of 63 lines each are written. Lines beyond
         ' 6300 are not copied.

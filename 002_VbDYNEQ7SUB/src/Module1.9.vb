@@ -410,30 +410,30 @@ errtrap:
         For i = 0 To dcnt.ds - 1
             wfile.WriteLine("$0  DOSOU51.PFM")
             wfile.WriteLine("00  " & Format(i + 1, "0 "))
-            ' Values come straight from GardeNia_GRID8, not dsou, so the grid needs at least ds
+            ' Values come straight from AeC_GRID8, not dsou, so the grid needs at least ds
             ' rows. Val gives 0 for empty or non-numeric cells. Report items do not follow grid
             ' column order: cell 3 is item 02, and cells 1 and 2 are items 03 and 04.
-            wfile.WriteLine("01  " & Format(Val(Form1.GardeNia_GRID8.Rows(i).Cells(0).Value), "0.000 "))
+            wfile.WriteLine("01  " & Format(Val(Form1.AeC_GRID8.Rows(i).Cells(0).Value), "0.000 "))
             If i <> dcnt.ds - 1 Then
-                wfile.WriteLine("02  " & Format(Val(Form1.GardeNia_GRID8.Rows(i).Cells(3).Value), "0.00 "))
-                wfile.WriteLine("03  " & Format(Val(Form1.GardeNia_GRID8.Rows(i).Cells(1).Value), "0.000 "))
-                wfile.WriteLine("04  " & Format(Val(Form1.GardeNia_GRID8.Rows(i).Cells(2).Value), "0.0000E+00 "))
-                wfile.WriteLine("05  " & Format(Val(Form1.GardeNia_GRID8.Rows(i).Cells(4).Value), "0.0 "))
-                wfile.WriteLine("06  " & Format(Val(Form1.GardeNia_GRID8.Rows(i).Cells(5).Value), "0.00 "))
+                wfile.WriteLine("02  " & Format(Val(Form1.AeC_GRID8.Rows(i).Cells(3).Value), "0.00 "))
+                wfile.WriteLine("03  " & Format(Val(Form1.AeC_GRID8.Rows(i).Cells(1).Value), "0.000 "))
+                wfile.WriteLine("04  " & Format(Val(Form1.AeC_GRID8.Rows(i).Cells(2).Value), "0.0000E+00 "))
+                wfile.WriteLine("05  " & Format(Val(Form1.AeC_GRID8.Rows(i).Cells(4).Value), "0.0 "))
+                wfile.WriteLine("06  " & Format(Val(Form1.AeC_GRID8.Rows(i).Cells(5).Value), "0.00 "))
                 ' A cell 6 under 0.0001 prints "---", while the last row prints cell 6 as a number
                 ' regardless.
-                If Val(Form1.GardeNia_GRID8.Rows(i).Cells(6).Value) < 0.0001 Then
+                If Val(Form1.AeC_GRID8.Rows(i).Cells(6).Value) < 0.0001 Then
                     wfile.WriteLine("07  --- ")
                 Else
-                    wfile.WriteLine("07  " & Format(Val(Form1.GardeNia_GRID8.Rows(i).Cells(6).Value), "0.000 "))
+                    wfile.WriteLine("07  " & Format(Val(Form1.AeC_GRID8.Rows(i).Cells(6).Value), "0.000 "))
                 End If
             Else
-                wfile.WriteLine("02  " & Format(Val(Form1.GardeNia_GRID8.Rows(i).Cells(3).Value), "0.00 "))
+                wfile.WriteLine("02  " & Format(Val(Form1.AeC_GRID8.Rows(i).Cells(3).Value), "0.00 "))
                 wfile.WriteLine("03  ")
                 wfile.WriteLine("04  ")
                 wfile.WriteLine("05  ")
                 wfile.WriteLine("06  ")
-                wfile.WriteLine("07  " & Format(Val(Form1.GardeNia_GRID8.Rows(i).Cells(6).Value), "0.000 "))
+                wfile.WriteLine("07  " & Format(Val(Form1.AeC_GRID8.Rows(i).Cells(6).Value), "0.000 "))
             End If
 
         Next i

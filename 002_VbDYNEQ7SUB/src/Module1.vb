@@ -26,7 +26,7 @@ Partial Module Module1
 
     Public Expiry As FrmExpiry
     Public CmdLine As String
-    Public DATA_MODE As Boolean
+    Public DATA_MODE As Boolean = True     '作業中のデータが等価線形のデータのとき True
 
     Public dinf As dyn_inf
     Public dfil As dyn_fil
@@ -501,8 +501,8 @@ Partial Module Module1
         If Dir("SOEP_ANS", FileAttribute.Normal) <> "" Then
             Kill("SOEP_ANS")
         End If
-        If Dir("WAVE_ANS", FileAttribute.Normal) <> "" Then
-            Kill("WAVE_ANS")
+        If Dir("wave_ans", FileAttribute.Normal) <> "" Then
+            Kill("wave_ans")
         End If
         If Dir("ACCEL.TXT", FileAttribute.Normal) <> "" Then
             Kill("ACCEL.TXT")

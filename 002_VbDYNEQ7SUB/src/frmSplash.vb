@@ -1,0 +1,7 @@
+Public NotInheritable Class frmSplash
+
+    Private Sub frmSplash_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        LabelVersion.Text = "Ver" & SystemVer
+    End Sub
+
+End Class

@@ -1,0 +1,258 @@
+Imports System.Reflection
+
+' 計算の流れ（issue 7）：一括計算・液状化・フィルター処理・結果・印刷と、外部プログラム（stubs/ の代役）の異常終了。
+' モデル：3 層 + 基盤（標高 0.0, -3.0, -7.0, -12.0 m、Vs 150/200/250/500 m/s、地下水位 -1.0 m）、
+' 入力波：600 個、0.01 s、2 Hz 正弦にガウス包絡、最大 150 gal（開放基盤波 2E）。評価版なので計算はハンドラを直接呼ぶ。
+Public Class CalcChainTests
+    Private Shared ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "calc_chain_tests")
+    Private Shared ReadOnly Sjis As System.Text.Encoding = System.Text.Encoding.GetEncoding("shift_jis")
+
+    Public Sub New()
+        Directory.CreateDirectory(Work)
+        Ui.Messages.Clear()
+    End Sub
+
+    ' フォームの Private ハンドラを呼ぶ（評価版では無効なメニュー）
+    Private Shared Sub Handler(ByVal f As Form1, ByVal name As String)
+        GetType(Form1).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
+    End Sub
+
+    ' ファイル選択画面にパスを入れて 開く／保存 を押す
+    Private Shared Function FileStep(ByVal p As String) As Func(Of Boolean)
+        Return Function()
+                   Dim d As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(w) w.GetType().Name = "DialogForm")
+                   If d Is Nothing Then Return False
+                   Ui.AllControls(d).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox)).Text = p
+                   Ui.AllControls(d).OfType(Of Button)().First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
+                   Return True
+               End Function
+    End Function
+
+    ' 開いた画面 T を調べて（check）、ボタン button で閉じる
+    Private Shared Function Close(Of T As Form)(Optional ByVal check As Action(Of T) = Nothing, Optional ByVal button As String = "OK_Button") As Func(Of Boolean)
+        Return Function()
+                   Dim d As T = Ui.Find(Of T)()
+                   If d Is Nothing OrElse Not d.Visible Then Return False
+                   If check IsNot Nothing Then check(d)
+                   Ui.AllControls(d).OfType(Of Button)().First(Function(b) b.Name = button).PerformClick()
+                   Return True
+               End Function
+    End Function
+
+    Private Shared Sub Cell(ByVal g As AEC_GRID, ByVal r As Integer, ByVal values As String())
+        For c As Integer = 0 To values.Length - 1
+            g.Rows(r).Cells(c).Value = values(c)
+            Ui.Raise(g, "OnCellEndEdit", New DataGridViewCellEventArgs(c, r))
+        Next
+    End Sub
+
+    ' 入力波ファイル（件数 時間間隔 データ…）
+    Private Shared Function WaveFile() As String
+        Dim L As New List(Of String) From {"600 0.01"}
+        For i As Integer = 0 To 599
+            Dim t As Double = i * 0.01
+            L.Add((150.0 * Math.Sin(2 * Math.PI * 2.0 * t) * Math.Exp(-((t - 3.0) / 1.2) ^ 2)).ToString("0.0000", Globalization.CultureInfo.InvariantCulture))
+        Next
+        Dim p As String = Path.Combine(Work, "input_wave.txt")
+        File.WriteAllLines(p, L)
+        Return p
+    End Function
+
+    ''' 起動してモデルを入力する（liquefaction: 液状化の判定と地震動波形の影響、tp: 構造形式の一覧の番号）
+    Private Shared Function Model(Optional ByVal liquefaction As Boolean = False, Optional ByVal kind As Integer = 1, Optional ByVal h As String = "10.000") As Form1
+        Dim f As Form1 = App.Start(Ui.Answer(DialogResult.OK))
+        f.Tsb_01.PerformClick()
+        f.Chk_0101.Checked = liquefaction
+        f.Chk_0105.Checked = liquefaction
+        f.Chk_0102.Checked = True
+        f.Tsb_02.PerformClick()
+        '           標高     γt       γsat     Vs        モデル γ/γ0 α      β        K0     分割
+        Cell(f.AeC_GRID3, 0, {"0.000", "18.000", "19.000", "150.000", "0", "0", "0", "0", "0.500", "0"})
+        Cell(f.AeC_GRID3, 1, {"-3.000", "19.000", "19.000", "200.000", "1", "0", "0", "0", "0.500", "0"})
+        Cell(f.AeC_GRID3, 2, {"-7.000", "19.000", "20.000", "250.000", "2", "0", "0", "0", "0.500", "0"})
+        Cell(f.AeC_GRID3, 3, {"-12.000", "20.000", "20.000", "500.000", "0", "0", "0", "0", "0.500", "0"})
+        f.Txt_0202.Text = "-1.000"
+        If liquefaction Then
+            f.Tsb_03.PerformClick()
+            Cell(f.AeC_GRID5, 0, {"1.500", "5", "25", "0", "する"})
+            Cell(f.AeC_GRID5, 1, {"4.000", "8", "10", "0", "する"})
+            Cell(f.AeC_GRID5, 2, {"5.500", "12", "5", "0", "する"})
+        End If
+        f.Tsb_04.PerformClick()
+        f.Opb_0402.Checked = True
+        Ui.Run(Sub() f.Btn_0400.PerformClick(), FileStep(WaveFile()))
+        f.Tsb_09.PerformClick()
+        f.Cmb_0100.SelectedIndex = kind
+        f.Txt_0102.Text = h : f.Txt_0103.Text = "0.800" : f.Txt_0104.Text = "0.400" : f.Txt_0105.Text = "12.000" : f.Txt_0106.Text = "1.000"
+        f.Txt_0107.Text = h : f.Txt_0108.Text = "0.800" : f.Txt_0109.Text = "0.400" : f.Txt_0110.Text = "12.000" : f.Txt_0111.Text = "1.000"
+        Return f
+    End Function
+
+    ''' 一括計算（保存確認には「いいえ」、結果の画面は閉じる）
+    Private Shared Sub Calculate(ByVal f As Form1, ByVal ParamArray more() As Func(Of Boolean))
+        Dim steps As New List(Of Func(Of Boolean)) From {Ui.Answer(DialogResult.No), Close(Of Dialog1)()}
+        steps.AddRange(more)
+        Ui.Run(Sub() Handler(f, "実行ToolStripMenuItem_Click"), steps.ToArray())
+    End Sub
+
+    ' ボタンのあるタブページを表示する
+    Private Shared Sub ShowPage(ByVal c As Control)
+        Dim p As Control = c.Parent
+        While p IsNot Nothing
+            If TypeOf p Is TabPage Then CType(p.Parent, TabControl).SelectedTab = CType(p, TabPage)
+            p = p.Parent
+        End While
+    End Sub
+
+    Private Shared Function InDyn(ByVal name As String) As String
+        Return Path.Combine(DYN_PATH, name)
+    End Function
+
+    ' 1: 一括計算：解析結果の画面（サブ層 5 = 地下水位で分割、基盤行は「-」）、帳票と BMP、出力地震波とスペクトル、照査用震度
+    <Fact>
+    Public Sub Job1_CalculateAll()
+        Dim f As Form1 = Model()
+        Calculate(f)
+        Assert.True(f.Enabled)
+        Assert.Equal(5, dsou_cnt)
+        Assert.Equal({0.0, -1.0, -3.0, -7.0, -12.0}, soeplv.Take(5).Select(Function(v) Math.Round(v, 3)))
+        Assert.Equal(18.0 / 9.80665 * 150 * 150, gousei0(0), 1)
+        Assert.Equal(0.0, sendan(4))
+        Assert.InRange(ksokudo(0), 100.0, 1000.0)
+        For Each n As String In {"JES00000", "JES00010", "JES00020", "JES00040"}
+            Assert.True(File.Exists(InDyn(n & ".PDT")), n)
+        Next
+        For Each n As String In {"入力加速度波形.BMP", "地表面加速度波形1.BMP", "地表面加速度波形2.BMP", "加速度フーリエスペクトル1.BMP"}
+            Assert.True(File.Exists(InDyn(n)), n)
+        Next
+        Assert.Equal(600, twav.ws)
+        Assert.Equal(ksokudo(0), Math.Abs(twav.max_wav), 2)
+        Assert.Equal(300, dafs.cnt)
+        Assert.True(f.TabPage9.Visible)
+        Assert.True(dfil.snd > 0.04)
+        Assert.Equal(1.78 * (12.0 / 10) ^ (-0.55) * (dfil.ac2 / 980) + 0.04, dfil.snd, 6)
+        Assert.Equal(Format(dfil.snd, "##0.000"), f.Txt_0500.Text)
+        f.Dispose()
+    End Sub
+
+    ' 2: 液状化（Chk_0101/Chk_0105）：modoki_a・modoki_s の結果が液状化の画面に出て、せん断応力時刻歴は各点の最大値と合う
+    <Fact>
+    Public Sub Job2_Liquefaction()
+        Dim f As Form1 = Model(liquefaction:=True)
+        Calculate(f)
+        Assert.Equal(3, dcnt.cal_ns)
+        Assert.True(File.Exists(InDyn("ACCEL.TXT")))
+        Dim head() As String = File.ReadAllLines(InDyn("STRAS.TXT")).Take(3).ToArray()
+        For i As Integer = 0 To 2
+            Assert.Equal(Val(Mid(head(i), 13, 12)), deki(i).stm)
+            Assert.InRange(deki(i).stm, 0.5, 200.0)
+            Assert.Equal(deki(i).stm, Math.Abs(deki(i).stm_r), 3)
+            Assert.True(File.Exists(InDyn("せん断応力時刻歴" & Format(i + 1, "000") & "S.BMP")))
+        Next
+        Assert.True(deki(2).stm > deki(0).stm)
+        Assert.True(File.Exists(InDyn("JES00030.PDT")))
+        f.Tsb_07.PerformClick()
+        Assert.True(f.Tab_08.Visible)
+        f.Cmb_d1501.SelectedIndex = 1
+        Assert.Equal("No.2 せん断応力時刻歴", f.Label28.Text)
+        f.Dispose()
+    End Sub
+
+    ' 3: 出力波を読み込み（Btn_0500）、フィルター処理（ツールバー 9）：フィルター後の波形・フーリエスペクトル・照査用震度
+    <Fact>
+    Public Sub Job3_FilterTheOutputWave()
+        Dim f As Form1 = Model()
+        f.Tsb_05.PerformClick()
+        ShowPage(f.Btn_0500)
+        Ui.Run(Sub() f.Btn_0500.PerformClick(), FileStep(WaveFile()))
+        Assert.Equal(600, twav.ws)
+        Ui.Run(Sub() f.ToolStripButton9.PerformClick(), Ui.Answer(DialogResult.No))
+        Assert.True(f.FILTER_SW)
+        Assert.Equal(dfil.max_gal, twav.dat2.Take(600).Max(Function(v) Math.Abs(v)), 3)
+        Assert.InRange(dfil.max_gal, 1.0, Math.Abs(twav.max_wav))
+        Assert.Equal(300, dafs.cnt)
+        Assert.True(dafs.dat2(0) < dafs.dat(0))
+        Assert.Equal(1.78 * (12.0 / 10) ^ (-0.55) * (dfil.ac2 / 980) + 0.04, dfil.snd, 6)
+        Assert.Equal(Format(dfil.snd, "##0.000"), f.Txt_0500.Text)
+        Assert.True(File.Exists(InDyn("地表面加速度波形2.BMP")))
+        f.Dispose()
+    End Sub
+
+    ' 4: 桟橋（tp 6）：応答スペクトルから照査用震度、Dialog12 のスペクトル、結果の画面から TRANS を保存
+    <Fact>
+    Public Sub Job4_ResultsSpectrumAndTransferFunction()
+        Dim f As Form1 = Model(kind:=8)
+        f.Txt_0131.Text = "0.500" : f.Txt_0135.Text = "0.050"
+        Calculate(f)
+        Assert.Equal(0.5, dfil.sbs)
+        Assert.Equal(dacs.dat3(Array.FindIndex(dacs.pit, Function(t) Math.Abs(t - 0.5) < 0.0051)) / 980, dfil.snd, 2)
+        Assert.Equal(Format(dfil.snd, "##0.000"), f.Txt_0500.Text)
+        ShowPage(f.Btn_0504)
+        Ui.Run(Sub() f.Btn_0504.PerformClick(), Close(Of Dialog12)())
+        Assert.True(File.Exists(InDyn("加速度応答スペクトル3.BMP")))
+        Dim saved As String = Path.Combine(Work, "trans.txt")
+        File.Delete(saved)
+        Ui.Run(Sub() Handler(f, "結果ToolStripMenuItem_Click"),
+               Function()
+                   Dim d As Dialog1 = Ui.Find(Of Dialog1)()
+                   If d Is Nothing OrElse Not d.Visible Then Return False
+                   Assert.Equal("-1.000", d.AeC_GRID1.Rows(1).Cells(0).Value)
+                   Assert.Equal("-", d.AeC_GRID1.Rows(4).Cells(4).Value)
+                   ShowPage(d.Btn_Trans)
+                   d.Btn_Trans.PerformClick()
+                   Return True
+               End Function, FileStep(saved), Ui.Answer(DialogResult.OK), Close(Of Dialog1)())
+        Assert.Equal(File.ReadAllText(InDyn("TRANS")), File.ReadAllText(saved))
+        f.Dispose()
+    End Sub
+
+    ' 5: 帳票印刷：計算後はビューアが帳票一式を受け取る（テキストにする）。未計算ならプログラムのメッセージ
+    <Fact>
+    Public Sub Job5_PrintReports()
+        Dim f As Form1 = Model()
+        Calculate(f)
+        For Each n As String In {"JES00000", "JES00010", "JES00020", "JES00040"}
+            File.Delete(InDyn(n & ".txt"))
+        Next
+        Handler(f, "MenuItem_Print_Click")
+        Assert.True(f.Enabled)
+        Assert.Contains("照査用設計震度", File.ReadAllText(InDyn("JES00040.txt")))
+        For Each n As String In {"JES00000", "JES00010", "JES00020"}
+            Assert.True(File.Exists(InDyn(n & ".txt")), n)
+        Next
+        File.Delete(InDyn("DYN_JKN.CAL"))
+        Ui.Run(Sub() Handler(f, "MenuItem_Print_Click"), Ui.Answer(DialogResult.OK))
+        Assert.Contains(Ui.Messages, Function(m) m.Contains("未計算の為、印刷する帳票はありません。"))
+        f.Dispose()
+    End Sub
+
+    ' 6: 外部プログラムの異常終了（フィルターの台形の高さが 0 以下になる H = 1 m の控え直杭、CalKh.exe が 2 で終わる）：
+    ' メッセージが出て、その出力は読まない
+    <Fact>
+    Public Sub Job6_FailedOutsideProgramReadsNoOutput()
+        Dim f As Form1 = Model(kind:=3, h:="1.000")
+        Calculate(f, Ui.Answer(DialogResult.OK))
+        Assert.Contains(Ui.Messages, Function(m) m.Contains("出力波形の処理にて異常終了しました。"))
+        Assert.True(f.Enabled)
+        Assert.False(f.FILTER_SW)
+        Assert.Equal(0, dafs.cnt)
+        Assert.Equal("0.000", f.Txt_0500.Text)
+        Assert.False(File.Exists(InDyn("sek_kh.dat")))
+        f.Dispose()
+    End Sub
+
+    ' 応答解析の異常終了（密度 0 の層、AECDYNEQ.exe が 2 で終わる）：メッセージが出て、結果は読まない
+    <Fact>
+    Public Sub Solver_FailsOnZeroDensity_NoResultRead()
+        Dim f As Form1 = Model()
+        f.Tsb_02.PerformClick()
+        Cell(f.AeC_GRID3, 1, {"-3.000", "0", "0"})
+        dsou_cnt = 0
+        Ui.Run(Sub() Handler(f, "実行ToolStripMenuItem_Click"), Ui.Answer(DialogResult.No), Ui.Answer(DialogResult.OK))
+        Assert.Contains(Ui.Messages, Function(m) m.Contains("応答解析にて異常終了しました。"))
+        Assert.True(f.Enabled)
+        Assert.Equal(0, dsou_cnt)
+        Assert.False(File.Exists(InDyn("SOEP_ANS")))
+        f.Dispose()
+    End Sub
+End Class

@@ -1,0 +1,216 @@
+' ライセンス（issue 4）：評価版での起動、Web認証の拒否、ユーザー登録、認証回避、ヘルプメニュー、終了。
+' 認証サーバー（stubs/AECLicense2）とプロテクトキー（stubs/native/AECHSP32.c）の代役は常に拒否する。
+Public Class LicenceTests
+    Implements IDisposable
+
+    Private Shared ReadOnly Bin As String = AppDomain.CurrentDomain.BaseDirectory
+    Private Shared ReadOnly OpenerLog As String = Path.Combine(Path.GetTempPath(), "licence-opener.log")
+    Private Const RegKey As String = "Software\GARDENIA Applications\GARDENIALicense2"
+    Private Const Serial As String = "CIQ86J0Z5X29"     ' 12桁、key_tbl の文字だけ
+
+    Shared Sub New()
+        Dim stubs As String = Path.GetFullPath(Path.Combine(Bin, "..", "..", "..", "..", "..", "stubs"))
+        Environment.SetEnvironmentVariable("PATH", stubs & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Environment.SetEnvironmentVariable("OPENER_LOG", OpenerLog)
+    End Sub
+
+    Public Sub New()
+        Dispose()
+        Ui.Messages.Clear()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        File.Delete(Path.Combine(Bin, "AECPRO.KEY"))
+        File.Delete(Path.Combine(Bin, "NetKey.DAT"))
+    End Sub
+
+    ' 別プロセス（AutoVerUp.exe）のメッセージにキーを押す
+    Private Shared Function PressIn(ByVal title As String, ByVal key As String) As Threading.Tasks.Task
+        Return Threading.Tasks.Task.Run(
+            Sub()
+                Dim x As Process = Process.Start(New ProcessStartInfo("xdotool", "search --sync --name """ & title & """ windowfocus --sync key " & key) With {.UseShellExecute = False})
+                x.WaitForExit(60000)
+            End Sub)
+    End Function
+
+    ' 開いている画面 T で action を行う
+    Private Shared Function [On](Of T As Form)(ByVal action As Action(Of T)) As Func(Of Boolean)
+        Return Function()
+                   Dim d As T = Ui.Find(Of T)()
+                   If d Is Nothing OrElse Not d.Visible Then Return False
+                   Return Ui.Act(Sub() action(d))()
+               End Function
+    End Function
+
+    ' 1. AECPRO.KEY なし：評価版メッセージ、保存・印刷・履歴・計算が無効、他は使える
+    <Fact>
+    Public Sub StartWithoutKey_EvaluationModeDisablesSaveCalcPrint()
+        Dim f As Form1 = App.Start(Ui.Answer(DialogResult.OK))
+        Assert.Equal(-1, SP_MODE)
+        Assert.StartsWith("評価版|", Ui.Messages(0))
+        For Each item As ToolStripItem In {f.MenuItem_Save, f.MenuItem_SaveAs, f.MenuItem_Print, f.MenuItem_RecentFile00,
+                                           f.MenuItem_RecentFile04, f.計算ToolStripMenuItem, f.ToolStripButton3, f.ToolStripButton4, f.ToolStripButton5}
+            Assert.False(item.Enabled, item.Name)
+        Next
+        Assert.True(f.MenuItem_New.Enabled)
+        Assert.True(f.MenuItem_Open.Enabled)
+        f.Dispose()
+    End Sub
+
+    ' 2. Web認証の KEY とレジストリの利用者情報：login1 が拒否して評価版
+    <Fact>
+    Public Sub StartWithWebKey_ServerRefusesAndEvaluationModeStays()
+        File.WriteAllLines(Path.Combine(Bin, "AECPRO.KEY"), {"0123456789AB", "2", "0"})
+        Using k As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(RegKey & "\Wdyn_xxx")
+            k.SetValue("UID", "user01")
+            k.SetValue("PDC", 6, Microsoft.Win32.RegistryValueKind.DWord)
+        End Using
+        Try
+            Dim f As Form1 = App.Start(Ui.Answer(DialogResult.OK), Ui.Answer(DialogResult.OK))
+            Assert.Equal("user01", g_UserID)
+            Assert.Equal(6, g_PDC)
+            Assert.Equal(2, NetMode)
+            Assert.StartsWith("ライセンス認証|", Ui.Messages(0))
+            Assert.StartsWith("評価版|", Ui.Messages(1))
+            Assert.Equal(-1, SP_MODE)
+            Assert.False(f.MenuItem_Save.Enabled)
+            f.Dispose()
+        Finally
+            Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(RegKey & "\Wdyn_xxx")
+        End Try
+    End Sub
+
+    ' 3. バージョン情報 → ユーザー登録（正しい形のシリアル、ID、パスワード）：サーバーが拒否し、KEY はモード -1
+    <Fact>
+    Public Sub About_RegistrationRefusedWritesKeyInEvaluationMode()
+        Dim f As Form1 = App.Start(Ui.Answer(DialogResult.OK))
+        Dim version As String = "", shown As String = ""
+        Ui.Run(Sub() f.MenuItem_HelpV.PerformClick(),
+               [On](Of frmAbout)(Sub(a)
+                                     version = a.LabelVersion.Text
+                                     a.Bt_Srial.PerformClick()
+                                 End Sub),
+               [On](Of FrmSrial)(Sub(s)
+                                     s.RdoMode3.Checked = True
+                                     s.txtName.Text = "利用者" : s.txtID.Text = "user01" : s.txtPass.Text = "secret"
+                                     s.TxtSrial.Text = Serial
+                                     s.OK_Button.PerformClick()
+                                 End Sub),
+               Ui.Answer(DialogResult.OK), Ui.Answer(DialogResult.OK),
+               [On](Of frmAbout)(Sub(a)
+                                     shown = a.LabelSrial.Text
+                                     a.Bt_OK.PerformClick()
+                                 End Sub))
+        Assert.Contains(SystemVer, version)
+        Assert.Contains(Serial, shown)
+        Assert.StartsWith("ライセンス認証|", Ui.Messages(1))
+        Assert.StartsWith("評価版|", Ui.Messages(2))
+        Assert.Equal(-1, SP_MODE)
+        Assert.Equal("-1", File.ReadAllLines(Path.Combine(Bin, "AECPRO.KEY"))(1))
+        Assert.False(f.計算ToolStripMenuItem.Enabled)
+        f.Dispose()
+    End Sub
+
+    ' ユーザー登録の入力エラー：利用者名なし、形の違うシリアル（funChkSrial）→ メッセージ、KEY は書かない
+    <Fact>
+    Public Sub Registration_EmptyNameAndMalformedSerialAreRefused()
+        Dim f As Form1 = App.Start(Ui.Answer(DialogResult.OK))
+        Ui.Run(Sub() f.MenuItem_HelpV.PerformClick(),
+               [On](Of frmAbout)(Sub(a) a.Bt_Srial.PerformClick()),
+               [On](Of FrmSrial)(Sub(s)
+                                     s.RdoMode3.Checked = True
+                                     s.txtName.Text = "" : s.txtID.Text = "user01" : s.txtPass.Text = "secret"
+                                     s.TxtSrial.Text = Serial
+                                     s.OK_Button.PerformClick()
+                                 End Sub),
+               Ui.Answer(DialogResult.OK),
+               [On](Of FrmSrial)(Sub(s)
+                                     s.txtName.Text = "利用者"
+                                     s.TxtSrial.Text = "CIQ86J0Z5X2"
+                                     s.OK_Button.PerformClick()
+                                 End Sub),
+               Ui.Answer(DialogResult.OK),
+               [On](Of FrmSrial)(Sub(s) s.Cancel_Button.PerformClick()),
+               [On](Of frmAbout)(Sub(a) a.Bt_OK.PerformClick()))
+        Assert.StartsWith("入力エラー|利用者名", Ui.Messages(1))
+        Assert.StartsWith("入力エラー|シリアル番号が正しくありません", Ui.Messages(2))
+        Assert.False(File.Exists(Path.Combine(Bin, "AECPRO.KEY")))
+        Assert.Equal(-1, SP_MODE)
+        f.Dispose()
+    End Sub
+
+    ' 認証回避：NetKey.DAT なし → メッセージ、あり → NetKey_Check が拒否（SP_MODE -1、KEY は書かない）
+    <Fact>
+    Public Sub Avoid_WithoutOrWithNetKeyIsRefused()
+        Dim f As Form1 = App.Start(Ui.Answer(DialogResult.OK))
+        Ui.Run(Sub() f.MenuItem_HelpV.PerformClick(),
+               [On](Of frmAbout)(Sub(a) a.Bt_Srial.PerformClick()),
+               [On](Of FrmSrial)(Sub(s)
+                                     s.TxtSrial.Text = Serial
+                                     s.Avoid.PerformClick()
+                                 End Sub),
+               Ui.Answer(DialogResult.OK), Ui.Answer(DialogResult.OK),
+               [On](Of FrmSrial)(Sub(s)
+                                     File.WriteAllText(Path.Combine(Bin, "NetKey.DAT"), "0")
+                                     s.Avoid.PerformClick()
+                                 End Sub),
+               Ui.Answer(DialogResult.OK), Ui.Answer(DialogResult.OK),
+               [On](Of FrmSrial)(Sub(s) s.Cancel_Button.PerformClick()),
+               [On](Of frmAbout)(Sub(a) a.Bt_OK.PerformClick()))
+        Assert.Equal("ステータス|認証を回避する情報がありません。", Ui.Messages(2))
+        Assert.Equal("ステータス|認証を回避する情報が正しくありません。", Ui.Messages(4))
+        Assert.Equal(-1, SP_MODE)
+        Assert.False(File.Exists(Path.Combine(Bin, "AECPRO.KEY")))
+        f.Dispose()
+    End Sub
+
+    ' 4. ヘルプ：操作説明・FAQ・ユーザーページ・更新履歴が開かれ、最新バージョンの確認は AutoVerUp.exe を起動する
+    <Fact>
+    Public Sub HelpMenu_OpensPagesAndRunsTheUpdater()
+        File.Delete(OpenerLog)
+        Dim f As Form1 = App.Start(Ui.Answer(DialogResult.OK))
+        f.MenuItem_HelpM.PerformClick()
+        f.よくあるご質問ToolStripMenuItem.PerformClick()
+        f.MenuItem_UserPage.PerformClick()
+        f.MenuItem_RevRec.PerformClick()
+        For i As Integer = 1 To 100
+            If File.Exists(OpenerLog) AndAlso File.ReadAllLines(OpenerLog).Length >= 4 Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Dim opened As String = File.ReadAllText(OpenerLog)
+        Assert.Contains("操作説明.pdf", opened)
+        Assert.True(File.Exists(Path.Combine(DYN_PATH, "操作説明.pdf")))
+        Assert.Contains("faq.htm", opened)
+        Assert.Contains("login.jsp", opened)
+        Assert.Contains(File.ReadAllLines(Path.Combine(DYN_PATH, "AutoVerUp.inf"))(6), opened)
+        ' 通知サーバーがないので AutoVerUp.exe は通信エラーを出して終わり（終了コード 3 以外）、プログラムは続く
+        Dim press As Threading.Tasks.Task = PressIn("サーバー通信エラー", "Return")
+        f.MenuItem_Update.PerformClick()
+        Assert.True(press.Wait(60000))
+        Assert.False(f.IsDisposed)
+        f.Dispose()
+    End Sub
+
+    ' 5. システムの終了：評価版では保存確認なしで閉じ、起動時チェックの設定を保存、次の起動で読む
+    <Fact>
+    Public Sub Exit_ClosesWithoutQuestionAndKeepsVersionCheckSetting()
+        SaveSetting("Wdyn_xx3", "Settings", "VerCheckFlag", "False")
+        Try
+            Dim f As Form1 = App.Start(Ui.Answer(DialogResult.OK))
+            Assert.False(f.MenuItem_NewVer.Checked)
+            f.MenuItem_NewVer.PerformClick()
+            Ui.Run(Sub() f.MenuItem_Exit.PerformClick())
+            Assert.True(f.IsDisposed)
+            Assert.Single(Ui.Messages)
+            Assert.Equal("True", GetSetting("Wdyn_xx3", "Settings", "VerCheckFlag"))
+            ' 次の起動：AutoVerUp.exe false が動く（通知サーバーなし → 通信エラー）
+            Dim press As Threading.Tasks.Task = PressIn("サーバー通信エラー", "Return")
+            f = App.Start(Ui.Answer(DialogResult.OK))
+            Assert.True(press.Wait(60000))
+            Assert.True(f.MenuItem_NewVer.Checked)
+            f.Dispose()
+        Finally
+            SaveSetting("Wdyn_xx3", "Settings", "VerCheckFlag", "False")
+        End Try
+    End Sub
+End Class
