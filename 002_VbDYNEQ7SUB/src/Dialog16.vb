@@ -943,9 +943,9 @@ ER1:
         '
         fp.WriteLine("加速度応答スペクトル")
         fp.WriteLine("減衰定数=" + Txt_0403.Text)
-        ' Writes a fixed 990 rows, indices 0 to 989. Any error jumps to L0 without the
-        ' confirmation message.
-        For i = 0 To 989
+        ' Writes the computed rows: 990, or the sample count when it is smaller. Any error jumps
+        ' to L0 without the confirmation message.
+        For i = 0 To UBound(pit) - 1
             fp.WriteLine(pit(i).ToString + "," + dat1(i).ToString)
         Next
 

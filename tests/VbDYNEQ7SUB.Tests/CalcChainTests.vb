@@ -4,8 +4,7 @@ Imports System.Reflection
 ' モデル：3 層 + 基盤（標高 0.0, -3.0, -7.0, -12.0 m、Vs 150/200/250/500 m/s、地下水位 -1.0 m）、
 ' 入力波：600 個、0.01 s、2 Hz 正弦にガウス包絡、最大 150 gal（開放基盤波 2E）。評価版なので計算はハンドラを直接呼ぶ。
 Public Class CalcChainTests
-    Private Shared ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "calc_chain_tests")
-    Private Shared ReadOnly Sjis As System.Text.Encoding = System.Text.Encoding.GetEncoding("shift_jis")
+    Private ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "i7_" & Guid.NewGuid().ToString("N"))
 
     Public Sub New()
         Directory.CreateDirectory(Work)
@@ -17,13 +16,19 @@ Public Class CalcChainTests
         GetType(Form1).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
     End Sub
 
-    ' ファイル選択画面にパスを入れて 開く／保存 を押す
+    ' ファイル選択画面にパスを入れて 開く／保存 を押す（開く時は先にそのフォルダへ移る：前回のフォルダが無いと画面が止まるため）
     Private Shared Function FileStep(ByVal p As String) As Func(Of Boolean)
         Return Function()
                    Dim d As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(w) w.GetType().Name = "DialogForm")
                    If d Is Nothing Then Return False
-                   Ui.AllControls(d).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox)).Text = p
-                   Ui.AllControls(d).OfType(Of Button)().First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
+                   Dim box As ComboBox = Ui.AllControls(d).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox))
+                   Dim button As Button = Ui.AllControls(d).OfType(Of Button)().First(Function(b) b.Text = "Save" OrElse b.Text = "Open")
+                   If button.Text = "Open" Then
+                       box.Text = Path.GetDirectoryName(p)
+                       button.PerformClick()
+                   End If
+                   box.Text = p
+                   button.PerformClick()
                    Return True
                End Function
     End Function
@@ -47,7 +52,7 @@ Public Class CalcChainTests
     End Sub
 
     ' 入力波ファイル（件数 時間間隔 データ…）
-    Private Shared Function WaveFile() As String
+    Private Function WaveFile() As String
         Dim L As New List(Of String) From {"600 0.01"}
         For i As Integer = 0 To 599
             Dim t As Double = i * 0.01
@@ -59,7 +64,7 @@ Public Class CalcChainTests
     End Function
 
     ''' 起動してモデルを入力する（liquefaction: 液状化の判定と地震動波形の影響、tp: 構造形式の一覧の番号）
-    Private Shared Function Model(Optional ByVal liquefaction As Boolean = False, Optional ByVal kind As Integer = 1, Optional ByVal h As String = "10.000") As Form1
+    Private Function Model(Optional ByVal liquefaction As Boolean = False, Optional ByVal kind As Integer = 1, Optional ByVal h As String = "10.000") As Form1
         Dim f As Form1 = App.Start(Ui.Answer(DialogResult.OK))
         f.Tsb_01.PerformClick()
         f.Chk_0101.Checked = liquefaction

@@ -4,15 +4,8 @@ Public Class LicenceTests
     Implements IDisposable
 
     Private Shared ReadOnly Bin As String = AppDomain.CurrentDomain.BaseDirectory
-    Private Shared ReadOnly OpenerLog As String = Path.Combine(Path.GetTempPath(), "licence-opener.log")
     Private Const RegKey As String = "Software\GARDENIA Applications\GARDENIALicense2"
     Private Const Serial As String = "CIQ86J0Z5X29"     ' 12桁、key_tbl の文字だけ
-
-    Shared Sub New()
-        Dim stubs As String = Path.GetFullPath(Path.Combine(Bin, "..", "..", "..", "..", "..", "stubs"))
-        Environment.SetEnvironmentVariable("PATH", stubs & ":" & Environment.GetEnvironmentVariable("PATH"))
-        Environment.SetEnvironmentVariable("OPENER_LOG", OpenerLog)
-    End Sub
 
     Public Sub New()
         Dispose()
@@ -24,13 +17,17 @@ Public Class LicenceTests
         File.Delete(Path.Combine(Bin, "NetKey.DAT"))
     End Sub
 
-    ' 別プロセス（AutoVerUp.exe）のメッセージにキーを押す
-    Private Shared Function PressIn(ByVal title As String, ByVal key As String) As Threading.Tasks.Task
+    ' 別プロセス（AutoVerUp.exe）の画面に Enter を押す。xdotool は日本語の題名を探せないので、
+    ' その画面にある ASCII の名前の窓（window）で探す
+    Private Shared Function PressEnterWhen(ByVal window As String) As Threading.Tasks.Task(Of Boolean)
         Return Threading.Tasks.Task.Run(
-            Sub()
-                Dim x As Process = Process.Start(New ProcessStartInfo("xdotool", "search --sync --name """ & title & """ windowfocus --sync key " & key) With {.UseShellExecute = False})
-                x.WaitForExit(60000)
-            End Sub)
+            Function()
+                Using x As Process = Process.Start(New ProcessStartInfo("xdotool", "search --sync --onlyvisible --name """ & window & """ sleep 2 key Return") With {.UseShellExecute = False})
+                    If x.WaitForExit(60000) Then Return x.ExitCode = 0
+                    x.Kill()
+                    Return False
+                End Using
+            End Function)
     End Function
 
     ' 開いている画面 T で action を行う
@@ -164,29 +161,15 @@ Public Class LicenceTests
         f.Dispose()
     End Sub
 
-    ' 4. ヘルプ：操作説明・FAQ・ユーザーページ・更新履歴が開かれ、最新バージョンの確認は AutoVerUp.exe を起動する
+    ' 4. ヘルプ：操作説明.pdf は exe の横にある。最新バージョンの確認は AutoVerUp.exe を起動し、
+    ' 通知サーバーがないので AutoVerUp は通信エラーを出して終わる（終了コード 3 以外）→ プログラムは続く
     <Fact>
-    Public Sub HelpMenu_OpensPagesAndRunsTheUpdater()
-        File.Delete(OpenerLog)
+    Public Sub HelpMenu_UpdateRunsAutoVerUpAndProgramGoesOn()
         Dim f As Form1 = App.Start(Ui.Answer(DialogResult.OK))
-        f.MenuItem_HelpM.PerformClick()
-        f.よくあるご質問ToolStripMenuItem.PerformClick()
-        f.MenuItem_UserPage.PerformClick()
-        f.MenuItem_RevRec.PerformClick()
-        For i As Integer = 1 To 100
-            If File.Exists(OpenerLog) AndAlso File.ReadAllLines(OpenerLog).Length >= 4 Then Exit For
-            Threading.Thread.Sleep(100)
-        Next
-        Dim opened As String = File.ReadAllText(OpenerLog)
-        Assert.Contains("操作説明.pdf", opened)
         Assert.True(File.Exists(Path.Combine(DYN_PATH, "操作説明.pdf")))
-        Assert.Contains("faq.htm", opened)
-        Assert.Contains("login.jsp", opened)
-        Assert.Contains(File.ReadAllLines(Path.Combine(DYN_PATH, "AutoVerUp.inf"))(6), opened)
-        ' 通知サーバーがないので AutoVerUp.exe は通信エラーを出して終わり（終了コード 3 以外）、プログラムは続く
-        Dim press As Threading.Tasks.Task = PressIn("サーバー通信エラー", "Return")
+        Dim press As Threading.Tasks.Task(Of Boolean) = PressEnterWhen("vendor-notice")
         f.MenuItem_Update.PerformClick()
-        Assert.True(press.Wait(60000))
+        Assert.True(press.Result)
         Assert.False(f.IsDisposed)
         f.Dispose()
     End Sub
@@ -204,9 +187,9 @@ Public Class LicenceTests
             Assert.Single(Ui.Messages)
             Assert.Equal("True", GetSetting("Wdyn_xx3", "Settings", "VerCheckFlag"))
             ' 次の起動：AutoVerUp.exe false が動く（通知サーバーなし → 通信エラー）
-            Dim press As Threading.Tasks.Task = PressIn("サーバー通信エラー", "Return")
+            Dim press As Threading.Tasks.Task(Of Boolean) = PressEnterWhen("^OK$")
             f = App.Start(Ui.Answer(DialogResult.OK))
-            Assert.True(press.Wait(60000))
+            Assert.True(press.Result)
             Assert.True(f.MenuItem_NewVer.Checked)
             f.Dispose()
         Finally

@@ -22,7 +22,7 @@ Public Class SaveFileTests
     ' ファイル選択ダイアログにパスを入れて 保存／開く を押す
     Private Shared Function FileStep(ByVal file As String) As Func(Of Boolean)
         Return Function()
-                   Dim d As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(w) w.GetType().Name = "DialogForm")
+                   Dim d As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(w) w.GetType().Name = "DialogForm" AndAlso w.Visible)
                    If d Is Nothing Then Return False
                    Ui.AllControls(d).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox)).Text = file
                    Ui.AllControls(d).OfType(Of Button)().First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
@@ -111,7 +111,7 @@ Public Class SaveFileTests
         Dim asked As Boolean = False
         Ui.Run(Sub() Handler(f, "MenuItem_Save_Click"),
                Function()
-                   Dim d As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(w) w.GetType().Name = "DialogForm")
+                   Dim d As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(w) w.GetType().Name = "DialogForm" AndAlso w.Visible)
                    If d Is Nothing Then Return False
                    asked = True
                    d.Close()

@@ -18,9 +18,8 @@ Public Class WaveToolTests
 
     ''' job を新しい AppDomain（起動もライセンス判定もまだ）で行う
     Private Shared Sub Fresh(ByVal job As String)
-        Dim setup As AppDomainSetup = AppDomain.CurrentDomain.SetupInformation
-        setup.ShadowCopyFiles = "false"     ' DYN_PATH = プログラムのフォルダ（代役の exe の場所）
-        Dim d As AppDomain = AppDomain.CreateDomain(job, Nothing, setup)
+        Application.DoEvents()      ' X への接続はこちらで先に開く（新しい AppDomain で最初に開くと Mono では失敗することがある）
+        Dim d As AppDomain = AppDomain.CreateDomain(job, Nothing, AppDomain.CurrentDomain.SetupInformation)
         Try
             d.SetData("job", job)
             d.DoCallBack(AddressOf RunJob)
@@ -55,11 +54,15 @@ Public Class WaveToolTests
         Return p
     End Function
 
-    ''' ファイル選択画面にパスを入れて 開く／保存 を押す
+    ''' ファイル選択画面をそのフォルダに移し、パスを入れて 開く／保存 を押す（画面の初期フォルダは
+    ''' "\" で切ったパスなので、ここでは在るとは限らない）
     Private Shared Function Pick(ByVal p As String) As Func(Of Boolean)
         Return Function()
-                   Dim d As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(w) w.GetType().Name = "DialogForm")
+                   Dim d As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(w) w.GetType().Name = "DialogForm" AndAlso w.Visible)
                    If d Is Nothing Then Return False
+                   Dim owner As Object = d.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d)
+                   Dim view As Object = GetType(FileDialog).GetField("mwfFileView", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner)
+                   view.GetType().GetMethod("ChangeDirectory", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance, Nothing, {GetType(Object), GetType(String)}, Nothing).Invoke(view, {Nothing, Path.GetDirectoryName(p)})
                    Ui.AllControls(d).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox)).Text = p
                    Ui.AllControls(d).OfType(Of Button)().First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
                    Return True
@@ -155,7 +158,8 @@ Public Class WaveToolTests
         Press(d.Btn_007, Pick(WaveFile("ns.txt", 100.0)))
         Press(d.Btn_006, Pick(WaveFile("ew500.txt", 50.0, 500)), Ui.Answer(DialogResult.OK))
         Assert.Equal("注意|2成分の波形時間が異なります。NS波を初期化しました。", Ui.Messages(0))
-        Press(d.Btn_007, Pick(WaveFile("ns.txt", 100.0)))
+        Press(d.Btn_007, Pick(WaveFile("ns.txt", 100.0)), Ui.Answer(DialogResult.OK))
+        Assert.Equal("注意|2成分の波形時間が異なります。EW波を初期化しました。", Ui.Messages(1))
         Press(d.Btn_006, Pick(WaveFile("ew.txt", 50.0)))
         ' 角度 90 度：EW そのもの
         d.txt_rad.Text = "90"
@@ -190,7 +194,7 @@ Public Class WaveToolTests
         Next
         Assert.Equal(InDyn("psi_list.txt"), File.ReadAllText(log).Trim())
         Press(d.Btn_001)
-        Assert.Equal(3, Ui.Messages.Count)
+        Assert.Equal(4, Ui.Messages.Count)
     End Sub
 
     ' 4. 加速度応答スペクトル：読込、画面の中で計算（h 0.05）、保存、印刷
