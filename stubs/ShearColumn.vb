@@ -1,7 +1,7 @@
-' Shared source of the analysis stand-ins in stubs/ (compiled into AECDYNEQ.exe and CalKh.exe, and
-' free for the FLIP stand-in to compile in): the stand-ins' own plain replacement for the response
-' engine's core, a LINEAR one-dimensional vertical shear-wave model of a layered soil column over an
-' elastic half-space, solved in the frequency domain, and the discrete Fourier transform it uses.
+' Shared source of the analysis stand-ins in stubs/ (compiled into AECDYNEQ.exe, CalKh.exe, the
+' modoki_*.exe and FLIP.exe): the stand-ins' own plain replacement for the response engine's core, a
+' LINEAR one-dimensional vertical shear-wave model of a layered soil column over an elastic
+' half-space, solved in the frequency domain, and the discrete Fourier transform it uses.
 '
 ' Model: layer m has density Rho (t/m3), shear-wave velocity Vs (m/s), thickness H (m) and a fixed
 ' damping ratio h; its complex modulus is G* = Rho*Vs^2*(1 + 2ih). In each layer the motion is an

@@ -4,6 +4,7 @@ Imports System.Reflection
 ' モデル：3 層 + 基盤（標高 0.0, -3.0, -7.0, -12.0 m、Vs 150/200/250/500 m/s、地下水位 -1.0 m）、
 ' 入力波：600 個、0.01 s、2 Hz 正弦にガウス包絡、最大 150 gal（開放基盤波 2E）。評価版なので計算はハンドラを直接呼ぶ。
 Public Class CalcChainTests
+    Implements IDisposable
     Private ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "i7_" & Guid.NewGuid().ToString("N"))
 
     Public Sub New()
@@ -11,24 +12,26 @@ Public Class CalcChainTests
         Ui.Messages.Clear()
     End Sub
 
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.Delete(Work, True)
+    End Sub
+
     ' フォームの Private ハンドラを呼ぶ（評価版では無効なメニュー）
     Private Shared Sub Handler(ByVal f As Form1, ByVal name As String)
         GetType(Form1).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
     End Sub
 
-    ' ファイル選択画面にパスを入れて 開く／保存 を押す（開く時は先にそのフォルダへ移る：前回のフォルダが無いと画面が止まるため）
+    ' ファイル選択画面で先にそのフォルダへ移り（画面の今のフォルダが無いと Mono の画面はメッセージを出して止まる）、
+    ' パスを入れて 開く／保存 を押す
     Private Shared Function FileStep(ByVal p As String) As Func(Of Boolean)
         Return Function()
                    Dim d As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(w) w.GetType().Name = "DialogForm")
                    If d Is Nothing Then Return False
-                   Dim box As ComboBox = Ui.AllControls(d).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox))
-                   Dim button As Button = Ui.AllControls(d).OfType(Of Button)().First(Function(b) b.Text = "Save" OrElse b.Text = "Open")
-                   If button.Text = "Open" Then
-                       box.Text = Path.GetDirectoryName(p)
-                       button.PerformClick()
-                   End If
-                   box.Text = p
-                   button.PerformClick()
+                   Dim view As Control = Ui.AllControls(d).First(Function(c) c.GetType().Name = "MWFFileView")
+                   view.GetType().GetMethod("ChangeDirectory", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance, Nothing,
+                                            {GetType(Object), GetType(String), GetType(String)}, Nothing).Invoke(view, {Nothing, Path.GetDirectoryName(p), Nothing})
+                   Ui.AllControls(d).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox)).Text = p
+                   Ui.AllControls(d).OfType(Of Button)().First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
                    Return True
                End Function
     End Function
@@ -63,7 +66,7 @@ Public Class CalcChainTests
         Return p
     End Function
 
-    ''' 起動してモデルを入力する（liquefaction: 液状化の判定と地震動波形の影響、tp: 構造形式の一覧の番号）
+    ''' 起動してモデルを入力する（liquefaction: 液状化の判定と地震動波形の影響、kind: 構造形式の一覧 Cmb_0100 の番号、h: 照査条件の H）
     Private Function Model(Optional ByVal liquefaction As Boolean = False, Optional ByVal kind As Integer = 1, Optional ByVal h As String = "10.000") As Form1
         Dim f As Form1 = App.Start(Ui.Answer(DialogResult.OK))
         f.Tsb_01.PerformClick()
@@ -204,9 +207,10 @@ Public Class CalcChainTests
                    Assert.Equal("-1.000", d.AeC_GRID1.Rows(1).Cells(0).Value)
                    Assert.Equal("-", d.AeC_GRID1.Rows(4).Cells(4).Value)
                    ShowPage(d.Btn_Trans)
-                   d.Btn_Trans.PerformClick()
+                   Ui.Run(Sub() d.Btn_Trans.PerformClick(), FileStep(saved), Ui.Answer(DialogResult.OK))
+                   d.OK_Button.PerformClick()
                    Return True
-               End Function, FileStep(saved), Ui.Answer(DialogResult.OK), Close(Of Dialog1)())
+               End Function)
         Assert.Equal(File.ReadAllText(InDyn("TRANS")), File.ReadAllText(saved))
         f.Dispose()
     End Sub
@@ -231,7 +235,7 @@ Public Class CalcChainTests
         f.Dispose()
     End Sub
 
-    ' 6: 外部プログラムの異常終了（フィルターの台形の高さが 0 以下になる H = 1 m の控え直杭、CalKh.exe が 2 で終わる）：
+    ' 6: 外部プログラムの異常終了（フィルターの高さ b が 0 以下になる H = 1 m の構造形式 tp 2、CalKh.exe が 2 で終わる）：
     ' メッセージが出て、その出力は読まない
     <Fact>
     Public Sub Job6_FailedOutsideProgramReadsNoOutput()
