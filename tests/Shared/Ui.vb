@@ -2,7 +2,8 @@
 ' MessageBox) from a WinForms timer, as a user at the screen would.
 '   Ui.Run(AddressOf SomethingThatShowsAWindow, step1, step2, ...)
 ' Each step is tried on every tick until it returns True; a step made by Act returns True at once
-' (its action may open a nested modal window, whose later steps then run inside it).
+' (its action may open a nested modal window, whose later steps then run inside it). A step that
+' opens a modal window itself hangs: Mono's timer does not tick again inside its own handler.
 ' Ui.Answer(result) clicks the MessageBox button with that DialogResult and records its text in
 ' Ui.Messages (and prints it, for a process that ends before it can report). After the timeout every open window is closed and the test fails.
 Public Module Ui
