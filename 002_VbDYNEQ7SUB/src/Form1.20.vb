@@ -777,7 +777,7 @@ Partial Public Class Form1
 
         Try
             ' ブラウザの起動
-            System.Diagnostics.Process.Start(url)
+            ShellOpen(url)
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
@@ -809,7 +809,7 @@ Partial Public Class Form1
         url = fname
         Try
             ' 関連付けられたアプリケーションで開く
-            System.Diagnostics.Process.Start(url)
+            ShellOpen(url)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "エラー")
         End Try
@@ -841,7 +841,7 @@ Partial Public Class Form1
         Try
             ' ブラウザの起動
             '関連付けられているプログラムがない場合は「statuses erroe = 8」を返す
-            System.Diagnostics.Process.Start(url)
+            ShellOpen(url)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
@@ -870,7 +870,7 @@ Partial Public Class Form1
 
         Try
             ' ブラウザの起動
-            System.Diagnostics.Process.Start(url)
+            ShellOpen(url)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try

@@ -47,7 +47,7 @@ Public NotInheritable Class frmAbout
         TextBox4.ForeColor = Color.DarkMagenta
 
         Try
-            Diagnostics.Process.Start(Url)
+            ShellOpen(Url)
         Catch ex As Exception
             MsgBox(ex.Message, vbExclamation)
         End Try

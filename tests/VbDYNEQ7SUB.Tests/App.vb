@@ -10,6 +10,12 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Public Module App
+    Public ReadOnly Stubs As String = StubsDir()
+
+    Private Function StubsDir(<System.Runtime.CompilerServices.CallerFilePath> Optional ByVal src As String = "") As String
+        Return Path.GetFullPath(Path.Combine(Path.GetDirectoryName(src), "..", "..", "stubs"))
+    End Function
+
     Public Function Start(ByVal ParamArray steps() As Func(Of Boolean)) As Form1
         Vb_DYNEQ7_SUB.My.MyProject.Forms.Form1 = Nothing
         Vb_DYNEQ7_SUB.My.MyApplication.Set_SysPath()

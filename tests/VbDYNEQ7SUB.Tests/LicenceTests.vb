@@ -174,6 +174,37 @@ Public Class LicenceTests
         f.Dispose()
     End Sub
 
+    ' 4. ヘルプ：操作説明、よくあるご質問、ユーザーページ、更新履歴（AutoVerUp.inf の 7 行目）と
+    ' バージョン情報のリンクがデスクトップの opener（stubs/xdg-open）に渡る
+    <Fact>
+    Public Sub HelpMenu_LinksReachTheOpener()
+        Dim log As String = Path.Combine(Bin, "opener.log")
+        File.Delete(log)
+        Environment.SetEnvironmentVariable("PATH", Stubs & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Environment.SetEnvironmentVariable("OPENER_LOG", log)
+        Dim f As Form1 = App.Start(Ui.Answer(DialogResult.OK))
+        Ui.Run(Sub()
+                   f.MenuItem_HelpM.PerformClick()
+                   f.よくあるご質問ToolStripMenuItem.PerformClick()
+                   f.MenuItem_UserPage.PerformClick()
+                   f.MenuItem_RevRec.PerformClick()
+                   f.MenuItem_HelpV.PerformClick()
+               End Sub,
+               [On](Of frmAbout)(Sub(a)
+                                     Ui.Raise(a.TextBox4, "OnClick", EventArgs.Empty)
+                                     a.Bt_OK.PerformClick()
+                                 End Sub))
+        For i As Integer = 1 To 100
+            If File.Exists(log) AndAlso File.ReadAllLines(log).Length = 5 Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.Single(Ui.Messages)
+        Assert.Equal({"HTTP://127.0.0.1:18080/public/k19/rireki.htm", "https://license.vendor.example/user/login.jsp",
+                      "https://www.sample.example/", "https://www.vendor.example/public/k19/faq.htm", "操作説明.pdf"},
+                     File.ReadAllLines(log).OrderBy(Function(l) l, StringComparer.Ordinal))
+        f.Dispose()
+    End Sub
+
     ' 5. システムの終了：評価版では保存確認なしで閉じ、起動時チェックの設定を保存、次の起動で読む
     <Fact>
     Public Sub Exit_ClosesWithoutQuestionAndKeepsVersionCheckSetting()

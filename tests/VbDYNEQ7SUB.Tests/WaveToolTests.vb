@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports System.Runtime.CompilerServices
 Imports Vb_DYNEQ7_SUB.My
 
 ' 波形ツール（issue 8）：SMAC-B2フィルタ、速度のPSI値、2成分合成波-角度補正、加速度応答スペクトル、加速度フーリエスペクトル。
@@ -10,11 +9,6 @@ Imports Vb_DYNEQ7_SUB.My
 Public Class WaveToolTests
     Private Shared ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "wave_tool_tests")
     Private Shared ReadOnly Sjis As System.Text.Encoding = System.Text.Encoding.GetEncoding("shift_jis")
-    Private Shared ReadOnly Stubs As String = StubsDir()
-
-    Private Shared Function StubsDir(<CallerFilePath> Optional ByVal src As String = "") As String
-        Return Path.GetFullPath(Path.Combine(Path.GetDirectoryName(src), "..", "..", "stubs"))
-    End Function
 
     ''' job を新しい AppDomain（起動もライセンス判定もまだ）で行う
     Private Shared Sub Fresh(ByVal job As String)
