@@ -30,6 +30,26 @@ Public Class LicenceTests
             End Function)
     End Function
 
+    ' VbDYNEQ7SUB.exe を別プロセスで起動し、画面を script（bash、xdotool）で操作する。終了コード、終わらなければ -1
+    Private Shared Function RunProgram(ByVal script As String) As Integer
+        Using p As Process = Process.Start(New ProcessStartInfo("mono", "VbDYNEQ7SUB.exe") With {.UseShellExecute = False, .WorkingDirectory = Bin})
+            Using x As Process = Process.Start(New ProcessStartInfo("bash", "-s") With {.UseShellExecute = False, .RedirectStandardInput = True})
+                x.StandardInput.Write(script)
+                x.StandardInput.Close()
+                x.WaitForExit(60000)
+            End Using
+            If p.WaitForExit(30000) Then Return p.ExitCode
+            p.Kill()
+            Return -1
+        End Using
+    End Function
+
+    ' AutoVerUp の画面で手動更新を押し、確認に Enter（はい）。日本語の名前は探せないので、見えている窓の名前を比べる
+    Private Const ManualUpdate As String = "xdotool search --sync --onlyvisible --name vendor-notice > /dev/null; sleep 1" & vbLf &
+        "for w in $(xdotool search --onlyvisible --name .); do" & vbLf &
+        "  [ ""$(xdotool getwindowname $w)"" = 手動更新 ] && xdotool mousemove --window $w 20 10 click 1 && sleep 2 && xdotool key Return" & vbLf &
+        "done" & vbLf
+
     ' 開いている画面 T で action を行う
     Private Shared Function [On](Of T As Form)(ByVal action As Action(Of T)) As Func(Of Boolean)
         Return Function()
@@ -203,6 +223,22 @@ Public Class LicenceTests
                       "https://www.sample.example/", "https://www.vendor.example/public/k19/faq.htm", "操作説明.pdf"},
                      File.ReadAllLines(log).OrderBy(Function(l) l, StringComparer.Ordinal))
         f.Dispose()
+    End Sub
+
+    ' 4. AutoVerUp の終了コード 3（新しい版があり手動更新を選ぶ）でプログラムは終わる：最新バージョンの確認から、
+    ' また起動時のチェックから（このときは Form1 を出さない）
+    <Fact>
+    Public Sub UpdateChosenInAutoVerUp_EndsTheProgram()
+        Environment.SetEnvironmentVariable("PATH", Stubs & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Using server As New NoticeServer()
+            Assert.Equal(0, RunProgram("xdotool search --sync --onlyvisible --name ""^OK$"" sleep 2 key Return; sleep 2; xdotool key alt+h sleep 1 key u" & vbLf & ManualUpdate))
+            SaveSetting("Wdyn_xx3", "Settings", "VerCheckFlag", "True")
+            Try
+                Assert.Equal(0, RunProgram(ManualUpdate))
+            Finally
+                SaveSetting("Wdyn_xx3", "Settings", "VerCheckFlag", "False")
+            End Try
+        End Using
     End Sub
 
     ' 5. システムの終了：評価版では保存確認なしで閉じ、起動時チェックの設定を保存、次の起動で読む
