@@ -186,6 +186,57 @@ Public Class CalcChainTests
         f.Dispose()
     End Sub
 
+    ' 1: 任意指定位置の出力波（modoki_f）：標高 -3.0 m（サブ層 3 の上端）の E+F 波が出力地震波になり、地表面の波とは違う
+    <Fact>
+    Public Sub Job1_OutputWaveAtChosenLevel()
+        Dim f As Form1 = Model()
+        Calculate(f)
+        Dim surface() As Double = twav.dat.Take(600).ToArray()
+        f.Tsb_01.PerformClick()
+        f.Opt_0109.Checked = True
+        f.Txt_0101.Text = "-3.000"
+        Calculate(f)
+        Assert.Equal({"A", "1", "3,1"}, File.ReadAllLines(InDyn("mdat_f.dat")))
+        Assert.NotEqual(surface, twav.dat.Take(600))
+        Assert.InRange(Math.Abs(twav.max_wav), 1.0, surface.Max(Function(v) Math.Abs(v)) * 2)
+        f.Dispose()
+    End Sub
+
+    ' 1: 引き戻し解析（Dialog19）：確認のメッセージ、照査用震度は省略して後で戻す、input.dat の指定行、チェックリストの解析方法
+    <Fact>
+    Public Sub Job1_PullBackAnalysis()
+        Dim f As Form1 = Model()
+        f.Tsb_01.PerformClick()
+        f.Opt_0101.Checked = True
+        Ui.Run(Sub() f.Btn_0100.PerformClick(), Close(Of Dialog19)(Sub(d) d.Chk_0101.Checked = True))
+        Assert.Equal("基盤面位置-2E波（標準）", f.Opt_0108.Text)
+        Ui.Run(Sub() Handler(f, "実行ToolStripMenuItem_Click"), Ui.Answer(DialogResult.No), Ui.Answer(DialogResult.OK), Close(Of Dialog1)())
+        Assert.Equal("計算確認|この解析は引き戻し解析となります。また、引き戻し解析のため照査用震度の算出は省略します", Ui.Messages(2))
+        Assert.Equal(1, dinf.snd)
+        Assert.Contains("1, 0, 0", File.ReadAllLines(InDyn("input.dat")))
+        Assert.Contains("◎解析方法                   SHAKE互換（引き戻し解析）", File.ReadAllLines(InDyn("chk_list.tmp"), System.Text.Encoding.GetEncoding("shift_jis")))
+        f.Dispose()
+    End Sub
+
+    ' 4: FLIP フォーマットの出力波（Btn_0501：件数の行、題 2 行、「時刻,値」で値は 100 倍）、スペクトルは次の計算まで空
+    <Fact>
+    Public Sub Job4_FlipFormatOutputWave()
+        Dim f As Form1 = Model()
+        Dim p As String = Path.Combine(Work, "flip_wave.txt")
+        File.WriteAllLines(p, {"  300", "title", "title"}.Concat(Enumerable.Range(1, 299).Select(
+            Function(i) (i * 0.02).ToString("0.00", Globalization.CultureInfo.InvariantCulture) & "," & Math.Sin(i / 10.0).ToString("0.0000", Globalization.CultureInfo.InvariantCulture))))
+        f.Tsb_05.PerformClick()
+        ShowPage(f.Btn_0501)
+        Ui.Run(Sub() f.Btn_0501.PerformClick(), FileStep(p))
+        Assert.True(f.READ_SW)
+        Assert.Equal(300, twav.ws)
+        Assert.Equal(0.02, twav.tim)
+        Assert.Equal(Math.Sin(0.1) * 100.0, twav.dat(0), 2)
+        Assert.Equal(100.0, Math.Abs(twav.max_wav))
+        Assert.Equal(0, dafs.cnt)
+        f.Dispose()
+    End Sub
+
     ' 4: 桟橋（tp 6）：応答スペクトルから照査用震度、Dialog12 のスペクトル、結果の画面から TRANS を保存
     <Fact>
     Public Sub Job4_ResultsSpectrumAndTransferFunction()
