@@ -140,6 +140,11 @@ Public Class CalcChainTests
         Assert.True(dfil.snd > 0.04)
         Assert.Equal(1.78 * (12.0 / 10) ^ (-0.55) * (dfil.ac2 / 980) + 0.04, dfil.snd, 6)
         Assert.Equal(Format(dfil.snd, "##0.000"), f.Txt_0500.Text)
+        ' 出力波を名前を付けて保存（Btn_0502）：wave_ans の写し
+        Dim saved As String = Path.Combine(Work, "out_wave.txt")
+        ShowPage(f.Btn_0502)
+        Ui.Run(Sub() f.Btn_0502.PerformClick(), FileStep(saved), Ui.Answer(DialogResult.OK))
+        Assert.Equal(File.ReadAllBytes(InDyn("wave_ans")), File.ReadAllBytes(saved))
         f.Dispose()
     End Sub
 
@@ -163,6 +168,15 @@ Public Class CalcChainTests
         Assert.True(f.Tab_08.Visible)
         f.Cmb_d1501.SelectedIndex = 1
         Assert.Equal("No.2 せん断応力時刻歴", f.Label28.Text)
+        ' せん断応力時刻歴を CSV で保存（Btn_d1501）：題の行と、時刻ごとに時刻と各点の値
+        Dim csv As String = Path.Combine(Work, "stras.csv")
+        ShowPage(f.Btn_d1501)
+        Ui.Run(Sub() f.Btn_d1501.PerformClick(), FileStep(csv), Ui.Answer(DialogResult.OK))
+        Dim rows() As String = File.ReadAllLines(csv, System.Text.Encoding.GetEncoding("shift_jis"))
+        Assert.Equal(twav.ws + 1, rows.Length)
+        Assert.Equal("せん断応力時刻歴", rows(0))
+        Assert.Equal(4, rows(2).Split(","c).Length)
+        Assert.StartsWith("0.010,", rows(2))
         f.Dispose()
     End Sub
 
