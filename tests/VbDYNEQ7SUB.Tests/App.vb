@@ -27,4 +27,48 @@ Public Module App
                End Sub, steps)
         Return f
     End Function
+
+    ''' Form1 の Private ハンドラを呼ぶ（評価版では無効なメニュー・非表示ボタン）
+    Public Sub Handler(ByVal f As Form1, ByVal name As String, Optional ByVal sender As Object = Nothing)
+        GetType(Form1).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {sender, EventArgs.Empty})
+    End Sub
+
+    ''' ファイル選択画面で先にそのフォルダへ移り（画面の今のフォルダが無いと Mono の画面はメッセージを出して止まる）、
+    ''' パスを入れて 開く／保存 を押す
+    Public Function FileStep(ByVal p As String) As Func(Of Boolean)
+        Return Function()
+                   Dim d As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(w) w.GetType().Name = "DialogForm" AndAlso w.Visible)
+                   If d Is Nothing Then Return False
+                   Dim view As Control = Ui.AllControls(d).First(Function(c) c.GetType().Name = "MWFFileView")
+                   view.GetType().GetMethod("ChangeDirectory", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance, Nothing,
+                                            {GetType(Object), GetType(String), GetType(String)}, Nothing).Invoke(view, {Nothing, Path.GetDirectoryName(p), Nothing})
+                   Ui.AllControls(d).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox)).Text = p
+                   Ui.AllControls(d).OfType(Of Button)().First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
+                   Return True
+               End Function
+    End Function
+
+    ''' 開いた画面 T を調べて（check）、ボタン button で閉じる
+    Public Function Close(Of T As Form)(Optional ByVal check As Action(Of T) = Nothing, Optional ByVal button As String = "OK_Button") As Func(Of Boolean)
+        Return Function()
+                   Dim d As T = Ui.Find(Of T)()
+                   If d Is Nothing OrElse Not d.Visible Then Return False
+                   If check IsNot Nothing Then check(d)
+                   Ui.AllControls(d).OfType(Of Button)().First(Function(b) b.Name = button).PerformClick()
+                   Return True
+               End Function
+    End Function
+
+    ''' ボタンのあるタブページを表示する
+    Public Sub ShowPage(ByVal c As Control)
+        Dim p As Control = c.Parent
+        While p IsNot Nothing
+            If TypeOf p Is TabPage Then CType(p.Parent, TabControl).SelectedTab = CType(p, TabPage)
+            p = p.Parent
+        End While
+    End Sub
+
+    Public Function InDyn(ByVal name As String) As String
+        Return Path.Combine(DYN_PATH, name)
+    End Function
 End Module

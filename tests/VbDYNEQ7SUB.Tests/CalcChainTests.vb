@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ' 計算の流れ（issue 7）：一括計算・液状化・フィルター処理・結果・印刷と、外部プログラム（stubs/ の代役）の異常終了。
 ' モデル：3 層 + 基盤（標高 0.0, -3.0, -7.0, -12.0 m、Vs 150/200/250/500 m/s、地下水位 -1.0 m）、
 ' 入力波：600 個、0.01 s、2 Hz 正弦にガウス包絡、最大 150 gal（開放基盤波 2E）。評価版なので計算はハンドラを直接呼ぶ。
@@ -15,37 +13,6 @@ Public Class CalcChainTests
     Public Sub Dispose() Implements IDisposable.Dispose
         Directory.Delete(Work, True)
     End Sub
-
-    ' フォームの Private ハンドラを呼ぶ（評価版では無効なメニュー）
-    Private Shared Sub Handler(ByVal f As Form1, ByVal name As String)
-        GetType(Form1).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
-    End Sub
-
-    ' ファイル選択画面で先にそのフォルダへ移り（画面の今のフォルダが無いと Mono の画面はメッセージを出して止まる）、
-    ' パスを入れて 開く／保存 を押す
-    Private Shared Function FileStep(ByVal p As String) As Func(Of Boolean)
-        Return Function()
-                   Dim d As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(w) w.GetType().Name = "DialogForm")
-                   If d Is Nothing Then Return False
-                   Dim view As Control = Ui.AllControls(d).First(Function(c) c.GetType().Name = "MWFFileView")
-                   view.GetType().GetMethod("ChangeDirectory", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance, Nothing,
-                                            {GetType(Object), GetType(String), GetType(String)}, Nothing).Invoke(view, {Nothing, Path.GetDirectoryName(p), Nothing})
-                   Ui.AllControls(d).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox)).Text = p
-                   Ui.AllControls(d).OfType(Of Button)().First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
-                   Return True
-               End Function
-    End Function
-
-    ' 開いた画面 T を調べて（check）、ボタン button で閉じる
-    Private Shared Function Close(Of T As Form)(Optional ByVal check As Action(Of T) = Nothing, Optional ByVal button As String = "OK_Button") As Func(Of Boolean)
-        Return Function()
-                   Dim d As T = Ui.Find(Of T)()
-                   If d Is Nothing OrElse Not d.Visible Then Return False
-                   If check IsNot Nothing Then check(d)
-                   Ui.AllControls(d).OfType(Of Button)().First(Function(b) b.Name = button).PerformClick()
-                   Return True
-               End Function
-    End Function
 
     Private Shared Sub Cell(ByVal g As AEC_GRID, ByVal r As Integer, ByVal values As String())
         For c As Integer = 0 To values.Length - 1
@@ -102,19 +69,6 @@ Public Class CalcChainTests
         steps.AddRange(more)
         Ui.Run(Sub() Handler(f, "実行ToolStripMenuItem_Click"), steps.ToArray())
     End Sub
-
-    ' ボタンのあるタブページを表示する
-    Private Shared Sub ShowPage(ByVal c As Control)
-        Dim p As Control = c.Parent
-        While p IsNot Nothing
-            If TypeOf p Is TabPage Then CType(p.Parent, TabControl).SelectedTab = CType(p, TabPage)
-            p = p.Parent
-        End While
-    End Sub
-
-    Private Shared Function InDyn(ByVal name As String) As String
-        Return Path.Combine(DYN_PATH, name)
-    End Function
 
     ' 1: 一括計算：解析結果の画面（サブ層 5 = 地下水位で分割、基盤行は「-」）、帳票と BMP、出力地震波とスペクトル、照査用震度
     <Fact>

@@ -53,38 +53,17 @@ Public Class FlipTests
         Return p
     End Function
 
-    ''' ファイル選択画面にパスを入れて開く
-    Private Shared Function PickFile(ByVal p As String) As Func(Of Boolean)
-        Return Function()
-                   Dim d As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(w) w.GetType().Name = "DialogForm")
-                   If d Is Nothing Then Return False
-                   Assert.True(File.Exists(p), p)
-                   Ui.AllControls(d).OfType(Of ComboBox)().First(Function(b) b.GetType() Is GetType(ComboBox) AndAlso b.DropDownStyle = ComboBoxStyle.DropDown).Text = p
-                   Ui.AllControls(d).OfType(Of Button)().First(Function(b) b.Text = "Open").PerformClick()
-                   Return True
-               End Function
-    End Function
-
-    ''' 開いた画面 T を調べて（check）、OK で閉じる
-    Private Shared Function Ok(Of T As Form)(Optional ByVal check As Action(Of T) = Nothing) As Func(Of Boolean)
-        Return Function()
-                   Dim d As T = Ui.Find(Of T)()
-                   If d Is Nothing OrElse Not d.Visible Then Return False
-                   If check IsNot Nothing Then check(d)
-                   Ui.AllControls(d).OfType(Of Button)().First(Function(b) b.Name = "OK_Button").PerformClick()
-                   Return True
-               End Function
-    End Function
-
     ''' 起動し、FLIP解析ナビゲータで プログラム選択・FLIP解析ファイル・入力波形 を読む
     Private Shared Function Navigator(ByVal gma1 As Double) As Form1
         Directory.CreateDirectory(Work)
         Dim f As Form1 = App.Start(Ui.Answer(DialogResult.OK))
         f.Opt_0103.Checked = True
         f.Tsb_06.PerformClick()
-        Ui.Run(Sub() f.Btn_0615.PerformClick(), PickFile(Path.Combine(DYN_PATH, "FLIP解析", "FLIP.exe")))
-        Ui.Run(Sub() f.Btn_0601.PerformClick(), PickFile(FlipFile(gma1)), Ok(Of Dialog11)())
-        Ui.Run(Sub() f.Btn_0604.PerformClick(), PickFile(WaveFile()), Ok(Of Dialog3)())
+        Dim flip As String = Path.Combine(DYN_PATH, "FLIP解析", "FLIP.exe")
+        Assert.True(File.Exists(flip), flip)
+        Ui.Run(Sub() f.Btn_0615.PerformClick(), FileStep(flip))
+        Ui.Run(Sub() f.Btn_0601.PerformClick(), FileStep(FlipFile(gma1)), Close(Of Dialog11)())
+        Ui.Run(Sub() f.Btn_0604.PerformClick(), FileStep(WaveFile()), Close(Of Dialog3)())
         Return f
     End Function
 
@@ -103,9 +82,9 @@ Public Class FlipTests
         Assert.Equal(17.6, dsou_F(0).ra)
         Assert.Equal(0.0, detc_F.wl)
         Assert.Equal(2.0, dinf.wv_lev_F)
-        Ui.Run(Sub() f.Btn_0602.PerformClick(), Ok(Of Dialog11)())
+        Ui.Run(Sub() f.Btn_0602.PerformClick(), Close(Of Dialog11)())
         Ui.Run(Sub() f.Btn_0603.PerformClick(),
-               Ok(Of Dialog13)(Sub(d) d.AeC_GRID3.Rows(0).Cells(0).Value = "150.000"))
+               Close(Of Dialog13)(Sub(d) d.AeC_GRID3.Rows(0).Cells(0).Value = "150.000"))
         Assert.Equal(150.0, dsou_F(0).vs)
         Assert.Equal("150.000", f.AeC_GRID8.Rows(0).Cells(6).Value)
         f.Dispose()
@@ -118,11 +97,11 @@ Public Class FlipTests
         Assert.Equal(400, dcnt_F.ws)
         Assert.Equal(200.0, dwav_F.max_wav)
         Ui.Run(Sub() f.Btn_0606.PerformClick(),
-               Ok(Of Dialog3)(Sub(d)
-                                  Assert.Equal("200", d.TextBox2.Text)
-                                  Assert.Equal("400", d.TextBox1.Text)
-                                  Assert.False(d.Label1.Visible)
-                              End Sub))
+               Close(Of Dialog3)(Sub(d)
+                                     Assert.Equal("200", d.TextBox2.Text)
+                                     Assert.Equal("400", d.TextBox1.Text)
+                                     Assert.False(d.Label1.Visible)
+                                 End Sub))
         Assert.Equal("200", f.Txt_0601.Text)
         f.Dispose()
     End Sub
@@ -145,11 +124,11 @@ Public Class FlipTests
         Assert.Equal(Format(twav_F.max_wav, "0.000"), f.Txt_0602.Text)
         Assert.Contains("CALSTR_F.PZK", File.ReadAllText(Path.Combine(DYN_PATH, "JES00F20.PDT"), Sjis))
         Ui.Run(Sub() f.Btn_0608.PerformClick(),
-               Ok(Of Dialog4)(Sub(d)
-                                  Assert.Equal(Format(mslv_F(2), "##0.000"), d.AeC_GRID1.Rows(2).Cells(0).Value)
-                                  Assert.Equal(Format(ksokudo_F(0), "##0.000"), d.AeC_GRID1.Rows(0).Cells(1).Value)
-                                  Assert.Equal("-", d.AeC_GRID1.Rows(5).Cells(4).Value)
-                              End Sub))
+               Close(Of Dialog4)(Sub(d)
+                                     Assert.Equal(Format(mslv_F(2), "##0.000"), d.AeC_GRID1.Rows(2).Cells(0).Value)
+                                     Assert.Equal(Format(ksokudo_F(0), "##0.000"), d.AeC_GRID1.Rows(0).Cells(1).Value)
+                                     Assert.Equal("-", d.AeC_GRID1.Rows(5).Cells(4).Value)
+                                 End Sub))
         f.Dispose()
     End Sub
 
@@ -158,17 +137,17 @@ Public Class FlipTests
     Public Sub Job4_UnitWeightSoilLiquefaction()
         Dim f As Form1 = Navigator(40500.0)
         Ui.Run(Sub() f.Btn_0607.PerformClick())
-        Ui.Run(Sub() f.Btn_0609.PerformClick(), Ok(Of Dialog10)(Sub(d) d.AeC_GRID1.Rows(0).Cells(1).Value = "8.000"))
+        Ui.Run(Sub() f.Btn_0609.PerformClick(), Close(Of Dialog10)(Sub(d) d.AeC_GRID1.Rows(0).Cells(1).Value = "8.000"))
         Assert.Equal(8.0, dsou_F(0).rs)
         Ui.Run(Sub() f.Btn_0610.PerformClick(),
-               Ok(Of Dialog2)(Sub(d)
-                                  For Each v In {(0, "3.000"), (1, "8.0"), (2, "10.000"), (3, "0.000"), (4, "する")}
-                                      d.AeC_GRID5.Rows(0).Cells(v.Item1).Value = v.Item2
-                                  Next
-                                  d.AeC_GRID5.AEC_RowCount = 1
-                              End Sub))
+               Close(Of Dialog2)(Sub(d)
+                                     For Each v In {(0, "3.000"), (1, "8.0"), (2, "10.000"), (3, "0.000"), (4, "する")}
+                                         d.AeC_GRID5.Rows(0).Cells(v.Item1).Value = v.Item2
+                                     Next
+                                     d.AeC_GRID5.AEC_RowCount = 1
+                                 End Sub))
         Assert.Equal(1, dcnt_F.ns)
-        Ui.Run(Sub() f.Btn_0611.PerformClick(), Ok(Of Dialog5)())
+        Ui.Run(Sub() f.Btn_0611.PerformClick(), Close(Of Dialog5)())
         Assert.Equal(sendan_F(1), deki_F(0).stm)
         Assert.True(File.Exists(Path.Combine(DYN_PATH, "JES00F30.PDT")))
         f.Dispose()
@@ -179,11 +158,11 @@ Public Class FlipTests
     Public Sub Job5_FilterSeismicCoefficientProcessedWave()
         Dim f As Form1 = Navigator(40500.0)
         Ui.Run(Sub() f.Btn_0607.PerformClick())
-        Ui.Run(Sub() f.Btn_0612.PerformClick(), Ok(Of Dialog8)())
-        Ui.Run(Sub() f.Btn_0613.PerformClick(), Ok(Of Dialog6)())
+        Ui.Run(Sub() f.Btn_0612.PerformClick(), Close(Of Dialog8)())
+        Ui.Run(Sub() f.Btn_0613.PerformClick(), Close(Of Dialog6)())
         Assert.True(File.Exists(Path.Combine(DYN_PATH, "JES00F40.PDT")))
         Assert.True(Val(f.Txt_0604.Text) > 0)
-        Ui.Run(Sub() f.Btn_0614.PerformClick(), Ok(Of Dialog6)())
+        Ui.Run(Sub() f.Btn_0614.PerformClick(), Close(Of Dialog6)())
         f.Dispose()
     End Sub
 
@@ -192,7 +171,7 @@ Public Class FlipTests
     Public Sub Job6_PrintFlipReportsAndConvert()
         Dim f As Form1 = Navigator(40500.0)
         Ui.Run(Sub() f.Btn_0607.PerformClick())
-        Ui.Run(Sub() f.Btn_0611.PerformClick(), Ok(Of Dialog5)())
+        Ui.Run(Sub() f.Btn_0611.PerformClick(), Close(Of Dialog5)())
         ' 評価版では印刷メニューが使えないので、そのハンドラを直接呼ぶ
         Dim print = GetType(Form1).GetMethod("MenuItem_Print_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         Ui.Run(Sub() print.Invoke(f, {f.MenuItem_Print, EventArgs.Empty}))

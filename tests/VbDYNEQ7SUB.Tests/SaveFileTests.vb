@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ' 条件ファイルの保存・読込み（savefile / openfile）と入力画面（issue 5）
 Public Class SaveFileTests
     Implements IDisposable
@@ -14,35 +12,10 @@ Public Class SaveFileTests
         Directory.Delete(dir, True)
     End Sub
 
-    ' フォームの Private ハンドラを呼ぶ（評価版では無効なメニュー・非表示ボタン）
-    Private Shared Sub Handler(ByVal f As Form1, ByVal name As String, Optional ByVal sender As Object = Nothing)
-        GetType(Form1).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {sender, EventArgs.Empty})
-    End Sub
-
-    ' ファイル選択ダイアログにパスを入れて 保存／開く を押す
-    Private Shared Function FileStep(ByVal file As String) As Func(Of Boolean)
-        Return Function()
-                   Dim d As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(w) w.GetType().Name = "DialogForm" AndAlso w.Visible)
-                   If d Is Nothing Then Return False
-                   Ui.AllControls(d).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox)).Text = file
-                   Ui.AllControls(d).OfType(Of Button)().First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
-                   Return True
-               End Function
-    End Function
-
     ' グリッドのセルに入力して編集を終える
     Private Shared Sub Cell(ByVal g As AEC_GRID, ByVal r As Integer, ByVal c As Integer, ByVal v As String)
         g.Rows(r).Cells(c).Value = v
         Ui.Raise(g, "OnCellEndEdit", New DataGridViewCellEventArgs(c, r))
-    End Sub
-
-    ' ボタンのあるタブページを表示する
-    Private Shared Sub ShowPage(ByVal c As Control)
-        Dim p As Control = c.Parent
-        While p IsNot Nothing
-            If TypeOf p Is TabPage Then CType(p.Parent, TabControl).SelectedTab = CType(p, TabPage)
-            p = p.Parent
-        End While
     End Sub
 
     ' 地盤条件2行・液状化条件1行・業務名称を入れる

@@ -48,21 +48,6 @@ Public Class WaveToolTests
         Return p
     End Function
 
-    ''' ファイル選択画面をそのフォルダに移し、パスを入れて 開く／保存 を押す（画面の初期フォルダは
-    ''' "\" で切ったパスなので、ここでは在るとは限らない）
-    Private Shared Function Pick(ByVal p As String) As Func(Of Boolean)
-        Return Function()
-                   Dim d As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(w) w.GetType().Name = "DialogForm" AndAlso w.Visible)
-                   If d Is Nothing Then Return False
-                   Dim owner As Object = d.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d)
-                   Dim view As Object = GetType(FileDialog).GetField("mwfFileView", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner)
-                   view.GetType().GetMethod("ChangeDirectory", BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance, Nothing, {GetType(Object), GetType(String)}, Nothing).Invoke(view, {Nothing, Path.GetDirectoryName(p)})
-                   Ui.AllControls(d).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox)).Text = p
-                   Ui.AllControls(d).OfType(Of Button)().First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
-                   Return True
-               End Function
-    End Function
-
     ''' ボタンを押す（steps はそこで開く画面への応答）
     Private Shared Sub Press(ByVal b As Button, ByVal ParamArray steps() As Func(Of Boolean))
         Ui.Run(Sub() b.PerformClick(), steps)
@@ -72,7 +57,7 @@ Public Class WaveToolTests
     Private Shared Function Save(ByVal b As Button, ByVal name As String) As String()
         Dim p As String = Path.Combine(Work, name)
         File.Delete(p)
-        Press(b, Pick(p), Ui.Answer(DialogResult.OK))
+        Press(b, FileStep(p), Ui.Answer(DialogResult.OK))
         Return File.ReadAllLines(p, Sjis)
     End Function
 
@@ -81,10 +66,6 @@ Public Class WaveToolTests
         File.Delete(InDyn("WAVE_EDIT.txt"))
         Press(b)
         Return File.ReadAllLines(InDyn("WAVE_EDIT.txt"))
-    End Function
-
-    Private Shared Function InDyn(ByVal name As String) As String
-        Return Path.Combine(DYN_PATH, name)
     End Function
 
     ' 1. SMAC-B2フィルタ：読込、CalKh.exe（モード 99）で補正、補正後の波形を描いて保存、印刷
@@ -96,7 +77,7 @@ Public Class WaveToolTests
     Private Shared Sub Smac()
         Dim d As New Dialog7
         d.Show()
-        Press(d.Button1, Pick(WaveFile("acc.txt", 100.0)))
+        Press(d.Button1, FileStep(WaveFile("acc.txt", 100.0)))
         File.Delete(InDyn("補正後の波形.BMP"))
         Press(d.Btn_0601)
         Dim smac() As String = File.ReadAllLines(InDyn("SMAC_OUT2"))
@@ -122,7 +103,7 @@ Public Class WaveToolTests
     Private Shared Sub Psi()
         Dim d As New Dialog9
         d.Show()
-        Press(d.Button1, Pick(WaveFile("acc.txt", 100.0)))
+        Press(d.Button1, FileStep(WaveFile("acc.txt", 100.0)))
         Press(d.Btn_0601)
         ' v = 15.915(1-cos2πt) から平均を除くと振幅 15.915 の余弦、PSI = √(15.915²·0.5·6 s) = 27.57
         Assert.Equal(100 / (2 * Math.PI) * Math.Sqrt(3.0), dwav_AS.max, 1)
@@ -149,12 +130,12 @@ Public Class WaveToolTests
         File.Delete(Path.Combine(Work, "opener.log"))
         Dim d As New Dialog14
         d.Show()
-        Press(d.Btn_007, Pick(WaveFile("ns.txt", 100.0)))
-        Press(d.Btn_006, Pick(WaveFile("ew500.txt", 50.0, 500)), Ui.Answer(DialogResult.OK))
+        Press(d.Btn_007, FileStep(WaveFile("ns.txt", 100.0)))
+        Press(d.Btn_006, FileStep(WaveFile("ew500.txt", 50.0, 500)), Ui.Answer(DialogResult.OK))
         Assert.Equal("注意|2成分の波形時間が異なります。NS波を初期化しました。", Ui.Messages(0))
-        Press(d.Btn_007, Pick(WaveFile("ns.txt", 100.0)), Ui.Answer(DialogResult.OK))
+        Press(d.Btn_007, FileStep(WaveFile("ns.txt", 100.0)), Ui.Answer(DialogResult.OK))
         Assert.Equal("注意|2成分の波形時間が異なります。EW波を初期化しました。", Ui.Messages(1))
-        Press(d.Btn_006, Pick(WaveFile("ew.txt", 50.0)))
+        Press(d.Btn_006, FileStep(WaveFile("ew.txt", 50.0)))
         ' 角度 90 度：EW そのもの
         d.txt_rad.Text = "90"
         Press(d.Btn_004)
@@ -200,7 +181,7 @@ Public Class WaveToolTests
     Private Shared Sub Spectrum()
         Dim d As New Dialog16
         d.Show()
-        Press(d.Button3, Pick(WaveFile("acc.txt", 100.0)))
+        Press(d.Button3, FileStep(WaveFile("acc.txt", 100.0)))
         Press(d.Btn_0601)
         ' 周期 0.1 + i·0.01 s（600 件のとき 600 周期）、0.1 s ではほぼ最大加速度、1 Hz の正弦には周期 1 s 付近で共振
         Dim saved() As String = Save(d.Button2, "spectrum.txt")
@@ -226,7 +207,7 @@ Public Class WaveToolTests
     Private Shared Sub Fourier()
         Dim d As New Dialog20
         d.Show()
-        Press(d.Button3, Pick(WaveFile("acc.txt", 100.0)))
+        Press(d.Button3, FileStep(WaveFile("acc.txt", 100.0)))
         Press(d.Btn_0601)
         ' N/2 = 300 点、1 Hz（k = 6）で |Σa·e^-iωt|·dt = 100·600/2·0.01 = 300 gal·s
         Dim saved() As String = Save(d.Button2, "fourier.txt")
@@ -250,7 +231,7 @@ Public Class WaveToolTests
         File.WriteAllLines(p, {"0,0.01", "1.0", "2.0"})
         Dim d As New Dialog9
         d.Show()
-        Press(d.Button1, Pick(p), Ui.Answer(DialogResult.OK))
+        Press(d.Button1, FileStep(p), Ui.Answer(DialogResult.OK))
         Assert.Equal("異常終了|波形ﾌｧｲﾙが読み込み出来ません。", Ui.Messages.Last())
         d.Close()
         f.Dispose()
