@@ -526,6 +526,9 @@ Friend Partial Class Form1
     Private Sub Form1_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         Button1.PerformClick()
         Application.DoEvents()
+        ' A fetch error's Application.Exit has closed the form here, and Mono would go on to show it modal:
+        ' the program ends here with the exit code that the error set.
+        If IsDisposed Then Environment.Exit(Environment.ExitCode)
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click

@@ -97,6 +97,20 @@ Public Class AEC_GRID
         MyBase.OnCellEndEdit(e)
     End Sub
 
+    'テキストセルの値はここで描く（Mono は行の高さがフォントの 1 行より低いセルの文字を描かない）
+    Protected Overrides Sub OnCellPainting(ByVal e As DataGridViewCellPaintingEventArgs)
+        MyBase.OnCellPainting(e)
+        If e.Handled OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse Not TypeOf Rows(e.RowIndex).Cells(e.ColumnIndex) Is DataGridViewTextBoxCell Then Exit Sub
+        e.Paint(e.ClipBounds, e.PaintParts And Not DataGridViewPaintParts.ContentForeground)
+        Dim a As Integer = e.CellStyle.Alignment     '&H222 中央、&H444 右、&H7 上、&H700 下
+        Dim flags As TextFormatFlags = TextFormatFlags.NoClipping Or TextFormatFlags.NoPrefix Or
+            If(a And &H222, TextFormatFlags.HorizontalCenter, If(a And &H444, TextFormatFlags.Right, TextFormatFlags.Left)) Or
+            If(a And &H7, TextFormatFlags.Top, If(a And &H700, TextFormatFlags.Bottom, TextFormatFlags.VerticalCenter))
+        Dim sel As Boolean = (e.State And DataGridViewElementStates.Selected) <> 0
+        TextRenderer.DrawText(e.Graphics, CStr(e.FormattedValue), e.CellStyle.Font, e.CellBounds, If(sel, e.CellStyle.SelectionForeColor, e.CellStyle.ForeColor), flags)
+        e.Handled = True
+    End Sub
+
     Protected Overrides Sub OnDataError(ByVal displayErrorDialogIfNoHandler As Boolean, ByVal e As DataGridViewDataErrorEventArgs)
         If TypeOf Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn Then
             e.ThrowException = False

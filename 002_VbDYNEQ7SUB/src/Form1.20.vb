@@ -373,6 +373,8 @@ Partial Public Class Form1
         Dim p As Process
         Dim ret As Integer
 
+        ' The Help menu's drop-down lets go of the mouse, so the updater's window takes clicks while this waits.
+        F_ToolStripMenuItem03.DropDown.Capture = False
         p = Diagnostics.Process.Start("AutoVerUp.exe")
 
         Do

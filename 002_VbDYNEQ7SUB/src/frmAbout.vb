@@ -20,6 +20,11 @@ Public NotInheritable Class frmAbout
         Else
             LabelSrial.Text = "ｼﾘｱﾙNo  [   " + Srial_No + "   ]"
         End If
+
+        ' Mono draws no label text lower than the font's line: these 14 px labels grow about their centre.
+        For Each l As Label In {LabelSrial, Label1, Label2, Label3}
+            l.Bounds = Rectangle.Inflate(l.Bounds, 0, 2)
+        Next
     End Sub
 
     Private Sub Bt_Srial_Click(sender As Object, e As EventArgs) Handles Bt_Srial.Click
@@ -37,7 +42,7 @@ Public NotInheritable Class frmAbout
 
     Private Sub Bt_OK_Click(sender As Object, e As EventArgs) Handles Bt_OK.Click
         ' ControlBox is False, so this button is the only way out.
-        Me.Dispose()
+        Me.Close()
     End Sub
 
 #Region "Copyright_Click"

@@ -54,6 +54,14 @@ Public Class AutoVerUpTests
         Assert.Contains("message サーバー通信エラー|最新バージョン番号の取得ができませんでした.", r.Item2)
     End Sub
 
+    ' without "false" the window opens; its notice fetch fails: the message, then the program ends with code 5
+    <Fact>
+    Public Sub WindowWithServerUnreachableShowsErrorAndEnds()
+        Dim r = Run(Nothing, "check")
+        Assert.Contains("message サーバー通信エラー|お知らせの取得ができませんでした.", r.Item2)
+        Assert.Equal(5, r.Item1)
+    End Sub
+
     <Fact>
     Public Sub WindowFillsBothListsAndRowsOpenTheirNotices()
         Using server As New NoticeServer()

@@ -71,4 +71,12 @@ Public Module App
     Public Function InDyn(ByVal name As String) As String
         Return Path.Combine(DYN_PATH, name)
     End Function
+
+    ''' コントロールを描いた絵の、範囲 r の中の文字の点（暗い点）の数
+    Public Function Ink(ByVal c As Control, ByVal r As Rectangle) As Integer
+        Using b As New Bitmap(c.Width, c.Height)
+            c.DrawToBitmap(b, New Rectangle(0, 0, c.Width, c.Height))
+            Return Enumerable.Range(r.Left, r.Width).Sum(Function(x) Enumerable.Range(r.Top, r.Height).Count(Function(y) b.GetPixel(x, y).GetBrightness() < 0.3))
+        End Using
+    End Function
 End Module

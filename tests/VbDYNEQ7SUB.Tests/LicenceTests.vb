@@ -97,11 +97,12 @@ Public Class LicenceTests
         End Try
     End Sub
 
-    ' 3. バージョン情報 → ユーザー登録（正しい形のシリアル、ID、パスワード）：サーバーが拒否し、KEY はモード -1
+    ' 3. バージョン情報 → ユーザー登録（正しい形のシリアル、ID、パスワード）：サーバーが拒否し、KEY はモード -1。
+    ' シリアルの行は描かれ、OK の後 Form1 はまた使える
     <Fact>
     Public Sub About_RegistrationRefusedWritesKeyInEvaluationMode()
         Dim f As Form1 = App.Start(Ui.Answer(DialogResult.OK))
-        Dim version As String = "", shown As String = ""
+        Dim version As String = "", shown As String = "", ink As Integer
         Ui.Run(Sub() f.MenuItem_HelpV.PerformClick(),
                [On](Of frmAbout)(Sub(a)
                                      version = a.LabelVersion.Text
@@ -116,6 +117,7 @@ Public Class LicenceTests
                Ui.Answer(DialogResult.OK), Ui.Answer(DialogResult.OK),
                [On](Of frmAbout)(Sub(a)
                                      shown = a.LabelSrial.Text
+                                     ink = App.Ink(a.LabelSrial, a.LabelSrial.ClientRectangle)
                                      a.Bt_OK.PerformClick()
                                  End Sub))
         Assert.Contains(SystemVer, version)
@@ -125,6 +127,8 @@ Public Class LicenceTests
         Assert.Equal(-1, SP_MODE)
         Assert.Equal("-1", File.ReadAllLines(Path.Combine(Bin, "AECPRO.KEY"))(1))
         Assert.False(f.計算ToolStripMenuItem.Enabled)
+        Assert.True(ink > 20, "the serial line is not drawn")
+        Assert.True(f.Enabled, "Form1 stays disabled after the About box")
         f.Dispose()
     End Sub
 
