@@ -100,7 +100,7 @@ Public Class AEC_GRID
     'テキストセルの値はここで描く（Mono は行の高さがフォントの 1 行より低いセルの文字を描かない）
     Protected Overrides Sub OnCellPainting(ByVal e As DataGridViewCellPaintingEventArgs)
         MyBase.OnCellPainting(e)
-        If e.Handled OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse Not TypeOf Rows(e.RowIndex).Cells(e.ColumnIndex) Is DataGridViewTextBoxCell Then Exit Sub
+        If e.Handled OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse Not TypeOf Columns(e.ColumnIndex) Is DataGridViewTextBoxColumn Then Exit Sub
         e.Paint(e.ClipBounds, e.PaintParts And Not DataGridViewPaintParts.ContentForeground)
         Dim a As Integer = e.CellStyle.Alignment     '&H222 中央、&H444 右、&H7 上、&H700 下
         Dim flags As TextFormatFlags = TextFormatFlags.NoClipping Or TextFormatFlags.NoPrefix Or
