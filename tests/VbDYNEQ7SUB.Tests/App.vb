@@ -33,15 +33,42 @@ Public Module App
         GetType(Form1).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {sender, EventArgs.Empty})
     End Sub
 
+    ''' 開いているファイル選択画面（まだなら Nothing）。Mono の画面は画像の縮小版を別スレッドで作り、ロックを持ったまま画面へ Invoke するので、フォルダを替える・閉じる時にそのロックを待つと止まる。
+    ''' そこで中身が来て（thumbCreator がある）そのスレッドが Invoke の外にいる時まで待ち、止めて描き直し先を画面から外してから返す
+    Public Function FileDialogForm() As Form
+        Const flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim d As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(w) w.GetType().Name = "DialogForm" AndAlso w.Visible)
+        If d Is Nothing Then Return Nothing
+        Dim view As Control = Ui.AllControls(d).First(Function(c) c.GetType().Name = "MWFFileView")
+        Dim creator As Object = view.GetType().GetField("thumbCreator", flags).GetValue(view)
+        If creator Is Nothing Then Return Nothing
+        Dim field = Function(name As String) creator.GetType().GetField(name, flags)
+        Dim lock As Object = field("lockobject").GetValue(creator)
+        If Not Threading.Monitor.TryEnter(lock) Then Return Nothing
+        Try
+            field("stopped").SetValue(creator, True)
+            field("control").SetValue(creator, New ListView())
+            field("thumbnailDelegate").SetValue(creator, [Delegate].CreateDelegate(field("thumbnailDelegate").FieldType, GetType(GC).GetMethod("KeepAlive")))
+        Finally
+            Threading.Monitor.Exit(lock)
+        End Try
+        Return d
+    End Function
+
     ''' ファイル選択画面で先にそのフォルダへ移り（画面の今のフォルダが無いと Mono の画面はメッセージを出して止まる）、
-    ''' パスを入れて 開く／保存 を押す
+    ''' その中身が来てから、パスを入れて 開く／保存 を押す
     Public Function FileStep(ByVal p As String) As Func(Of Boolean)
+        Dim moved As Boolean = False
         Return Function()
-                   Dim d As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(w) w.GetType().Name = "DialogForm" AndAlso w.Visible)
+                   Dim d As Form = FileDialogForm()
                    If d Is Nothing Then Return False
-                   Dim view As Control = Ui.AllControls(d).First(Function(c) c.GetType().Name = "MWFFileView")
-                   view.GetType().GetMethod("ChangeDirectory", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance, Nothing,
-                                            {GetType(Object), GetType(String), GetType(String)}, Nothing).Invoke(view, {Nothing, Path.GetDirectoryName(p), Nothing})
+                   If Not moved Then
+                       Dim view As Control = Ui.AllControls(d).First(Function(c) c.GetType().Name = "MWFFileView")
+                       view.GetType().GetMethod("ChangeDirectory", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance, Nothing,
+                                                {GetType(Object), GetType(String), GetType(String)}, Nothing).Invoke(view, {Nothing, Path.GetDirectoryName(p), Nothing})
+                       moved = True
+                       Return False
+                   End If
                    Ui.AllControls(d).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox)).Text = p
                    Ui.AllControls(d).OfType(Of Button)().First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
                    Return True

@@ -84,7 +84,7 @@ Public Class SaveFileTests
         Dim asked As Boolean = False
         Ui.Run(Sub() Handler(f, "MenuItem_Save_Click"),
                Function()
-                   Dim d As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(w) w.GetType().Name = "DialogForm" AndAlso w.Visible)
+                   Dim d As Form = FileDialogForm()
                    If d Is Nothing Then Return False
                    asked = True
                    d.Close()
