@@ -87,8 +87,7 @@ Friend Partial Class Form1
         Dim W_Cell7 As New DataGridViewTextBoxCell             'ID
 
         '新規行追加
-        R = DataGridView1.RowCount - 1
-        DataGridView1.Rows.Add()
+        R = DataGridView1.Rows.Add()
 
         '日付
         W_Cell0.Value = mdate
@@ -166,8 +165,7 @@ Friend Partial Class Form1
         Dim W_Cell6 As New DataGridViewTextBoxCell             'CODE
 
         '新規行追加
-        R = DataGridView2.RowCount - 1
-        DataGridView2.Rows.Add()
+        R = DataGridView2.Rows.Add()
 
         '日付
         W_Cell0.Value = mdate
@@ -211,6 +209,8 @@ Friend Partial Class Form1
 
         DataGridView1.Visible = False
         DataGridView2.Visible = False
+        DataGridView1.Rows.Clear()
+        DataGridView2.Rows.Clear()
 
         'プロキシ
         Dim ProxyUse As Boolean = False
@@ -360,7 +360,9 @@ Friend Partial Class Form1
             Next i
 
             DataGridView1.AllowUserToAddRows = False
-            DataGridView1.CurrentCell = DataGridView1.Item(0, 0)
+            If DataGridView1.RowCount > 0 Then
+                DataGridView1.CurrentCell = DataGridView1.Item(0, 0)
+            End If
 
         Catch ex As Net.WebException
             Dim msg As String
@@ -449,10 +451,10 @@ Friend Partial Class Form1
                     Lno = 0
                 End If
                 If Lno >= 0 Then
-                    If rtn.IndexOf("date") <> -1 Then
+                    If rtn.StartsWith("date") Then
                         u_date = rtn.Substring(rtn.IndexOf(",") + 1)
                         Lno += 1
-                    ElseIf rtn.IndexOf("code") <> -1 Then
+                    ElseIf rtn.StartsWith("code") Then
                         u_code = rtn.Substring(rtn.IndexOf(",") + 1)
                         Lno += 2
                     ElseIf rtn.IndexOf("title") <> -1 Then
@@ -473,7 +475,9 @@ Friend Partial Class Form1
             Next i
 
             DataGridView2.AllowUserToAddRows = False
-            DataGridView2.CurrentCell = DataGridView2.Item(0, 0)
+            If DataGridView2.RowCount > 0 Then
+                DataGridView2.CurrentCell = DataGridView2.Item(0, 0)
+            End If
 
         Catch ex As Net.WebException
             Dim msg As String
@@ -491,11 +495,13 @@ Friend Partial Class Form1
                 msg = msg & vbCrLf & "Status Description : " & CType(ex.Response, System.Net.HttpWebResponse).StatusDescription
             End If
 
+            MsgBox(msg, MsgBoxStyle.OkOnly, "サーバー通信エラー")
             System.Environment.ExitCode = 5
             Application.Exit()
 
             Exit Sub
         Catch ex As Exception
+            MsgBox("お知らせの取得ができませんでした." & vbCrLf & "[" & ex.Message & "]", MsgBoxStyle.OkOnly, "サーバー通信エラー")
             System.Environment.ExitCode = 5
             Application.Exit()
             Exit Sub
@@ -504,13 +510,17 @@ Friend Partial Class Form1
         End Try
 
         Dim cell As System.Windows.Forms.DataGridViewCell
-        cell = DataGridView1(0, 0)
-        cell.Style.SelectionBackColor = cell.InheritedStyle.BackColor
-        DataGridView1.CurrentCell = cell
+        If DataGridView1.RowCount > 0 Then
+            cell = DataGridView1(0, 0)
+            cell.Style.SelectionBackColor = cell.InheritedStyle.BackColor
+            DataGridView1.CurrentCell = cell
+        End If
 
-        cell = DataGridView2(0, 0)
-        cell.Style.SelectionBackColor = cell.InheritedStyle.BackColor
-        DataGridView2.CurrentCell = cell
+        If DataGridView2.RowCount > 0 Then
+            cell = DataGridView2(0, 0)
+            cell.Style.SelectionBackColor = cell.InheritedStyle.BackColor
+            DataGridView2.CurrentCell = cell
+        End If
 
         DataGridView1.Visible = True
         DataGridView2.Visible = True
@@ -846,6 +856,7 @@ Friend Partial Class Form1
                 msg = msg & vbCrLf & "Status Code : " & CType(ex.Response, System.Net.HttpWebResponse).StatusCode
                 msg = msg & vbCrLf & "Status Description : " & CType(ex.Response, System.Net.HttpWebResponse).StatusDescription
             End If
+            MsgBox(msg, MsgBoxStyle.OkOnly, "最新版へ更新")
             Button4.Visible = True
             Button3.Visible = True
             Button5.Visible = False
@@ -855,6 +866,7 @@ Friend Partial Class Form1
             Dim msg As String
             msg = "Setup.exeのダウンロードができませんでした." & vbCrLf & _
                    "[" & ex.Message & "]" & vbCrLf & "手動更新をご利用ください"
+            MsgBox(msg, MsgBoxStyle.OkOnly, "最新版へ更新")
             Button4.Visible = True
             Button3.Visible = True
             Button5.Visible = False
@@ -880,6 +892,7 @@ Friend Partial Class Form1
             Console.WriteLine("キャンセルされました。")
         ElseIf Not e.Error Is Nothing Then
             Console.WriteLine("エラー:{0}", e.Error.Message)
+            MsgBox("Setup.exeのダウンロードができませんでした." & vbCrLf & "[" & e.Error.Message & "]" & vbCrLf & "手動更新をご利用ください", MsgBoxStyle.OkOnly, "最新版へ更新")
             Exit Sub
         Else
             Console.WriteLine("ダウンロードが完了しました。")
