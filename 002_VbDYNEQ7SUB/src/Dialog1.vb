@@ -193,26 +193,35 @@ Public Class Dialog1
         Dim g As Graphics
         g = Graphics.FromImage(Pic_絶対加速度.Image)
         Call myPainting_絶対加速度(g)
+        g.Dispose()
         g = Graphics.FromImage(Pic_絶対加速度軸値.Image)
         Call myPainting_絶対加速度軸値(g)
+        g.Dispose()
 
         g = Graphics.FromImage(Pic_相対変位.Image)
         Call myPainting_相対変位(g)
+        g.Dispose()
         g = Graphics.FromImage(Pic_相対変位軸値.Image)
         Call myPainting_相対変位軸値(g)
+        g.Dispose()
 
         g = Graphics.FromImage(Pic_せん断応力.Image)
         Call myPainting_せん断応力(g)
+        g.Dispose()
         g = Graphics.FromImage(Pic_せん断応力軸値.Image)
         Call myPainting_せん断応力軸値(g)
+        g.Dispose()
 
         g = Graphics.FromImage(Pic_せん断ひずみ.Image)
         Call myPainting_せん断ひずみ(g)
+        g.Dispose()
         g = Graphics.FromImage(Pic_せん断ひずみ軸値.Image)
         Call myPainting_せん断ひずみ軸値(g)
+        g.Dispose()
 
         g = Graphics.FromImage(Pic_伝達関数.Image)
         Call myPainting_伝達関数(g)
+        g.Dispose()
         g = Graphics.FromImage(Pic_伝達関数軸値.Image)
         Call myPainting_伝達関数軸値(g)
 
@@ -878,7 +887,7 @@ Line_834:
         Else
             D = CInt(sheni_top * 0.5)
         End If
-        For i = CInt(sheni_bottom + D) To CInt(sheni_top - D) Step D
+        For i = CInt(sheni_bottom + D) To CInt(sheni_top) - 1 Step D
             plot_x0 = CInt(i * kokan_x)
             plot_x1 = CInt(i * kokan_x)
             plot_y0 = CInt((iTop - iTop) * kokan_y)
@@ -1179,7 +1188,8 @@ Line_834:
         Exit Sub
 Line_dd:
 
-        ' On a failed copy the directory is restored, and the dialog stays open without a message.
+        ' On a failed copy the error is shown, the directory is restored, and the dialog stays open.
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation + MsgBoxStyle.MsgBoxSetForeground, "確認")
         ChDrive(DYN_PATH)
         ChDir(DYN_PATH)
 
