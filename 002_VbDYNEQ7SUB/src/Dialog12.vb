@@ -11,7 +11,7 @@ Public Class Dialog12
     ''' (84,36)−(24,24) gives (60,12), and (30,150)−(24,24) gives (6,126).
     ''' </summary>
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
-        Dim myGraphics As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(Me.Pic_出力応答スペクトル軸値.Image)
+        Using myGraphics As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(Me.Pic_出力応答スペクトル軸値.Image)
         myGraphics.DrawImage(Pic_出力応答スペクトル.Image, New System.Drawing.Point(60, 12))
         myGraphics.DrawImage(Pic_出力応答スペクトル軸名称.Image, New System.Drawing.Point(6, 126))
         Pic_出力応答スペクトル軸値.Refresh()
@@ -22,7 +22,7 @@ Public Class Dialog12
         Else
             Pic_出力応答スペクトル軸値.Image.Save("加速度応答スペクトル3.BMP", System.Drawing.Imaging.ImageFormat.Bmp)
         End If
-        myGraphics.Dispose()
+        End Using
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
@@ -94,6 +94,7 @@ Public Class Dialog12
         ' because the plot drawing resets dfil.sbs and dfil.sb_gal when it finishes.
         Dim myGraphics As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(Me.Pic_出力応答スペクトル.Image)
         Call myPainting_出力応答スペクトル(myGraphics)
+        myGraphics.Dispose()
 
         myGraphics = System.Drawing.Graphics.FromImage(Me.Pic_出力応答スペクトル軸値.Image)
         Call myPainting_出力応答スペクトル軸値(myGraphics)
@@ -160,8 +161,8 @@ Public Class Dialog12
         ' Pixels per decade. For example, sp_max = 10 gives 380/(1−(−1)) = 190. The period sp_max
         ' maps to x = 380, and 0.1 maps to x = 0.
         v_grid = rang_width / (Math.Log10(sp_max) - Math.Log10(sp_min))
-        ' With sp_max1 = 1000 this is 380/(3−(−1)) = 95. The acceleration sp_max1 sits at y = 0.
-        h_grid = rang_width / (Math.Log10(sp_max1) - Math.Log10(sp_min1))
+        ' With sp_max1 = 1000 this is 378/(3−(−1)) = 94.5. The acceleration sp_max1 sits at y = 0.
+        h_grid = rang_height / (Math.Log10(sp_max1) - Math.Log10(sp_min1))
         Dim sb_gal2 As Double
         sb_gal2 = dfil.sb_gal
         If dfil.sbs_sw = 1 Then
@@ -209,7 +210,7 @@ Public Class Dialog12
             For j = 0 To (i - 1)
                 pts1(j) = pts(j)
             Next
-            g.FillPolygon(Brushes.MistyRose, pts1, Drawing2D.FillMode.Alternate)
+            If i > 0 Then g.FillPolygon(Brushes.MistyRose, pts1, Drawing2D.FillMode.Alternate)
             dfil.sb_gal = temp
         End If
 
@@ -265,7 +266,7 @@ Public Class Dialog12
         For j = 1 To (dacs.cnt - 1)
             ' Inserts the peak point into the polyline once, so the curve passes exactly through
             ' the marked peak.
-            If dacs.pit(j) > dfil.sbs And sbs_flg = False And dfil.sbs > 0.0001 Then
+            If dacs.pit(j) > dfil.sbs And sbs_flg = False And dfil.sbs > 0.0001 And dfil.sb_gal > 0 Then
                 v = rang_width - (Math.Log10(sp_max) - Math.Log10(dfil.sbs)) * v_grid
                 h = (Math.Log10(sp_max1) - Math.Log10(dfil.sb_gal)) * h_grid
                 g.DrawLine(p2, v_old, h_old, v, h)
@@ -279,7 +280,7 @@ Public Class Dialog12
             v_old = v
             h_old = h
         Next
-        If dfil.sbs > 0.0001 Then
+        If dfil.sbs > 0.0001 And dfil.sb_gal > 0 Then
             p2.Color = Color.Red
             ' The red marks run from the peak down to the bottom axis and left to the vertical
             ' axis.
@@ -379,13 +380,13 @@ Public Class Dialog12
         End If
 
         'X軸の値
-        x1 = rang_width - (Math.Log10(sp_max) - Math.Log10(dfil.sbs)) * v_grid
+        If dfil.sbs > 0.0001 Then x1 = rang_width - (Math.Log10(sp_max) - Math.Log10(dfil.sbs)) * v_grid
         y1 = rang_height
         Dim davg As String = Space(6 - Len(Format(dfil.sbs, "###0.000"))) & Format(dfil.sbs, "###0.000")
-        g.DrawString(davg, font2, Brushes.Red, x1 + 50, y1 + 17)
+        If dfil.sbs > 0.0001 Then g.DrawString(davg, font2, Brushes.Red, x1 + 50, y1 + 17)
 
         'y軸の値
-        h_grid = rang_width / (Math.Log10(sp_max1) - Math.Log10(sp_min1))
+        h_grid = rang_height / (Math.Log10(sp_max1) - Math.Log10(sp_min1))
         For i = -6 To 4
             searchValue = 10 ^ i
             If searchValue >= sp_min1 And searchValue <= sp_max1 Then
@@ -398,7 +399,7 @@ Public Class Dialog12
         g.DrawString("周期（秒）", font2, Brushes.Black, 230, 410)
 
         x1 = rang_width 'Pic_出力応答スペクトル.Width
-        y1 = (Math.Log10(sp_max1) - Math.Log10(dfil.sb_gal)) * h_grid
+        If dfil.sb_gal > 0 Then y1 = (Math.Log10(sp_max1) - Math.Log10(dfil.sb_gal)) * h_grid
         ' Fewer decimals for larger values. For example, 345.6 is shown as "   346" and 4.567 as "
         ' 4.57".
         If dfil.sb_gal > 100 Then
@@ -410,7 +411,7 @@ Public Class Dialog12
         ElseIf dfil.sb_gal > 1 Then
             davg = Space(6 - Len(Format(dfil.sb_gal, "###0.00"))) & Format(dfil.sb_gal, "###0.00")
             g.DrawString(davg, font2, Brushes.Red, 18, y1 + 6)
-        Else
+        ElseIf dfil.sb_gal > 0 Then
             davg = Space(6 - Len(Format(dfil.sb_gal, "###0.000"))) & Format(dfil.sb_gal, "###0.000")
             g.DrawString(davg, font2, Brushes.Red, 18, y1 + 6)
         End If
