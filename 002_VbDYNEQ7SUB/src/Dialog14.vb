@@ -71,6 +71,10 @@ Public Class Dialog14
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_002.Click
         '名前を付けて保存
         On Error GoTo Btn2_Err
+        If dwav_AS.dat.Length <= 1 Then
+            MsgBox("未計算の為、保存する波形はありません。", vbInformation, "名前を付けて保存")
+            Exit Sub
+        End If
         Form1.SaveFileDialog2.InitialDirectory = ""
         Form1.SaveFileDialog2.FileName = "無題.txt"
         Form1.SaveFileDialog2.Filter =
@@ -100,6 +104,7 @@ Public Class Dialog14
 ' Any error here only restores the working directory; no message is shown.
 Btn2_Err:
         '*****エラー時の処理*****
+        If writer IsNot Nothing Then writer.Close()
         ChDrive(DYN_PATH)
         ChDir(DYN_PATH)
     End Sub
@@ -244,17 +249,21 @@ Dialog14_Err2:
         Dim myGraphics As System.Drawing.Graphics
         myGraphics = System.Drawing.Graphics.FromImage(Pic_加速度時刻歴.Image)
         myPainting_加速度時刻歴(myGraphics)
+        myGraphics.Dispose()
 
         myGraphics = System.Drawing.Graphics.FromImage(Pic_加速度時刻歴軸値.Image)
         myPainting_加速度時刻歴軸値(myGraphics)
+        myGraphics.Dispose()
 
         myGraphics = System.Drawing.Graphics.FromImage(Pic_NS.Image)
         myPainting_NS(myGraphics)
+        myGraphics.Dispose()
         ' A one-element combined array means "no result", so both result panels draw blank until a
         ' correction runs again.
         ReDim dwav_AS.dat(0)
         myGraphics = System.Drawing.Graphics.FromImage(Pic_補正後時刻歴.Image)
         myPainting_補正後時刻歴(myGraphics)
+        myGraphics.Dispose()
         myGraphics = System.Drawing.Graphics.FromImage(Pic_補正後時刻歴軸値.Image)
         myPainting_補正後時刻歴軸値(myGraphics)
         myGraphics.Dispose()
@@ -1083,16 +1092,20 @@ Dialog14_Err2:
         Dim myGraphics As System.Drawing.Graphics
         myGraphics = System.Drawing.Graphics.FromImage(Pic_加速度時刻歴.Image)
         myPainting_加速度時刻歴(myGraphics)
+        myGraphics.Dispose()
 
         myGraphics = System.Drawing.Graphics.FromImage(Pic_加速度時刻歴軸値.Image)
         myPainting_加速度時刻歴軸値(myGraphics)
+        myGraphics.Dispose()
 
         myGraphics = System.Drawing.Graphics.FromImage(Pic_EW.Image)
         myPainting_EW(myGraphics)
+        myGraphics.Dispose()
         ' A one-element combined array marks "no result" for the result panels.
         ReDim dwav_AS.dat(0)
         myGraphics = System.Drawing.Graphics.FromImage(Pic_補正後時刻歴.Image)
         myPainting_補正後時刻歴(myGraphics)
+        myGraphics.Dispose()
         myGraphics = System.Drawing.Graphics.FromImage(Pic_補正後時刻歴軸値.Image)
         myPainting_補正後時刻歴軸値(myGraphics)
         myGraphics.Dispose()
@@ -1286,8 +1299,10 @@ Dialog14_Err3:
 
         myGraphics = System.Drawing.Graphics.FromImage(Pic_補正後時刻歴.Image)
         myPainting_補正後時刻歴(myGraphics)
+        myGraphics.Dispose()
         myGraphics = System.Drawing.Graphics.FromImage(Pic_補正後時刻歴軸値.Image)
         myPainting_補正後時刻歴軸値(myGraphics)
+        myGraphics.Dispose()
         '補正前の波形
         myGraphics = System.Drawing.Graphics.FromImage(Pic_加速度時刻歴軸値.Image)
         ' The accel wave picture box sits at (72,42) and its axis panel at (16,15), an offset of
@@ -1297,11 +1312,13 @@ Dialog14_Err3:
         ' the positions the axis routines use for their ticks, so moving either control in the
         ' designer breaks the alignment.
         myGraphics.DrawImage(Pic_NS.Image, New Point(56, 27))
+        myGraphics.Dispose()
         Pic_加速度時刻歴軸値.Refresh()
         Pic_加速度時刻歴軸値.Image.Save("補正前の波形1.BMP", System.Drawing.Imaging.ImageFormat.Bmp)
 
         myGraphics = System.Drawing.Graphics.FromImage(Pic_加速度時刻歴軸値.Image)
         myGraphics.DrawImage(Pic_EW.Image, New Point(56, 27))
+        myGraphics.Dispose()
         Pic_加速度時刻歴軸値.Refresh()
         Pic_加速度時刻歴軸値.Image.Save("補正前の波形2.BMP", System.Drawing.Imaging.ImageFormat.Bmp)
         '補正後
@@ -1484,16 +1501,20 @@ Dialog14_Err9:
 
         myGraphics = System.Drawing.Graphics.FromImage(Pic_補正後時刻歴.Image)
         myPainting_補正後時刻歴(myGraphics)
+        myGraphics.Dispose()
         myGraphics = System.Drawing.Graphics.FromImage(Pic_補正後時刻歴軸値.Image)
         myPainting_補正後時刻歴軸値(myGraphics)
+        myGraphics.Dispose()
         '補正前の波形
         myGraphics = System.Drawing.Graphics.FromImage(Pic_加速度時刻歴軸値.Image)
         myGraphics.DrawImage(Pic_NS.Image, New Point(56, 27))
+        myGraphics.Dispose()
         Pic_加速度時刻歴軸値.Refresh()
         Pic_加速度時刻歴軸値.Image.Save("補正前の波形1.BMP", System.Drawing.Imaging.ImageFormat.Bmp)
 
         myGraphics = System.Drawing.Graphics.FromImage(Pic_加速度時刻歴軸値.Image)
         myGraphics.DrawImage(Pic_EW.Image, New Point(56, 27))
+        myGraphics.Dispose()
         Pic_加速度時刻歴軸値.Refresh()
         Pic_加速度時刻歴軸値.Image.Save("補正前の波形2.BMP", System.Drawing.Imaging.ImageFormat.Bmp)
         '補正後
@@ -1797,6 +1818,7 @@ Dialog14_Err9:
         ' velocity image was already saved as 補正後の波形1.BMP above, so this step must stay after that
         ' save.
         dwav_AS.tim = dwav_EW.tim
+        xmax = 0
         dwav_AS.max_sw = 0
         dwav_AS.title = CStr(psiMax)
         psi = psiMax
