@@ -18,8 +18,8 @@ Public Class Dialog15
     ''' </summary>
     Dim dat() As Double
     ''' <summary>
-    ''' Per-wave maximum absolute stress for the 0.65 count, one entry per counted wave, in 100
-    ''' fixed slots.
+    ''' Per-wave maximum absolute stress for the 0.65 count, one entry per counted wave, starting
+    ''' with 100 slots and grown as needed.
     ''' </summary>
     Dim peek(99) As Double
     Dim pcnt As Integer
@@ -113,6 +113,7 @@ Public Class Dialog15
             ' 2021/04/22
             Fname = "STRAS.TXT"
             fp = My.Computer.FileSystem.OpenTextFileReader(Fname, System.Text.Encoding.GetEncoding("UTF-8"))
+            Try
             ' Skips one header line per layer before the time-step records.
             For i = 0 To dcnt.cal_ns - 1
                 buf = fp.ReadLine
@@ -120,18 +121,23 @@ Public Class Dialog15
 
             col = no
             ' Each time step is one line, or two when there are more than 50 layers, in which case
-            ' the field is taken from the second line.
+            ' layers above 50 are taken from the second line.
             For kk = 0 To twav.ws - 1
                 buf = fp.ReadLine
                 If dcnt.cal_ns > 50 Then
-                    buf = fp.ReadLine
-                    col = no - 50
+                    Dim buf2 As String = fp.ReadLine
+                    If no > 50 Then
+                        buf = buf2
+                        col = no - 51
+                    End If
                 End If
                 ' Fields are 12 characters wide, and field col starts at character 12*col+1; for
                 ' example, col 3 reads characters 37 to 48.
                 dat(kk) = Val(Mid(buf, (12 * col) + 1, 12))
             Next
-            fp.Close()
+            Finally
+                fp.Close()
+            End Try
         Else
             '----↓Ver702 FLIP INSERT↓-------------------------
             For instresu = 0 To dsou_cnt_F - 1
@@ -162,6 +168,7 @@ Public Class Dialog15
 
         g = Graphics.FromImage(Pic_せん断時刻歴.Image)
         myPainting_せん断時刻歴(g)
+        g.Dispose()
         g = Graphics.FromImage(Pic_せん断時刻歴軸値.Image)
         myPainting_せん断時刻歴軸値(g)
         g.Dispose()
@@ -170,6 +177,7 @@ Public Class Dialog15
     Private Sub myPainting_せん断時刻歴(ByVal g As System.Drawing.Graphics)
         Dim pen1 As New System.Drawing.Pen(System.Drawing.Color.Black)
         Dim font1 As New System.Drawing.Font("ＭＳ ゴシック", 9)
+        Try
         Dim i As Integer
         Dim l As Double
         Dim m As Double
@@ -347,6 +355,7 @@ Public Class Dialog15
                 If Math.Abs(peekd) * 0.65 <= Math.Abs(dat(i)) And Not markFlag Then
                     markFlag = True
                     mcnt += 1       ' 0.65τmaxの波数カウント
+                    If mcnt > peek.Length Then ReDim Preserve peek(mcnt - 1)
                     peek(mcnt - 1) = Math.Abs(dat(i))
                 End If
                 ' The reset comes before the peak update, so the sample just before a zero
@@ -381,12 +390,17 @@ Public Class Dialog15
             pen1.DashStyle = Drawing2D.DashStyle.Solid
         End If
         Pic_せん断時刻歴.Refresh()
+        Finally
+            pen1.Dispose()
+            font1.Dispose()
+        End Try
 
     End Sub
 
     Private Sub myPainting_せん断時刻歴軸値(ByVal g As System.Drawing.Graphics)
         Dim pen1 As New System.Drawing.Pen(System.Drawing.Color.Black)
         Dim font1 As New System.Drawing.Font("ＭＳ ゴシック", 9)
+        Try
         Dim i As Integer
         Dim l As Double
         Dim m As Double
@@ -527,6 +541,10 @@ Public Class Dialog15
         g.DrawLine(pen1, 73, 269, 753, 269)
 
         Pic_せん断時刻歴軸値.Refresh()
+        Finally
+            pen1.Dispose()
+            font1.Dispose()
+        End Try
 
     End Sub
 
