@@ -445,8 +445,10 @@ L0:
         ' Graphics objects from FromImage draw into the bitmaps created in Dialog16_Load.
         g = System.Drawing.Graphics.FromImage(Pic_加速度時刻歴.Image)
         myPainting_加速度時刻歴(g)
+        g.Dispose()
         g = System.Drawing.Graphics.FromImage(Pic_加速度時刻歴軸値.Image)
         myPainting_加速度時刻歴軸値(g)
+        g.Dispose()
         '
 
         ReDim dwav_AS.dat(0)
@@ -456,6 +458,7 @@ L0:
         ReDim pit(0)
         g = System.Drawing.Graphics.FromImage(Pic_入力応答スペクトル.Image)
         myPainting_入力応答スペクトル(g)
+        g.Dispose()
         g = System.Drawing.Graphics.FromImage(Pic_入力応答スペクトル軸値.Image)
         myPainting_入力応答スペクトル軸値(g)
         g.Dispose()
@@ -470,10 +473,11 @@ L0:
         End If
 ' Reached by read errors or a failed check. The record summary in dwav is reset.
 L1:
-        fp.Close()
+        If fp IsNot Nothing Then fp.Close()
         MsgBox("波形ﾌｧｲﾙが読み込み出来ません。",
             MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground, "異常終了")
         dcnt.ws = 0
+        dcnt.wsns = 0
         dwav.max_tim = 0
         dwav.max = 0
         dwav.max_wav = 0
@@ -486,6 +490,7 @@ L2:
         MsgBox("32768件以上の波形ﾌｧｲﾙは読み込み出来ません。",
             MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground, "異常終了")
         dcnt.ws = 0
+        dcnt.wsns = 0
         dwav.max_tim = 0
         dwav.max = 0
         dwav.max_wav = 0
@@ -692,6 +697,7 @@ L3:
 
         g = System.Drawing.Graphics.FromImage(Pic_入力応答スペクトル.Image)
         myPainting_入力応答スペクトル(g)
+        g.Dispose()
         g = System.Drawing.Graphics.FromImage(Pic_入力応答スペクトル軸値.Image)
         myPainting_入力応答スペクトル軸値(g)
         g.Dispose()
@@ -915,6 +921,7 @@ ER1:
             Dim g As System.Drawing.Graphics
             g = System.Drawing.Graphics.FromImage(Pic_入力応答スペクトル.Image)
             myPainting_入力応答スペクトル(g)
+            g.Dispose()
             g = System.Drawing.Graphics.FromImage(Pic_入力応答スペクトル軸値.Image)
             myPainting_入力応答スペクトル軸値(g)
             g.Dispose()
@@ -955,6 +962,7 @@ ER1:
         '
         Exit Sub
 L0:
+        If fp IsNot Nothing Then fp.Close()
         ChDrive(DYN_PATH)
         ChDir(DYN_PATH)
     End Sub
@@ -985,6 +993,7 @@ L0:
         Pic_加速度時刻歴軸値.Refresh()
         'Bitmapファイルに書き出してみる
         Pic_加速度時刻歴軸値.Image.Save("補正前の波形.BMP", Imaging.ImageFormat.Bmp)
+        g2.Dispose()
 
         '入力応答スペクトルの合成は入力応答スペクトル軸値に行う
         Dim gx As System.Drawing.Graphics
