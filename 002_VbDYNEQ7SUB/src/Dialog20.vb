@@ -162,8 +162,10 @@ L0:
         lbl_title.Text = filenamew_nowave
         Dim gra As Graphics = Graphics.FromImage(Pic_加速度時刻歴.Image)
         Call myPainting_加速度時刻歴(gra)
+        gra.Dispose()
         gra = Graphics.FromImage(Pic_加速度時刻歴軸値.Image)
         Call myPainting_加速度時刻歴軸値(gra)
+        gra.Dispose()
 
         ' Clearing the spectrum and setting cnt = 0 makes the spectrum plot draw only its grid and
         ' frame.
@@ -174,6 +176,7 @@ L0:
 
         gra = Graphics.FromImage(Pic_出力フーリエスペクトル.Image)
         Call myPainting_出力フーリエスペクトル(gra)
+        gra.Dispose()
         gra = Graphics.FromImage(Pic_出力フーリエスペクトル軸値.Image)
         Call myPainting_出力フーリエスペクトル軸値(gra)
         gra.Dispose()
@@ -195,6 +198,7 @@ L1:
         MsgBox("波形ﾌｧｲﾙが読み込み出来ません。", vbCritical + vbMsgBoxSetForeground, "異常終了")
 
         dcnt.ws = 0
+        dcnt.wsns = 0
         dwav.max_tim = 0
         dwav.max = 0
         dwav.max_wav = 0
@@ -210,6 +214,7 @@ L2:
         MsgBox("32768件以上の波形ﾌｧｲﾙは読み込み出来ません。", vbCritical + vbMsgBoxSetForeground, "異常終了")
 
         dcnt.ws = 0
+        dcnt.wsns = 0
         dwav.max_tim = 0
         dwav.max = 0
         dwav.max_wav = 0
@@ -490,6 +495,7 @@ L1:
         gra.DrawImage(Pic_加速度時刻歴.Image, New Point(56, 27))
         Pic_加速度時刻歴軸値.Refresh()
         Pic_加速度時刻歴軸値.Image.Save("補正前の波形.BMP", System.Drawing.Imaging.ImageFormat.Bmp)
+        gra.Dispose()
 
         '２－２．計算時刻歴波形の軸
         gra = Graphics.FromImage(Pic_出力フーリエスペクトル軸値.Image)
@@ -627,6 +633,7 @@ L1:
         strA.Close()
         gra = Graphics.FromImage(Pic_出力フーリエスペクトル.Image)
         Call myPainting_出力フーリエスペクトル(gra)
+        gra.Dispose()
         gra = Graphics.FromImage(Pic_出力フーリエスペクトル軸値.Image)
         Call myPainting_出力フーリエスペクトル軸値(gra)
         gra.Dispose()
@@ -657,6 +664,10 @@ L1:
         strB.Close()
         Exit Sub
 L0:
+        If strA IsNot Nothing Then strA.Close()
+        If strB IsNot Nothing Then strB.Close()
+        Me.Enabled = True
+        Me.Activate()
         MsgBox(bingo, vbExclamation, "エラー")
 
 
@@ -853,6 +864,7 @@ L1:
         If Me.Visible = True Then
             Dim gra As Graphics = Graphics.FromImage(Pic_出力フーリエスペクトル.Image)
             Call myPainting_出力フーリエスペクトル(gra)
+            gra.Dispose()
             gra = Graphics.FromImage(Pic_出力フーリエスペクトル軸値.Image)
             Call myPainting_出力フーリエスペクトル軸値(gra)
             gra.Dispose()
@@ -864,6 +876,7 @@ L1:
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Dim FileName1 As String
         Dim i As Long
+        Dim strB As System.IO.StreamWriter = Nothing
         On Error GoTo L0
         With Form1
             .SaveFileDialog2.InitialDirectory = ""
@@ -875,7 +888,8 @@ L1:
             FileName1 = .SaveFileDialog2.FileName
 
         End With
-        With My.Computer.FileSystem.OpenTextFileWriter(FileName1, False, System.Text.Encoding.GetEncoding("shift_jis"))
+        strB = My.Computer.FileSystem.OpenTextFileWriter(FileName1, False, System.Text.Encoding.GetEncoding("shift_jis"))
+        With strB
 
             .WriteLine("加速度フーリエスペクトル")
             ' With cnt = 0 only the heading line is written.
@@ -888,6 +902,8 @@ L1:
 
         Exit Sub
 L0:
+        If strB IsNot Nothing Then strB.Close()
+        MsgBox(FileName1 & "を作成できませんでした", vbExclamation + vbMsgBoxSetForeground, "エラー")
 
         ChDrive(DYN_PATH)
         ChDir(DYN_PATH)
