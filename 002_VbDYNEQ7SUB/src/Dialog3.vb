@@ -11,10 +11,12 @@ Public Class Dialog3
     Dim FLIP_mode As Boolean
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
-        ' Val reads leading digits only, so non-numeric text counts as 0 and passes; the small
-        ' tolerance lets "-0.000" through.
+        ' Val reads leading digits only, so non-numeric text counts as 0 and passes this sign
+        ' check; the small tolerance lets "-0.000" through.
         If Val(Me.TextBox3.Text) < -0.0000001 Then
             MsgBox("波形の最大値は絶対値で設定します。", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, "注意")
+        ElseIf Me.CheckBox1.Checked And Math.Abs(Math.Abs(Val(Me.TextBox3.Text)) - dwav_F.max) >= 0.001 Then
+            MsgBox("波形の最大値は0より大きく2500未満で設定します。", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, "注意")
         Else
 
             ' Changes the process-wide current drive and directory, not just this dialog's, before
@@ -93,9 +95,11 @@ Public Class Dialog3
         FLIP_WAV_ERR = Label1.Visible
         Dim g As Graphics = Graphics.FromImage(Pic_加速度時刻歴.Image)
         myPainting_加速度時刻歴(g)
+        g.Dispose()
 
         g = Graphics.FromImage(Pic_加速度時刻歴軸値.Image)
         myPainting_加速度時刻歴軸値(g)
+        g.Dispose()
 
     End Sub
     Private Sub myPainting_加速度時刻歴(ByVal g As Graphics)
@@ -114,7 +118,10 @@ Public Class Dialog3
         g.Clear(Color.White)
         Me.Pic_加速度時刻歴.Refresh()
         ' Fewer than two samples gives no line segment, so only the cleared box remains.
-        If dcnt_F.ws <= 1 Then Exit Sub
+        If dcnt_F.ws <= 1 Then
+            myPen.Dispose() : fn1.Dispose()
+            Exit Sub
+        End If
         ymax = 0 : yy_gmax = 0.0
         For ii = 0 To dcnt_F.ws - 1
             ' ymax is Integer, so the peak is rounded to whole gal, e.g. 345.6 becomes 346.
@@ -124,7 +131,7 @@ Public Class Dialog3
         If dwav_F.max_sw = 1 Then
             ' zz stretches every sample so the plotted peak equals the requested one, e.g. peak
             ' 250 with max 500 gives zz = 2.
-            zz = dwav_F.max / ymax
+            If ymax <> 0 Then zz = dwav_F.max / ymax
             ymax = dwav_F.max
         End If
         ' yy_gmax is the first multiple of 100 strictly above ymax: 345 gives 400, 400 gives 500.
@@ -188,6 +195,7 @@ Public Class Dialog3
             End If
             Me.Pic_加速度時刻歴.Refresh()
         End If
+        myPen.Dispose() : fn1.Dispose()
     End Sub
     Private Sub myPainting_加速度時刻歴軸値(ByVal g As Graphics)
         Dim ii As Integer
@@ -207,7 +215,10 @@ Public Class Dialog3
         g.DrawLine(myPen, CInt(775), CInt(309), CInt(0), CInt(309))
         g.DrawLine(myPen, CInt(0), CInt(309), CInt(0), CInt(0))
         Me.Pic_加速度時刻歴軸値.Refresh()
-        If dcnt_F.ws <= 1 Then Exit Sub
+        If dcnt_F.ws <= 1 Then
+            myPen.Dispose() : myPen2.Dispose()
+            Exit Sub
+        End If
         ymax = 0 : yy_gmax = 0.0
         For ii = 0 To dcnt_F.ws - 1
             If ymax < Math.Abs(dwav_F.dat(ii)) Then ymax = Math.Abs(dwav_F.dat(ii))
@@ -248,7 +259,10 @@ Public Class Dialog3
         tx = 65
         ty = 65 + 204
         ' tt = 0 leaves the axes empty, matching the empty plot.
-        If (tt = 0) Then Exit Sub
+        If (tt = 0) Then
+            myPen.Dispose() : myPen2.Dispose()
+            Exit Sub
+        End If
         fn1 = New Font("ＭＳ ゴシック", 9)
         For ii = 0 To tt Step 10
             ' 73 lines up with the plot: its box sits 68 px right of this one and draws from x =
@@ -302,6 +316,7 @@ Public Class Dialog3
         g.DrawLine(myPen, 65, 32, 65, 65 + 197)
         g.DrawLine(myPen, 73, 269, 73 + 680, 69 + 200)
         Me.Pic_加速度時刻歴軸値.Refresh()
+        myPen.Dispose() : myPen2.Dispose() : fn1.Dispose()
 
     End Sub
 
@@ -320,12 +335,14 @@ Public Class Dialog3
         Dim g As Graphics
         g = Graphics.FromImage(Pic_加速度時刻歴.Image)
         myPainting_加速度時刻歴(g)
+        g.Dispose()
         g = Graphics.FromImage(Pic_加速度時刻歴軸値.Image)
         myPainting_加速度時刻歴軸値(g)
+        g.Dispose()
         If Me.CheckBox1.Checked Then
             If Math.Abs(Math.Abs(FLIP_WAVE(0)) - Math.Abs(dwav_F.max)) < 0.0001 Then
                 Me.TextBox2.ForeColor = ColorTranslator.FromOle(QBColor(9))
-                Me.Label1.Visible = False
+                Me.Label1.Visible = CountOrIntervalDiffers()
             Else
                 Me.TextBox2.ForeColor = ColorTranslator.FromOle(QBColor(12))
                 Me.Label1.Visible = True
@@ -333,13 +350,14 @@ Public Class Dialog3
         Else
             If Math.Abs(Math.Abs(FLIP_WAVE(0)) - Math.Abs(dwav_F.max_wav)) < 0.0001 Then
                 Me.TextBox2.ForeColor = ColorTranslator.FromOle(QBColor(9))
-                Me.Label1.Visible = False
+                Me.Label1.Visible = CountOrIntervalDiffers()
             Else
                 Me.TextBox2.ForeColor = ColorTranslator.FromOle(QBColor(12))
                 Me.Label1.Visible = True
             End If
 
         End If
+        FLIP_WAV_ERR = Me.Label1.Visible
     End Sub
 
     Private Sub TextBox3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox3.TextChanged
@@ -350,20 +368,26 @@ Public Class Dialog3
             Dim g As Graphics
             g = Graphics.FromImage(Pic_加速度時刻歴.Image)
             myPainting_加速度時刻歴(g)
+            g.Dispose()
             g = Graphics.FromImage(Pic_加速度時刻歴軸値.Image)
             myPainting_加速度時刻歴軸値(g)
+            g.Dispose()
         End If
         ' Unlike the checkbox handler, the signed text is compared here.
         If Math.Abs(FLIP_WAVE(0) - Val(Me.TextBox3.Text)) < 0.0001 Then
             Me.TextBox2.ForeColor = ColorTranslator.FromOle(QBColor(9))
-            ' Only the sample count is rechecked before clearing the warning.
-            If FLIP_WAVE(1) = dcnt_F.ws Then Me.Label1.Visible = False
+            ' The sample count and interval are rechecked before clearing the warning.
+            Me.Label1.Visible = CountOrIntervalDiffers()
         Else
             Me.TextBox2.ForeColor = ColorTranslator.FromOle(QBColor(12))
             Me.Label1.Visible = True
         End If
         FLIP_WAV_ERR = Me.Label1.Visible
     End Sub
+
+    Private Function CountOrIntervalDiffers() As Boolean
+        Return FLIP_mode AndAlso (FLIP_WAVE(1) <> dcnt_F.ws OrElse FLIP_WAVE(2) <> dwav_F.tim)
+    End Function
 
     Private Sub TextBox3_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBox3.MouseDown
         Dim tx As System.Windows.Forms.TextBox = CType(sender, System.Windows.Forms.TextBox)
