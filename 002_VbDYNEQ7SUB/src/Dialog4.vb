@@ -41,6 +41,7 @@ Public Class Dialog4
         ' The file names are relative, so they land in DYN_PATH only because of the ChDir above.
         ' Btn_0502_Click restores the directory for the same reason.
         Pic_出力フーリエスペクトル軸値.Image.Save("加速度フーリエスペクトル1F.BMP", Imaging.ImageFormat.Bmp)
+        Graf.Dispose()
 
         ' Same rule as above: the plot at (84,40) inside the axis box at (16,13) gives (68,27).
         ' Drawing into the axis bitmap changes it in place, which only works because the form
@@ -49,6 +50,7 @@ Public Class Dialog4
         Graf.DrawImage(Pic_加速度時刻歴.Image, New Point(68, 27))
         Pic_加速度時刻歴軸値.Refresh()
         Pic_加速度時刻歴軸値.Image.Save("地表面加速度波形1F.BMP", Imaging.ImageFormat.Bmp)
+        Graf.Dispose()
 
         ' Hiding first keeps the chart swap below off screen. It also stops Txt_0506_TextChanged
         ' from repainting, since that handler only draws while Visible.
@@ -60,9 +62,11 @@ Public Class Dialog4
         Dim gr As Graphics
         gr = Graphics.FromImage(Me.Pic_加速度時刻歴.Image)
         myPainting_加速度時刻歴2(gr)
+        gr.Dispose()
 
         gr = Graphics.FromImage(Me.Pic_加速度時刻歴軸値.Image)
         myPainting_加速度時刻歴軸値2(gr)
+        gr.Dispose()
 
         Graf = Graphics.FromImage(Pic_加速度時刻歴軸値.Image)
         Graf.DrawImage(Pic_加速度時刻歴.Image, New Point(68, 27))
@@ -125,37 +129,48 @@ Public Class Dialog4
         Dim gr As Graphics
         gr = Graphics.FromImage(Me.Pic_加速度時刻歴.Image)
         myPainting_加速度時刻歴(gr)
+        gr.Dispose()
 
         gr = Graphics.FromImage(Me.Pic_加速度時刻歴軸値.Image)
         myPainting_加速度時刻歴軸値(gr)
+        gr.Dispose()
 
 
         gr = Graphics.FromImage(Me.Pic_出力フーリエスペクトル.Image)
         myPainting_出力フーリエスペクトル(gr)
+        gr.Dispose()
 
         gr = Graphics.FromImage(Me.Pic_出力フーリエスペクトル軸値.Image)
         myPainting_出力フーリエスペクトル軸値(gr)
+        gr.Dispose()
 
         gr = Graphics.FromImage(Me.Pic_絶対加速度.Image)
         myPainting_絶対加速度(gr)
+        gr.Dispose()
 
         gr = Graphics.FromImage(Me.Pic_絶対加速度軸値.Image)
         myPainting_絶対加速度軸値(gr)
+        gr.Dispose()
 
         gr = Graphics.FromImage(Me.Pic_相対変位.Image)
         myPainting_相対変位(gr)
+        gr.Dispose()
 
         gr = Graphics.FromImage(Me.Pic_相対変位軸値.Image)
         myPainting_相対変位軸値(gr)
+        gr.Dispose()
 
         gr = Graphics.FromImage(Me.Pic_せん断応力.Image)
         myPainting_せん断応力(gr)
+        gr.Dispose()
 
         gr = Graphics.FromImage(Me.Pic_せん断応力軸値.Image)
         myPainting_せん断応力軸値(gr)
+        gr.Dispose()
 
         gr = Graphics.FromImage(Me.Pic_せん断ひずみ.Image)
         myPainting_せん断ひずみ(gr)
+        gr.Dispose()
 
         gr = Graphics.FromImage(Me.Pic_せん断ひずみ軸値.Image)
         myPainting_せん断ひずみ軸値(gr)
@@ -1312,7 +1327,7 @@ continu4:
         Dim W2 As Double
         temp = 0
 
-        For i = 0 To dcnt_F.ws - 1
+        For i = 0 To twav_F.ws - 1
             If temp < Math.Abs(twav_F.dat(i)) Then temp = Math.Abs(twav_F.dat(i))
         Next
 
@@ -1421,9 +1436,11 @@ continu4:
         If Me.Visible Then
             Dim Graf As Graphics
             Graf = Graphics.FromImage(Me.Pic_加速度時刻歴.Image)
+            Graf.Dispose()
             '図のクリア
             Graf = Graphics.FromImage(Me.Pic_出力フーリエスペクトル.Image)
             myPainting_出力フーリエスペクトル(Graf)
+            Graf.Dispose()
             '軸値を描く
             Graf = Graphics.FromImage(Me.Pic_出力フーリエスペクトル軸値.Image)
             myPainting_出力フーリエスペクトル軸値(Graf)
@@ -1465,7 +1482,7 @@ continu4:
         scale_w = 1.0#
         '指定波形のとき
         If dwav_F.max_sw = 1 Then
-            scale_w = dwav_F.max / temp
+            If temp <> 0 Then scale_w = dwav_F.max / temp
             temp = dwav_F.max
         End If
 
@@ -1576,7 +1593,7 @@ continu4:
         scale_w = 1
         '指定波形のとき
         If dwav_F.max_sw = 1 Then
-            scale_w = dwav_F.max / temp
+            If temp <> 0 Then scale_w = dwav_F.max / temp
             temp = dwav_F.max
         End If
 
