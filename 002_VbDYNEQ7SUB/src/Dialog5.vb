@@ -44,6 +44,7 @@ Public Class Dialog5
             g = Graphics.FromImage(Pic_せん断時刻歴軸値.Image)
             ' (68, 27) is the curve box's position inside the axis picture.
             g.DrawImage(Pic_せん断時刻歴.Image, New Point(68, 27))
+            g.Dispose()
             Pic_せん断時刻歴軸値.Refresh()
 
             Pic_せん断時刻歴軸値.Image.Save("せん断応力時刻歴" & Format((i + 1), "000") _
@@ -596,6 +597,7 @@ Public Class Dialog5
 
         g = Graphics.FromImage(Pic_液状化予測.Image)
         myPainting_液状化予測(g)
+        g.Dispose()
 
         g = Graphics.FromImage(Pic_液状化予測軸値.Image)
         myPainting_液状化予測軸値(g)
@@ -1046,6 +1048,7 @@ Public Class Dialog5
         Dim g As Graphics
         g = Graphics.FromImage(Pic_せん断時刻歴.Image)
         myPainting_せん断時刻歴(g)
+        g.Dispose()
 
         g = Graphics.FromImage(Pic_せん断時刻歴軸値.Image)
         myPainting_せん断時刻歴軸値(g)
@@ -1079,6 +1082,8 @@ Public Class Dialog5
         Pic_せん断時刻歴.Refresh()
 
         If (dcnt_F.ws <= 1) Then
+            txtType.Dispose()
+            Pens.Dispose()
             Exit Sub
         End If
         
@@ -1216,11 +1221,12 @@ Public Class Dialog5
                 Dim kbn As Boolean, wv_cnt As Integer
                 kbn = False : wv_cnt = 0
                 ' Counts half-waves reaching 0.65 of |peak| over the whole record and keeps the
-                ' largest |value| of each in peek. peek has 100 slots.
+                ' largest |value| of each in peek, which is enlarged when needed.
                 For wv = 0 To twav_F.ws - 1
                     If Math.Abs(max_val) * 0.65 <= Math.Abs(dat(wv)) And kbn = False Then
                         kbn = True
                         wv_cnt = wv_cnt + 1
+                        If wv_cnt > peek.Length Then ReDim Preserve peek(wv_cnt - 1)
                         peek(wv_cnt - 1) = Math.Abs(dat(wv))
                     End If
                     If wv < twav_F.ws - 1 Then
@@ -1258,6 +1264,8 @@ Public Class Dialog5
             End If
             Pic_せん断時刻歴.Refresh()
         End If
+        txtType.Dispose()
+        Pens.Dispose()
     End Sub
 
     ''' <summary>
@@ -1289,6 +1297,8 @@ Public Class Dialog5
         Pic_せん断時刻歴軸値.Refresh()
 
         If (dcnt_F.ws <= 1) Then
+            txtType.Dispose()
+            Pens.Dispose()
             Exit Sub
         End If
         max = 0
@@ -1395,6 +1405,8 @@ Public Class Dialog5
             g.DrawLine(Pens, 73, 269, 753, 269)
             Pic_せん断時刻歴軸値.Refresh()
         End If
+        txtType.Dispose()
+        Pens.Dispose()
     End Sub
 
 
@@ -1491,7 +1503,8 @@ Public Class Dialog5
         Dim FOut As System.IO.StreamWriter
         Dim no As Integer
 
-        ' Cancel and any error jump to L0, which only restores the working directory.
+        ' Cancel and any error jump to L0, which reports any error, closes the file and restores
+        ' the working directory.
         On Error GoTo L0
 
         Form1.SaveFileDialog2.InitialDirectory = ""
@@ -1518,10 +1531,11 @@ Public Class Dialog5
             dat = Format(twav_F.tim * wv, "0.000")
 
             For no = 0 To dcnt_F.cal_ns - 1
-                ' Takes the first layer index whose depth test is at most 0.0001.
-                mt_no = -1
+                ' Takes the first layer index whose depth test exceeds 0.0001, or dsou_cnt_F if
+                ' none does, as stras_read does.
+                mt_no = dsou_cnt_F
                 For i = 0 To dsou_cnt_F - 1
-                    If (dsou_F(0).hl - deki_F(no).snd - mslv_F(i + 1)) <= 0.0001 Then
+                    If (dsou_F(0).hl - deki_F(no).snd - mslv_F(i + 1)) > 0.0001 Then
                         mt_no = i
                         Exit For
                     End If
@@ -1538,7 +1552,9 @@ Public Class Dialog5
 
         Exit Sub
 
-L0:     ChDrive(DYN_PATH)
+L0:     If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.MsgBoxSetForeground Or MsgBoxStyle.Exclamation, "確認")
+        If FOut IsNot Nothing Then FOut.Close()
+        ChDrive(DYN_PATH)
         ChDir(DYN_PATH)
 
     End Sub
