@@ -30,6 +30,7 @@ Partial Public Class Dialog6
         ' The plot is drawn into the axis bitmap before saving, so each file holds one combined
         ' picture, and the axis bitmap stays altered afterwards.
         Pic_出力フーリエスペクトル軸値.Image.Save("加速度フーリエスペクトル2F.BMP", Imaging.ImageFormat.Bmp)
+        g.Dispose()
         g = Graphics.FromImage(Pic_加速度時刻歴軸値.Image)
         ' (68,27) is the plot location (84,40) minus the axis box location (16,13).
         g.DrawImage(Pic_加速度時刻歴.Image, New Point(68, 27))
@@ -37,6 +38,7 @@ Partial Public Class Dialog6
 
 
         Pic_加速度時刻歴軸値.Image.Save("地表面加速度波形2F.BMP", Imaging.ImageFormat.Bmp)
+        g.Dispose()
         g = Graphics.FromImage(Pic_フィルター軸値.Image)
         ' (48,6) is the plot location (540,42) minus the axis box location (492,36).
         g.DrawImage(Pic_フィルター形状.Image, New Point(48, 6))
@@ -79,14 +81,19 @@ Partial Public Class Dialog6
 
         g = Graphics.FromImage(Pic_加速度時刻歴.Image)
         myPainting_加速度時刻歴(g)
+        g.Dispose()
         g = Graphics.FromImage(Pic_加速度時刻歴軸値.Image)
         myPainting_加速度時刻歴軸値(g)
+        g.Dispose()
         g = Graphics.FromImage(Pic_出力フーリエスペクトル.Image)
         myPainting_出力フーリエスペクトル(g)
+        g.Dispose()
         g = Graphics.FromImage(Pic_出力フーリエスペクトル軸値.Image)
         myPainting_出力フーリエスペクトル軸値(g)
+        g.Dispose()
         g = Graphics.FromImage(Pic_フィルター形状.Image)
         myPainting_フィルター形状(g)
+        g.Dispose()
         g = Graphics.FromImage(Pic_フィルター軸値.Image)
         myPainting_フィルター軸値(g)
 
@@ -179,6 +186,7 @@ Partial Public Class Dialog6
         ' already a data point and must hold two comma-separated numbers; every frequency must be
         ' positive for Log10.
         reader = My.Computer.FileSystem.OpenTextFileReader(path, System.Text.Encoding.GetEncoding("shift_jis"))
+        Try
         Dim line As String = reader.ReadLine()
         buf = line.Split(",")
         f1 = Val(buf(0))
@@ -199,7 +207,9 @@ Partial Public Class Dialog6
             f1 = f2
             a1 = a2
         Loop
+        Finally
         reader.Close()
+        End Try
 
         MyPen.Color = Color.Black
         ' 239 and 269 are the last pixel row and column of the 240 × 270 bitmap.
@@ -400,6 +410,7 @@ Partial Public Class Dialog6
             Next
             Pic_出力フーリエスペクトル.Refresh()
         End If
+        MyPen.Dispose()
 
     End Sub
 
@@ -475,6 +486,8 @@ Partial Public Class Dialog6
 
         g.DrawString("振動数（Hz）", font1, Brushes.Black, 230, 410)
         Pic_出力フーリエスペクトル軸値.Refresh()
+        MyPen.Dispose()
+        font1.Dispose()
 
     End Sub
 
@@ -593,7 +606,7 @@ Partial Public Class Dialog6
         '   加速度時刻歴軸値表示
         '-----------------------------------------------------------------
         Dim i As Integer
-        Dim amax As Integer
+        Dim amax As Double
         Dim gmax, rate_x As Double
         Dim rate_y, rate_ya As Double
         Dim onex As Double
@@ -611,10 +624,10 @@ Partial Public Class Dialog6
         If twav_F.ws > 1 Then
             'もっともらしい最小目盛を 200, 400 と相似形で求める
             amax = 0
-            For i = 0 To dcnt_F.ws - 1
+            For i = 0 To twav_F.ws - 1
                 If amax < Math.Abs(twav_F.dat(i)) Then amax = Math.Abs(twav_F.dat(i))
             Next
-            For i = 0 To dcnt_F.ws - 1
+            For i = 0 To twav_F.ws - 1
                 If amax < Math.Abs(twav_F.dat2(i)) Then amax = Math.Abs(twav_F.dat2(i))
             Next
 
@@ -722,11 +735,13 @@ Partial Public Class Dialog6
         If Me.Visible = False Then Exit Sub
         Dim g As Graphics
         g = Graphics.FromImage(Pic_加速度時刻歴.Image)
+        g.Dispose()
         '---スペクトル---
         g = Graphics.FromImage(Pic_出力フーリエスペクトル.Image)
         ' Only the spectrum and its axis depend on the two boxes, so the other plots are not
         ' redrawn.
         myPainting_出力フーリエスペクトル(g)
+        g.Dispose()
         g = Graphics.FromImage(Pic_出力フーリエスペクトル軸値.Image)
         myPainting_出力フーリエスペクトル軸値(g)
         g.Dispose()
