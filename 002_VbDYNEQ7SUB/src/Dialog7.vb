@@ -17,6 +17,7 @@ Public Class Dialog7
         Dim title As String
         Dim i As Long
         Dim t As Integer
+        Dim rd As System.IO.StreamReader = Nothing
         ' An unset key returns "", which compares equal to Nothing, so the WAVE_DATA folder is
         ' used.
         If GetSetting("Wdyn_xx3", "Recent Files", "RecentFile6", "") = Nothing Then
@@ -51,7 +52,8 @@ Public Class Dialog7
         title = Microsoft.VisualBasic.Strings.Right(FileIn, i)
         dwav.title = title
         lbl_title.Text = ""
-        With My.Computer.FileSystem.OpenTextFileReader(FileIn, System.Text.Encoding.GetEncoding("shift_jis"))
+        rd = My.Computer.FileSystem.OpenTextFileReader(FileIn, System.Text.Encoding.GetEncoding("shift_jis"))
+        With rd
             Dim wf As Double = 0.0    '最大加速度検出用
             dim k as integer=0
             While (Not .EndOfStream)
@@ -103,13 +105,16 @@ Public Class Dialog7
         Dim g As Drawing.Graphics
         g = System.Drawing.Graphics.FromImage(Pic_加速度時刻歴.Image)
         myPainting_加速度時刻歴(g)
+        g.Dispose()
         g = System.Drawing.Graphics.FromImage(Pic_加速度時刻歴軸値.Image)
         myPainting_加速度時刻歴軸値(g)
+        g.Dispose()
         ' A one-element array is the "no corrected wave" marker. The corrected-wave painters exit
         ' on Length = 1, so the lower panels are cleared.
         ReDim dwav_AS.dat(0)
         g = System.Drawing.Graphics.FromImage(Pic_補正後時刻歴.Image)
         myPainting_補正後時刻歴(g)
+        g.Dispose()
         g = System.Drawing.Graphics.FromImage(Pic_補正後時刻歴軸値.Image)
         myPainting_補正後時刻歴軸値(g)
         g.Dispose()
@@ -125,8 +130,10 @@ Label1:
         ChDrive(DYN_PATH)
         ChDir(DYN_PATH)      'ディレクトリを戻す
         FileClose()      'すべてのファイルを閉じる
+        If rd IsNot Nothing Then rd.Close()
         MsgBox("波形ﾌｧｲﾙが読み込み出来ません。", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, "異常終了")
         dcnt.ws = 0
+        dcnt.wsns = 0
         dwav.max_tim = 0.0
         dwav.max = 0.0
         dwav.max_wav = 0.0
@@ -139,8 +146,10 @@ Label2:
         ChDrive(DYN_PATH)
         ChDir(DYN_PATH)      'ディレクトリを戻す
         FileClose()      'すべてのファイルを閉じる
+        If rd IsNot Nothing Then rd.Close()
         MsgBox("32768件以上の波形ﾌｧｲﾙは読み込み出来ません。", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, "異常終了")
         dcnt.ws = 0
+        dcnt.wsns = 0
         dwav.max_tim = 0.0
         dwav.max = 0.0
         dwav.max_wav = 0.0
@@ -411,8 +420,9 @@ Label3:
                 Dim ret As Integer = psi.ExitCode
                 psi.Close()
                 psi.Dispose()
-                ' A nonzero exit code stops here, before the SMAC_OUT backup is restored.
+                ' A nonzero exit code stops here, after the SMAC_OUT backup is restored.
                 If ret <> 0 Then
+                    If Dir("ORG_SMAC_OUT", FileAttribute.Normal) <> "" Then FileCopy("ORG_SMAC_OUT", "SMAC_OUT")
                     Me.Enabled = True
                     Me.Activate()
                     MsgBox("SMAC相当フィルタの処理にて異常終了しました。", vbExclamation, "エラー")
@@ -443,7 +453,9 @@ Label3:
         If Dir("ORG_SMAC_OUT", FileAttribute.Normal) <> "" Then FileCopy("ORG_SMAC_OUT", "SMAC_OUT")
         Threading.Thread.Sleep(100)
         Dim str As String()
-        With My.Computer.FileSystem.OpenTextFileReader("SMAC_OUT2", System.Text.Encoding.GetEncoding("shift_jis"))
+        Dim rd As System.IO.StreamReader = Nothing
+        rd = My.Computer.FileSystem.OpenTextFileReader("SMAC_OUT2", System.Text.Encoding.GetEncoding("shift_jis"))
+        With rd
             Dim i As Long
             For i = 0 To dcnt.wsns - 1
                 ' Expects exactly wsns lines with the value in the second comma field. A short
@@ -466,8 +478,10 @@ Label3:
         Dim g As Drawing.Graphics
         g = System.Drawing.Graphics.FromImage(Pic_補正後時刻歴.Image)
         myPainting_補正後時刻歴(g)
+        g.Dispose()
         g = System.Drawing.Graphics.FromImage(Pic_補正後時刻歴軸値.Image)
         myPainting_補正後時刻歴軸値(g)
+        g.Dispose()
         g = System.Drawing.Graphics.FromImage(Pic_加速度時刻歴軸値.Image)
         ' Pastes the plot into the axis bitmap at offset (56,27), which is the offset between the
         ' two picture boxes on screen ((72,42) minus (16,15)). The axis routines depend on this
@@ -476,6 +490,7 @@ Label3:
         g.DrawImage(Pic_加速度時刻歴.Image, New Point(56, 27))
         Pic_加速度時刻歴軸値.Refresh()
         Pic_加速度時刻歴軸値.Image.Save("補正前の波形.BMP", System.Drawing.Imaging.ImageFormat.Bmp)
+        g.Dispose()
         g = System.Drawing.Graphics.FromImage(Pic_補正後時刻歴軸値.Image)
         g.DrawImage(Pic_補正後時刻歴.Image, New Point(56, 27))
         Pic_補正後時刻歴軸値.Refresh()
@@ -514,6 +529,8 @@ Label3:
         End With
         Exit Sub
 Label:
+        If rd IsNot Nothing Then rd.Close()
+        Me.Enabled = True
         MsgBox(s, MsgBoxStyle.Exclamation, "エラー")
     End Sub
     '■補正後時刻歴軸値の描画
@@ -696,8 +713,16 @@ Label:
         ' the report, so a failed run leaves WAVE_EDIT.PDR unchanged.
         FileCopy("WAVE_EDIT.PDR", "WAVE_EDIT.PDT")
         Me.Enabled = False
-        Dim psi1 As System.Diagnostics.Process = System.Diagnostics.Process.Start("VIEWAEC2007.EXE", "/PDTOPEN=" _
+        Dim psi1 As System.Diagnostics.Process
+        Try
+            psi1 = System.Diagnostics.Process.Start("VIEWAEC2007.EXE", "/PDTOPEN=" _
                                                                      & "WAVE_EDIT.PDT")
+        Catch
+            Me.Enabled = True
+            Me.Activate()
+            MsgBox("帳票印刷にて異常終了しました。", vbExclamation, "エラー")
+            Exit Sub
+        End Try
         Dim flag As Boolean = True
         Do
             If psi1.HasExited = True Then
@@ -723,7 +748,8 @@ Label:
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
 
-        ' Any error jumps to catch_label, which only restores the directory. No message is shown.
+        ' Any error jumps to catch_label, which closes and removes a partly written file, restores
+        ' the directory and shows a message.
         On Error GoTo catch_label
         Form1.SaveFileDialog2.InitialDirectory = ""
         Form1.SaveFileDialog2.FileName = "無題.txt"
@@ -736,7 +762,9 @@ Label:
         ChDir(DYN_PATH)
         Dim FileOUT As String = Form1.SaveFileDialog2.FileName
         Dim i As Long
-        With My.Computer.FileSystem.OpenTextFileWriter(FileOUT, False, System.Text.Encoding.GetEncoding("shift_jis"))
+        Dim wr As System.IO.StreamWriter = Nothing
+        wr = My.Computer.FileSystem.OpenTextFileWriter(FileOUT, False, System.Text.Encoding.GetEncoding("shift_jis"))
+        With wr
             ' Written in the layout the loader reads, so a saved wave can be loaded again.
             .WriteLine(Format(dcnt.wsns, "") + "," + Format(dwav_AS.tim, ""))
             For i = 0 To dcnt.wsns - 1
@@ -747,7 +775,12 @@ Label:
         MsgBox(FileOUT & "を作成しました", MsgBoxStyle.Information Or MsgBoxStyle.MsgBoxSetForeground, "確認")
         Exit Sub
 catch_label:
+        If wr IsNot Nothing Then
+            wr.Close()
+            Kill(FileOUT)
+        End If
         ChDrive(DYN_PATH)
         ChDir(DYN_PATH)
+        MsgBox("波形ﾌｧｲﾙの作成に失敗しました。", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, "異常終了")
     End Sub
 End Class
