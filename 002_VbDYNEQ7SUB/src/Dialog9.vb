@@ -161,13 +161,16 @@ L0:
         lbl_title.Text = dwav.title
         g = Graphics.FromImage(Pic_加速度時刻歴.Image)
         myPainting_加速度時刻歴(g)
+        g.Dispose()
         g = Graphics.FromImage(Pic_加速度時刻歴軸値.Image)
         myPainting_加速度時刻歴軸値(g)
+        g.Dispose()
         ' A one-element array is the marker the velocity painters treat as "not calculated", so
         ' the lower plot is cleared.
         dwav_AS.dat = New Double(0) {}
         g = Graphics.FromImage(Pic_補正後時刻歴.Image)
         myPainting_補正後時刻歴(g)
+        g.Dispose()
         g = Graphics.FromImage(Pic_補正後時刻歴軸値.Image)
         myPainting_補正後時刻歴軸値(g)
         g.Dispose()
@@ -184,6 +187,7 @@ L1:
         End If
         MsgBox("波形ﾌｧｲﾙが読み込み出来ません。", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground, "異常終了")
         dcnt.ws = 0
+        dcnt.wsns = 0
         dwav.max_tim = 0 : dwav.max = 0 : dwav.max_wav = 0 : dwav.title = ""
         ChDrive(DYN_PATH)
         ChDir(DYN_PATH)
@@ -192,6 +196,7 @@ L2:
         MyFile.Close()
         MsgBox("32768件以上の波形ﾌｧｲﾙは読み込み出来ません。", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground, "異常終了")
         dcnt.ws = 0
+        dcnt.wsns = 0
         dwav.max_tim = 0 : dwav.max = 0 : dwav.max_wav = 0 : dwav.title = ""
         ChDrive(DYN_PATH)
         ChDir(DYN_PATH)
@@ -657,8 +662,8 @@ L1:
     ''' line.
     ''' </summary>
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        ' Errors before a file is chosen only restore the directory; later ones exit through L1
-        ' with no message.
+        ' Errors before a file is chosen only restore the directory; later ones exit through L1,
+        ' which closes and removes the partial file and shows a message.
         On Error GoTo L0
         'フィルタの設定
         Form1.SaveFileDialog2.InitialDirectory = ""
@@ -688,6 +693,11 @@ L0:
         ChDir(DYN_PATH)
         Exit Sub
 L1:
+        If Not sw Is Nothing Then
+            sw.Close()
+            Kill(sFName)
+        End If
+        MsgBox("波形ﾌｧｲﾙを作成出来ません。", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground, "異常終了")
     End Sub
 
     Private Sub Btn_0601_Click(sender As Object, e As EventArgs) Handles Btn_0601.Click
@@ -723,10 +733,17 @@ L1:
         ' cannot be started twice.
         Me.Enabled = False
         Dim ps As Process
-        ps = Process.Start(New System.Diagnostics.ProcessStartInfo With {
-            .FileName = "psi.exe",
-            .WindowStyle = ProcessWindowStyle.Hidden
-        })
+        Try
+            ps = Process.Start(New System.Diagnostics.ProcessStartInfo With {
+                .FileName = "psi.exe",
+                .WindowStyle = ProcessWindowStyle.Hidden
+            })
+        Catch
+            Me.Enabled = True
+            Me.Activate()
+            MsgBox("速度のPSI値の計算にて異常終了しました。", MsgBoxStyle.Exclamation, "エラー")
+            Exit Sub
+        End Try
         'プロセスの終了を待つ
         Do
             If ps.HasExited = True Then
@@ -782,12 +799,15 @@ L0:
         Dim g As Graphics
         g = Graphics.FromImage(Pic_補正後時刻歴.Image)
         myPainting_補正後時刻歴(g)
+        g.Dispose()
         g = Graphics.FromImage(Pic_補正後時刻歴軸値.Image)
         myPainting_補正後時刻歴軸値(g)
+        g.Dispose()
         g = Graphics.FromImage(Pic_加速度時刻歴軸値.Image)
         ' Merges the curve into its axis image to produce the saved bitmap; the axis image keeps
         ' the curve until it is next repainted.
         g.DrawImage(Pic_加速度時刻歴.Image, New Point(56, 27))
+        g.Dispose()
         Pic_加速度時刻歴軸値.Refresh()
         Pic_加速度時刻歴軸値.Image.Save("補正前の波形.BMP", Imaging.ImageFormat.Bmp)
 
@@ -852,7 +872,14 @@ L1:
         FileCopy("WAVE_EDIT.PDR", "WAVE_EDIT.PDT")
         Me.Enabled = False
         Dim pss As Process
-        pss = Process.Start("VIEWAEC2007.EXE", "/PDTOPEN=WAVE_EDIT.PDT")
+        Try
+            pss = Process.Start("VIEWAEC2007.EXE", "/PDTOPEN=WAVE_EDIT.PDT")
+        Catch
+            Me.Enabled = True
+            Me.Activate()
+            MsgBox("帳票印刷にて異常終了しました。", MsgBoxStyle.Exclamation, "エラー")
+            Exit Sub
+        End Try
         'プロセスの終了を待つ
         Do
             If pss.HasExited = True Then
