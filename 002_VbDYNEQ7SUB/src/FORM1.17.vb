@@ -111,6 +111,8 @@ Partial Public Class Form1
                     twav_F.max_tim = twav_F.tim * (wave_read_cnt + 1)
                 End If
             Next wave_read_cnt
+        Else
+            objReader.Close()
         End If
         Exit Sub
 
@@ -176,6 +178,7 @@ Err_Renamed:
         Dim ff As Integer
         Dim i As Integer
 
+        Try
         ff = FreeFile()
         FileOpen(ff, "d:\ff.21", OpenMode.Binary, OpenAccess.Read, OpenShare.LockWrite)
         FileGet(ff, N1)
@@ -205,8 +208,10 @@ Err_Renamed:
                 FileGet(ff, N1)
             End If
         Next i
-        FileClose(ff)
-        objWriter.Close()
+        Finally
+            FileClose(ff)
+            objWriter.Close()
+        End Try
         Exit Sub
     End Sub
 
