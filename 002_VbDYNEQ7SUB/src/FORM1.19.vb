@@ -27,7 +27,7 @@ Partial Public Class Form1
         Pic_せん断時刻歴.Refresh()
 
         ' The white clear above still happens when there is no data.
-        If dcnt.ws <= 1 Then Exit Sub
+        If dcnt.ws <= 1 Then myPen.Dispose() : myFont.Dispose() : Exit Sub
         maxX = 0
         maxY = 0
         For I = 0 To twav.ws - 1
@@ -73,7 +73,7 @@ Partial Public Class Form1
         ' or negative length draws no waveform.
         sekipnt = sekipnt - space
 
-        If sekipnt <= 0 Then Exit Sub
+        If sekipnt <= 0 Then myPen.Dispose() : myFont.Dispose() : Exit Sub
         '軸のスケールを決定します ５×５の領域をとります
         scaleX = 680 / (sekipnt)
         scaleY = 115 / (maxY)
@@ -87,11 +87,11 @@ Partial Public Class Form1
         Dim wcnt As Integer
         dst_maxy = 0
         dst_maxy = 0
-        wcnt = 0
+        wcnt = Math.Max(0, -CInt(space / twav.tim))
         myPen.Color = Color.Black
-        ' Starts at the sample at the offset, and wcnt restarts at zero so x counts from the
-        ' window start. Stops at ws−2 because each segment also reads I+1.
-        For I = CInt(space / twav.tim) To twav.ws - 2
+        ' Starts at the sample at the offset, or at sample 0 when the offset is negative, and wcnt
+        ' counts from the window start so x does too. Stops at ws−2 because each segment also reads I+1.
+        For I = Math.Max(0, CInt(space / twav.tim)) To twav.ws - 2
             src_strttime = wcnt * twav.tim
             dst_strttime = (wcnt + 1) * twav.tim
 
@@ -183,6 +183,7 @@ Partial Public Class Form1
                     cnt = cnt + 1
                     ' peek holds the largest magnitude of each counted excursion and is raised
                     ' below while the excursion stays latched.
+                    If cnt > peek.Length Then ReDim Preserve peek(cnt - 1)
                     peek(cnt - 1) = Math.Abs(dat(I))
                 End If
                 If I < twav.ws - 1 Then
@@ -214,6 +215,8 @@ Partial Public Class Form1
         End If
         'ピクチャーの値を反映させます
         Pic_せん断時刻歴.Refresh()
+        myPen.Dispose()
+        myFont.Dispose()
     End Sub
 
 
@@ -284,7 +287,7 @@ Partial Public Class Form1
             space_sec = Int(Val(Txt_d1501.Text))
             sekipnt = sekipnt - space_sec
 
-            If sekipnt <= 0 Then Exit Sub
+            If sekipnt <= 0 Then myPen.Dispose() : myFont.Dispose() : Exit Sub
 
             '軸のスケールを決定します ５×５の領域をとります
             scaleX = 680 / (sekipnt)
@@ -376,6 +379,8 @@ Partial Public Class Form1
             'ピクチャーの値を反映させます
             Pic_せん断時刻歴軸値.Refresh()
         End If
+        myPen.Dispose()
+        myFont.Dispose()
 
     End Sub
 
@@ -600,11 +605,12 @@ Partial Public Class Form1
         Call wave_read()
         Call wave_disp(1)
 
-        ' Form3 has not been shown yet, so this exit needs no cleanup.
+        ' Form3 has not been shown yet, so this exit only restores snd.
         If twav.ws < 1 Then
             cap = "注意"
             str = "出力波形の加速度時刻歴を設定してください。"
             Call MsgBox(str, vbExclamation Or vbQuestion Or vbMsgBoxSetForeground, cap)
+            If msgx2 Then dinf.snd = 1
             Exit Sub
         Else
             Form3.Show(Me)
@@ -640,6 +646,7 @@ Partial Public Class Form1
                     Form3.Close()
                     Me.Enabled = True
                     Me.Activate()
+                    If msgx2 Then dinf.snd = 1
                     Exit Sub
                 Else
                     ' kekks.csv is read only when snd=1, outside the tp 6/12 cases of kijyun 0 and
