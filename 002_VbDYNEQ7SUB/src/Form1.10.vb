@@ -236,6 +236,7 @@ Partial Public Class Form1
                                 Me.Enabled = True
                                 Me.Activate()
                                 MsgBox("応答解析にて異常終了しました。", MsgBoxStyle.Exclamation, "エラー")
+                                If keisan = True Or SND_flag = True Then dinf.snd = 1
                                 Exit Sub
                             End If
                         Else
@@ -250,6 +251,7 @@ Partial Public Class Form1
                     Call chk_syuusoku()
                     If dsou_cnt < 1 Then
                         MsgBox("未解析のため表示する項目がありません", MsgBoxStyle.Exclamation, "解析エラー")
+                        If keisan = True Or SND_flag = True Then dinf.snd = 1
                         Exit Sub
                     End If
                     結果ToolStripMenuItem.PerformClick()
@@ -284,6 +286,7 @@ Partial Public Class Form1
                                     Me.Enabled = True
                                     Me.Activate()
                                     MsgBox("任意標高の波形取り出しで異常終了しました", MsgBoxStyle.Exclamation, "エラー")
+                                    If keisan = True Or SND_flag = True Then dinf.snd = 1
                                     Exit Sub
                                 End If
                             Else
@@ -322,6 +325,7 @@ Partial Public Class Form1
                                 Me.Enabled = True
                                 Me.Activate()
                                 MsgBox("出力波形の処理にて異常終了しました。", MsgBoxStyle.Exclamation, "エラー")
+                                If keisan = True Or SND_flag = True Then dinf.snd = 1
                                 Exit Sub
                             End If
                         Else
@@ -359,6 +363,7 @@ Partial Public Class Form1
                                     Me.Enabled = True
                                     Me.Activate()
                                     MsgBox("液状化判定／最大加速度の取出しで異常終了しました", MsgBoxStyle.Exclamation, "エラー")
+                                    If keisan = True Or SND_flag = True Then dinf.snd = 1
                                     Exit Sub
                                 End If
                             Else
@@ -382,6 +387,7 @@ Partial Public Class Form1
                                     Me.Enabled = True
                                     Me.Activate()
                                     MsgBox("液状化判定／最大ひずみ、最大せん断応力の取出しで異常終了しました", MsgBoxStyle.Exclamation, "エラー")
+                                    If keisan = True Or SND_flag = True Then dinf.snd = 1
                                     Exit Sub
                                 End If
                             Else
@@ -413,6 +419,7 @@ Partial Public Class Form1
                             Call stras_read(i + 1)
                             Call stras_disp(i + 1)
 
+                            If g IsNot Nothing Then g.Dispose()
                             g = Graphics.FromImage(Pic_せん断時刻歴軸値.Image)
                             ' The time-history plot is drawn onto the axes image at offset (68,
                             ' 27), then the combined image is saved. Layer 3, for example, is
@@ -610,6 +617,7 @@ Partial Public Class Form1
     Private Sub eki_disp()
         Dim g As Graphics = Graphics.FromImage(Pic_液状化予測.Image)
         myPainting_液状化予測(g)
+        g.Dispose()
         g = Graphics.FromImage(Pic_液状化予測軸値.Image)
         myPainting_液状化予測軸値(g)
         g.Dispose()
