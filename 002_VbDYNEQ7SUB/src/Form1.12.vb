@@ -401,6 +401,7 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        If d IsNot Nothing Then d.Close()
         MsgBox(ermsg, MsgBoxStyle.Exclamation, "エラー")
 
     End Sub
@@ -423,8 +424,10 @@ ErrHandler:
             FILTER_SW = False
             g = Graphics.FromImage(Pic_出力フーリエスペクトル.Image)
             myPainting_出力フーリエスペクトル(g)
+            g.Dispose()
             g = Graphics.FromImage(Pic_出力フーリエスペクトル軸値.Image)
             myPainting_出力フーリエスペクトル軸値(g)
+            g.Dispose()
             g = Graphics.FromImage(Pic_出力フーリエスペクトル軸値.Image)
             ' The plot and axis-name images are composited onto the axis-value image at fixed
             ' offsets before saving. ospe_disp uses the same offsets.
@@ -433,24 +436,30 @@ ErrHandler:
             Call Pic_出力フーリエスペクトル軸値.Refresh()
             Call Pic_出力フーリエスペクトル軸値.Image.Save("加速度フーリエスペクトル1.BMP", _
                 System.Drawing.Imaging.ImageFormat.Bmp)
+            g.Dispose()
             FILTER_SW = True
             g = Graphics.FromImage(Pic_出力フーリエスペクトル.Image)
             myPainting_出力フーリエスペクトル(g)
+            g.Dispose()
             g = Graphics.FromImage(Pic_出力フーリエスペクトル軸値.Image)
             myPainting_出力フーリエスペクトル軸値(g)
+            g.Dispose()
             g = Graphics.FromImage(Pic_出力フーリエスペクトル軸値.Image)
             g.DrawImage(Pic_出力フーリエスペクトル.Image, New Drawing.Point(60, 12))
             g.DrawImage(Pic_出力フーリエスペクトル軸名称.Image, New Drawing.Point(6, 126))
             Call Pic_出力フーリエスペクトル軸値.Refresh()
             Call Pic_出力フーリエスペクトル軸値.Image.Save("加速度フーリエスペクトル2.BMP", _
                 System.Drawing.Imaging.ImageFormat.Bmp)
+            g.Dispose()
             Pic_フィルター形状.Visible = True
             Pic_フィルター軸値.Visible = True
             Label29.Visible = True
             g = Graphics.FromImage(Pic_フィルター形状.Image)
             myPainting_フィルター形状(g)
+            g.Dispose()
             g = Graphics.FromImage(Pic_フィルター軸値.Image)
             myPainting_フィルター軸値(g)
+            g.Dispose()
             g = Graphics.FromImage(Pic_フィルター軸値.Image)
             g.DrawImage(Pic_フィルター形状.Image, New Drawing.Point(48, 6))
             Call Pic_フィルター軸値.Refresh()
@@ -458,8 +467,10 @@ ErrHandler:
         Else
             g = Graphics.FromImage(Pic_出力フーリエスペクトル.Image)
             myPainting_出力フーリエスペクトル(g)
+            g.Dispose()
             g = Graphics.FromImage(Pic_出力フーリエスペクトル軸値.Image)
             myPainting_出力フーリエスペクトル軸値(g)
+            g.Dispose()
             g = Graphics.FromImage(Pic_出力フーリエスペクトル軸値.Image)
             g.DrawImage(Pic_出力フーリエスペクトル.Image, New Drawing.Point(60, 12))
             g.DrawImage(Pic_出力フーリエスペクトル軸名称.Image, New Drawing.Point(6, 126))
@@ -486,6 +497,7 @@ ErrHandler:
         If (Index = 0) Then
             g = Graphics.FromImage(Pic_入力応答スペクトル.Image)
             myPainting_入力応答スペクトル(g)
+            g.Dispose()
             g = Graphics.FromImage(Pic_入力応答スペクトル軸値.Image)
             myPainting_入力応答スペクトル軸値(g)
             g.Dispose()
@@ -512,6 +524,7 @@ ErrHandler:
         ElseIf (Index = 1) Then
             g = Graphics.FromImage(Pic_出力応答スペクトル.Image)
             myPainting_出力応答スペクトル(g)
+            g.Dispose()
             g = Graphics.FromImage(Pic_出力応答スペクトル軸値.Image)
             myPainting_出力応答スペクトル軸値(g)
             g.Dispose()
@@ -535,6 +548,7 @@ ErrHandler:
         ElseIf (Index = 2) Then
             g = Graphics.FromImage(Pic_出力応答スペクトル.Image)
             myPainting_出力応答スペクトル2(g)
+            g.Dispose()
             g = Graphics.FromImage(Pic_出力応答スペクトル軸値.Image)
             myPainting_出力応答スペクトル軸値2(g)
             g.Dispose()
@@ -608,6 +622,7 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        If d IsNot Nothing Then d.Close()
         MsgBox(ermsg, MsgBoxStyle.Exclamation, "エラー")
 
     End Sub
@@ -648,6 +663,7 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        If d IsNot Nothing Then d.Close()
         MsgBox(ermsg, MsgBoxStyle.Exclamation, "エラー")
 
     End Sub
@@ -697,6 +713,7 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+        If d IsNot Nothing Then d.Close()
         MsgBox("伝達関数ﾌｧｲﾙ(TRANS)が読み込み出来ません。", MsgBoxStyle.Exclamation, "エラー")
     End Sub
 
