@@ -278,6 +278,7 @@ Partial Public Class Form1
             Next
         End If
         Pic_液状化予測.Refresh()
+        font.Dispose() : brus.Dispose() : pen.Dispose()
 
     End Sub
 
@@ -429,6 +430,7 @@ Partial Public Class Form1
         ' The path is relative, so flt.csv is looked up in the current working directory and read
         ' as Shift_JIS.
         sw = My.Computer.FileSystem.OpenTextFileReader("flt.csv", System.Text.Encoding.GetEncoding("shift_jis"))
+        Try
 
         ' The first line is the first point, not a header. The file needs at least one line and
         ' each line needs a comma, or ReadLine returns Nothing or sw_rec(1) is out of range and
@@ -453,7 +455,9 @@ Partial Public Class Form1
             g.DrawLine(pen, X1, Y1, X2, Y2)
             bx1 = bx2 : by1 = by2
         Loop
+        Finally
         sw.Close()
+        End Try
 
         ' The frame is drawn last so it sits over the curve and grid at the edges.
         pen.Color = Color.Black
