@@ -70,6 +70,7 @@ Partial Public Class Form1
         ' There is nothing to plot when no spectrum is held; dacs.cnt is reset to 0 after each new
         ' wave load.
         If dacs.cnt = 0 OrElse dacs.dat2.Length = 1 Then
+            blackPen.Dispose()
             Exit Sub
         End If
         Dim a1, b1, a2, b2 As Integer
@@ -85,6 +86,7 @@ Partial Public Class Form1
         Next
 
         Pic_出力応答スペクトル.Refresh()
+        blackPen.Dispose()
 
     End Sub
     ''' <summary>
@@ -157,7 +159,7 @@ Partial Public Class Form1
             For a = 0 To iel - 1
                 hp2(a) = hp(a)
             Next
-            g.FillPolygon(Brushes.MistyRose, hp2, Drawing2D.FillMode.Alternate)
+            If iel > 0 Then g.FillPolygon(Brushes.MistyRose, hp2, Drawing2D.FillMode.Alternate)
             ' The peak value is held only for the red marker below and is restored from w01 at the
             ' end.
             dfil.sb_gal = ym1
@@ -195,7 +197,7 @@ Partial Public Class Form1
         g.DrawLine(blackPen, 0, 377, 379, 377)
         g.DrawLine(blackPen, 379, 0, 379, 377)
         Pic_出力応答スペクトル.Refresh()
-        If dacs.cnt = 0 OrElse dacs.dat3.Length = 1 Then Exit Sub
+        If dacs.cnt = 0 OrElse dacs.dat3.Length = 1 Then blackPen.Dispose() : Exit Sub
         a1 = gx - (Math.Log10(fmax) - Math.Log10(dacs.pit(0))) * gy
         b1 = (Math.Log10(gmax2) - Math.Log10(dacs.dat3(0))) * gy2
 
@@ -207,7 +209,7 @@ Partial Public Class Form1
         Next
 
         ' Skipped when no peak period was found, since the log of zero is undefined.
-        If dfil.sbs > 0.0001 Then
+        If dfil.sbs > 0.0001 AndAlso dfil.sb_gal > 0 Then
 
             blackPen.Color = Color.Red
             a1 = gx - (Math.Log10(fmax) - Math.Log10(dfil.sbs)) * gy : b1 = (Math.Log10(gmax2) - Math.Log10(dfil.sb_gal)) * gy2
@@ -224,6 +226,7 @@ Partial Public Class Form1
         ' on entry, while sb_gal gets back the value it had on entry.
         dfil.sbs = dfil.sbs1
         dfil.sb_gal = w01
+        blackPen.Dispose()
     End Sub
 
     Private Sub myPainting_出力応答スペクトル軸値(ByVal g As Graphics)
@@ -277,6 +280,8 @@ Partial Public Class Form1
         Next
         g.DrawString("周期（秒）", fontXY, Brushes.Black, 230, 410)
         Pic_出力応答スペクトル軸値.Refresh()
+        fontXY.Dispose()
+        blackPen.Dispose()
     End Sub
     Private Sub myPainting_出力応答スペクトル軸値2(ByVal g As Graphics)
         Dim a, d, e As Integer
@@ -354,7 +359,7 @@ Partial Public Class Form1
             End If
         Next
         g.DrawString("周期（秒）", fontXY, Brushes.Black, 230, 410)
-        d = gx : e = (Math.Log10(gmax2) - Math.Log10(dfil.sb_gal)) * gy2
+        d = gx : If dfil.sb_gal > 0 Then e = (Math.Log10(gmax2) - Math.Log10(dfil.sb_gal)) * gy2
         ' Larger values get fewer decimals, which keeps the label within six characters: 123.4
         ' shows as 123 and 5.678 as 5.68.
         If dfil.sb_gal > 100 Then
@@ -368,7 +373,7 @@ Partial Public Class Form1
             Dim lenxx As String = Space(6 - Len(Format(dfil.sb_gal, "###0.00"))) & Format(dfil.sb_gal, "###0.00")
 
             g.DrawString(lenxx, fontXY, Brushes.Red, 18, e + 6)
-        Else
+        ElseIf dfil.sb_gal > 0 Then
             Dim lenxx As String = Space(6 - Len(Format(dfil.sb_gal, "###0.000"))) & Format(dfil.sb_gal, "###0.000")
 
             g.DrawString(lenxx, fontXY, Brushes.Red, 18, e + 6)
@@ -377,6 +382,8 @@ Partial Public Class Form1
         Pic_出力応答スペクトル軸値.Refresh()
         dfil.sbs = w01
         dfil.sb_gal = w02
+        fontXY.Dispose()
+        blackPen.Dispose()
 
     End Sub
 
@@ -530,6 +537,7 @@ Read_Done:
 
         Dim g As Graphics = Graphics.FromImage(Pic_出力地震波.Image)
         Call myPainting_出力地震波(g)
+        g.Dispose()
         g = Graphics.FromImage(Pic_出力地震波軸値.Image)
         Call myPainting_出力地震波軸値(g)
         ' Old spectra no longer belong to the new wave. With a zero count, the response spectrum
@@ -542,12 +550,16 @@ Read_Done:
                 AeC_GRID10.Rows(i1).Cells(i2).Value = ""
             Next
         Next
+        g.Dispose()
         g = Graphics.FromImage(Pic_出力応答スペクトル.Image)
         Call myPainting_出力応答スペクトル(g)
+        g.Dispose()
         g = Graphics.FromImage(Pic_出力応答スペクトル軸値.Image)
         Call myPainting_出力応答スペクトル軸値(g)
+        g.Dispose()
         g = Graphics.FromImage(Pic_出力フーリエスペクトル.Image)
         Call myPainting_出力フーリエスペクトル(g)
+        g.Dispose()
         g = Graphics.FromImage(Pic_出力フーリエスペクトル軸値.Image)
         Call myPainting_出力フーリエスペクトル軸値(g)
         g.Dispose()
@@ -561,6 +573,7 @@ Read_Done:
             Exit Sub
         End If
 ErrorHandler1:
+        If g IsNot Nothing Then g.Dispose()
         MyReader.Close()
         MsgBox("波形ﾌｧｲﾙが読み込み出来ません。", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, "異常終了")
         twav.ws = 0 : twav.max_tim = 0 : twav.max_wav = 0 : twav.title = ""
