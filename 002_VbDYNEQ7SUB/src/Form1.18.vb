@@ -60,6 +60,7 @@ Partial Public Class Form1
 
         'ここからしたせん断の震度データをコピー
         Dim mgs As String
+        Dim ddd1 As StreamReader
         ' mgs is replaced before each stage, so ERR_STEP reports the stage that failed.
         mgs = "フィルター処理のパラメータ異常。地表面波形とフィルター係数を確認して下さい。"
         On Error GoTo ERR_STEP
@@ -105,7 +106,6 @@ Partial Public Class Form1
             ' dat2 gets one filtered value per sample, taken from the second CSV column of each of
             ' the first ws lines of kekks.csv.
             ReDim twav_F.dat2(twav_F.ws)
-            Dim ddd1 As StreamReader
             Dim DATA_fil As String
             Dim aa As String
             'fillter後の時刻歴データを配列に取り込む
@@ -271,6 +271,8 @@ Partial Public Class Form1
         Exit Sub
 
 ERR_STEP:
+        If ddd1 IsNot Nothing Then ddd1.Close()
+        Btn_0613.Visible = True
         MsgBox(mgs, MsgBoxStyle.Exclamation, "エラー")
         ChDrive(DYN_PATH)
         ChDir(DYN_PATH)
@@ -380,7 +382,7 @@ ERR_STEP:
         data = ddd1.ReadLine 'ﾀｲﾄﾙ
         data = ddd1.ReadLine 'ﾀｲﾄﾙ
 
-        For ii = 0 To twav.ws - 2
+        For ii = 0 To twav.ws - 1
             data = ddd1.ReadLine
             data = Trim(data)
             ' Spaces and commas both act as separators; empty tokens from repeated separators are
@@ -420,8 +422,10 @@ ERR_STEP:
         Dim g1 As Graphics
         g1 = Graphics.FromImage(Pic_出力地震波.Image)
         Call myPainting_出力地震波(g1)
+        g1.Dispose()
         g1 = Graphics.FromImage(Pic_出力地震波軸値.Image)
         Call myPainting_出力地震波軸値(g1)
+        g1.Dispose()
 
         ' Zero counts make the spectrum plots and the grid start empty until the next calculation.
         dacs.cnt = 0
@@ -437,12 +441,15 @@ ERR_STEP:
 
         g1 = Graphics.FromImage(Pic_出力応答スペクトル.Image)
         Call myPainting_出力応答スペクトル(g1)
+        g1.Dispose()
         g1 = Graphics.FromImage(Pic_出力応答スペクトル軸値.Image)
         Call myPainting_出力応答スペクトル軸値(g1)
+        g1.Dispose()
 
 
         g1 = Graphics.FromImage(Pic_出力フーリエスペクトル.Image)
         Call myPainting_出力フーリエスペクトル(g1)
+        g1.Dispose()
         g1 = Graphics.FromImage(Pic_出力フーリエスペクトル軸値.Image)
         Call myPainting_出力フーリエスペクトル軸値(g1)
         g1.Dispose()
@@ -599,6 +606,7 @@ ERR_STEP3:
         Dim g1 As Graphics
         g1 = Graphics.FromImage(Pic_せん断時刻歴.Image)
         Call myPainting_せん断時刻歴(g1)
+        g1.Dispose()
         g1 = Graphics.FromImage(Pic_せん断時刻歴軸値.Image)
         Call myPainting_せん断時刻歴軸値(g1)
         g1.Dispose()
