@@ -392,7 +392,7 @@ Partial Public Class Form1
                     Application.Exit()
                     End
                 ElseIf ret = 259 Then    'STILL_ACTIVE
-                    p.WaitForExit(10)
+                    Exit Do
                 Else
                     Exit Do
                 End If
