@@ -273,6 +273,7 @@ Partial Public Class Form1
         If dinf.kijyun = 0 And dfil.tp = 6 Or dinf.kijyun = 0 And dfil.tp = 12 Then
             If dfil.tp = 6 Then
                 Btn_0504.Visible = True
+                Btn_0504.Text = Btn_0504.Text.Replace("胸壁", "横桟橋")
             ElseIf dfil.tp = 12 Then
                 Btn_0504.Visible = True
                 ' The text is changed in place. If it already reads 胸壁, the Replace does nothing.
