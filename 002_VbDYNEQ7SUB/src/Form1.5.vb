@@ -123,13 +123,16 @@ Partial Public Class Form1
 
         grap = Graphics.FromImage(Pic_材料特性.Image)
         myPainting_材料特性(grap)
+        grap.Dispose()
         grap = Graphics.FromImage(Pic_せん断ひずみ.Image)
         myPainting_せん断ひずみ(grap)
+        grap.Dispose()
         grap = Graphics.FromImage(Pic_剛性比.Image)
         myPainting_剛性比(grap)
+        grap.Dispose()
         grap = Graphics.FromImage(Pic_減衰定数.Image)
         myPainting_減衰定数(grap)
-        ' Only the last Graphics is released here; each picture above is drawn straight into its
+        ' Each Graphics is released after its drawing; each picture above is drawn straight into its
         ' Image, so each Image must be set, because Graphics.FromImage does not accept Nothing.
         grap.Dispose()
 
