@@ -81,6 +81,10 @@ Partial Public Class Form1
         On Error GoTo 0
 
         '2023/05/17
+        If Microsoft.VisualBasic.LCase(Microsoft.VisualBasic.Right(OpenFileDialog1.FileName, 3)) <> "dyn" Then
+            MsgBox("ファイルオープンエラー", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "エラー")
+            Exit Sub
+        End If
         DYN_FILE = OpenFileDialog1.FileName
 
 
@@ -123,9 +127,8 @@ Partial Public Class Form1
         '08/12/17
         SaveFileDialog1.FileName = DYN_FILE_EXT
 
-        ' Any other extension shows an error and stops before openfile. By then DYN_FILE, the
-        ' window title and SaveFileDialog1.FileName have already been set and input_data(1) has
-        ' already run.
+        ' Any other extension shows an error and stops before openfile. Such a name is already
+        ' refused above, before DYN_FILE, the window title and SaveFileDialog1.FileName are set.
         If Microsoft.VisualBasic.LCase(DYN_FILE_FIG) = "dyn" Then
 
             Tsb_01.PerformClick()
@@ -175,8 +178,8 @@ Open_Err:
     End Sub
 
     ''' <summary>
-    ''' Returns False only when the save dialog is cancelled, and open_Click relies on that to abort
-    ''' the open.
+    ''' Returns False when the save dialog is cancelled or the save fails, and open_Click relies on
+    ''' that to abort the open.
     ''' </summary>
     Private Function add_save_Click() As Boolean
 
@@ -249,6 +252,8 @@ Open_Err:
 
         Exit Function
 Save_Err:
+        add_save_Click = False
+        MsgBox("ファイル保存エラー", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "エラー")
     End Function
 
     Private Sub Chk_0102_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles Chk_0102.CheckedChanged
@@ -850,6 +855,7 @@ Save_Err:
             n = 9
         End If
         'テーブル初期表示
+        RemoveHandler AeC_GRID4.CellValueChanged, AddressOf AeC_GRID4_CellValueChanged
 
         For i = 0 To doms(n).ms - 1
 
@@ -886,6 +892,7 @@ Save_Err:
         ' AG4_cnt is set to the loaded count, so CellValueChanged copies nothing back until the
         ' number of complete rows changes.
         AG4_cnt = AeC_GRID4.AEC_RowCount
+        AddHandler AeC_GRID4.CellValueChanged, AddressOf AeC_GRID4_CellValueChanged
     End Sub
 
 
