@@ -457,7 +457,7 @@ Partial Public Class Form1
         g.Clear(Color.White)
         Pic_入力地震波.Refresh()
 
-        If dcnt.ws <= 1 Then Exit Sub
+        If dcnt.ws <= 1 Then pn.Dispose() : fo1.Dispose() : Exit Sub
         '最大値と最大時間の検索
         mq = 0 : xm = 0
         ' xm is an Integer, so each new peak is rounded by CInt and later samples are compared
@@ -506,7 +506,7 @@ Partial Public Class Form1
             End If
         Next
 
-        If iw1 = 0 Then Exit Sub
+        If iw1 = 0 Then pn.Dispose() : fo1.Dispose() : Exit Sub
         lbl_title.Text = dwav.title
         ' iw1 seconds span 800 px from x = 14; ±mq fills ±150 px around y = 159.
         kx1 = 800.0 / iw1
@@ -522,12 +522,15 @@ Partial Public Class Form1
         If Dir("SMAC_OUT") <> "" Then
             Dim wav(dcnt.ws) As Double
             Dim sr As StreamReader = My.Computer.FileSystem.OpenTextFileReader("SMAC_OUT", System.Text.Encoding.GetEncoding("shift_jis"))
-            For i = 0 To dcnt.ws - 1
-                Dim getRec As String = sr.ReadLine()
-                Dim items As String() = getRec.Split(","c)
-                wav(i) = Val(items(1))
-            Next
-            sr.Close()
+            Try
+                For i = 0 To dcnt.ws - 1
+                    Dim getRec As String = sr.ReadLine()
+                    Dim items As String() = getRec.Split(","c)
+                    wav(i) = Val(items(1))
+                Next
+            Finally
+                sr.Close()
+            End Try
 
             pn.Color = Color.Gray
             For i = 0 To dcnt.ws - 2
@@ -551,7 +554,7 @@ Partial Public Class Form1
 
             Dim w1 As Double, w2 As Integer
             w1 = wav(0)
-            For i = 0 To dcnt.ws - 2
+            For i = 0 To dcnt.ws - 1
                 ' Keeps the value of largest magnitude, sign included. Strict < keeps the earliest
                 ' of equal peaks, and w2 stays 0 when wav(0) is the peak.
                 If Math.Abs(w1) < Math.Abs(wav(i)) Then
@@ -595,6 +598,8 @@ Partial Public Class Form1
         End If
 
         Pic_入力地震波.Refresh()
+        pn.Dispose()
+        fo1.Dispose()
     End Sub
 
 #End Region
@@ -617,7 +622,7 @@ Partial Public Class Form1
         g.Clear(Color.Gainsboro)
         Pic_入力地震波軸値.Refresh()
 
-        If dcnt.ws <= 1 Then Exit Sub
+        If dcnt.ws <= 1 Then pn.Dispose() : Exit Sub
         '最大値と最大時間の検索
         mq = 0 : xm = 0
         For i = 0 To dcnt.ws - 1
@@ -667,6 +672,7 @@ Partial Public Class Form1
         ' kx1 is computed before this test. With iw1 = 0, the Double division gives infinity
         ' rather than an error, and the exit comes before kx1 is used.
         If iw1 = 0 Then
+            pn.Dispose()
             Exit Sub
         End If
 
@@ -717,6 +723,8 @@ Partial Public Class Form1
 
         Pic_入力地震波軸値.Refresh()
         Txt_0503.Text = mq.ToString
+        pn.Dispose()
+        fo1.Dispose()
     End Sub
 #End Region
 
