@@ -30,6 +30,8 @@ Partial Public Class Form1
                 ' gal or less stops here, after the box is already cleared.
                 max = Val(Txt_0503.Text)
                 If max <= 10 Then
+                    P1.Dispose()
+                    f.Dispose()
                     Exit Sub
                 End If
             Else
@@ -56,11 +58,11 @@ Partial Public Class Form1
                     Exit For
                 End If
             Next i
-            ' From 2000 gal the scale uses steps of 1000 instead, strictly above the peak: 2500
-            ' gives 3000, and 2000 itself gives 3000.
+            ' From 2000 gal the scale uses steps of 1000 instead, at or above the peak: 2500
+            ' gives 3000, and 2000 itself gives 2000.
             If max >= 2000 Then
                 For i = 0 To 10000 Step 1000
-                    If (i * 1.0) > max Then
+                    If (i * 1.0) >= max Then
                         mxe = i * 1.0
                         Exit For
                     End If
@@ -143,6 +145,8 @@ Partial Public Class Form1
                 Pic_出力地震波.Refresh()
             End If
         End If
+        P1.Dispose()
+        f.Dispose()
     End Sub
 
     Private Sub myPainting_出力地震波軸値(ByVal g As Graphics)
@@ -224,7 +228,7 @@ Partial Public Class Form1
             Dim y1 As Integer
 
 
-            If wavLen <> 0 Then
+            If wavLen <> 0 AndAlso Int(mxe) <> 0 Then
                 Dim f As New Font("ＭＳ ゴシック", 9)
 
                 ' The x axis runs from 67 to 867, the same 800 px as the trace width. A tick and
@@ -286,8 +290,10 @@ Partial Public Class Form1
                 g.DrawString("(秒)", f, Brushes.Black, 874, 364)
 
                 Pic_出力地震波軸値.Refresh()
+                f.Dispose()
             End If
         End If
+        P1.Dispose()
     End Sub
 
     Private Sub AeC_GRID4_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles AeC_GRID4.CellEndEdit
@@ -432,7 +438,7 @@ Partial Public Class Form1
         ChDrive(DYN_PATH)
         ChDir(DYN_PATH)
 
-        GH_path = SaveFileDialog2.FileName
+        GH_path = IO.Path.GetDirectoryName(SaveFileDialog2.FileName)
 
         On Error GoTo L1
 
@@ -480,7 +486,7 @@ L1:
         ChDrive(DYN_PATH)
         ChDir(DYN_PATH)
 
-        GH_path = OpenFileDialog2.FileName
+        GH_path = IO.Path.GetDirectoryName(OpenFileDialog2.FileName)
 
         On Error GoTo 0
         FreeFile()
