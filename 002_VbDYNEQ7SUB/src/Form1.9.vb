@@ -179,8 +179,10 @@ eventerror0:
         Call myPainting_入力地震波(gra)                                    '入力地震波描画 
 
 
+        gra.Dispose()
         gra = Graphics.FromImage(Pic_入力地震波軸値.Image)                 '入力地震波軸値オブジェクト作成
         Call myPainting_入力地震波軸値(gra)                                '入力地震波軸値描画 
+        gra.Dispose()
 
         ' The response-spectrum table is emptied and redrawn so no result for an earlier wave is
         ' shown.
@@ -194,6 +196,7 @@ eventerror0:
 
         gra = Graphics.FromImage(Pic_入力応答スペクトル.Image)             '入力応答スペクトルオブジェクト作成
         Call myPainting_入力応答スペクトル(gra)                            '入力応答スペクトル描画 
+        gra.Dispose()
         gra = Graphics.FromImage(Pic_入力応答スペクトル軸値.Image)         '入力応答スペクトル軸値オブジェクト作成
         Call myPainting_入力応答スペクトル軸値(gra)                        '入力応答スペクトル軸値描画 
 
@@ -274,6 +277,7 @@ eventerror3:
 
         gra = Graphics.FromImage(Pic_入力地震波.Image)                     '入力地震波オブジェクト作成
         Call myPainting_入力地震波(gra)                                    '入力地震波描画 
+        gra.Dispose()
         gra = Graphics.FromImage(Pic_入力地震波軸値.Image)                 '入力地震波軸値オブジェクト作成
         Call myPainting_入力地震波軸値(gra)                                '入力地震波軸値描画 
         gra.Dispose()
@@ -297,6 +301,7 @@ eventerror3:
 
             gra = Graphics.FromImage(Pic_入力地震波.Image)                     '入力地震波オブジェクト作成
             Call myPainting_入力地震波(gra)                                    '入力地震波描画 
+            gra.Dispose()
             gra = Graphics.FromImage(Pic_入力地震波軸値.Image)                 '入力地震波軸値オブジェクト作成
             Call myPainting_入力地震波軸値(gra)                                '入力地震波軸値描画 
             gra.Dispose()
