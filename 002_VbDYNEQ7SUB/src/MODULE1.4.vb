@@ -527,9 +527,9 @@ skip1:
 ER2:
         MsgBox("計算用ﾌｧｲﾙの出力エラー。", MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground, "異常終了")
         flg = False
-        sw.Close()
-        s1.Close()
-        s2.Close()
+        If sw IsNot Nothing Then sw.Close()
+        If s1 IsNot Nothing Then s1.Close()
+        If s2 IsNot Nothing Then s2.Close()
         '自分でファイルを開いて、
         '自分で閉じる必要がある
         Return flg
