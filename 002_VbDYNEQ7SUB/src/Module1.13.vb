@@ -355,10 +355,15 @@ Partial Module Module1
             End Select
             ' Both files are read as Shift-JIS. If either file is missing, the open call throws.
             fpread1 = My.Computer.FileSystem.OpenTextFileReader(xpn_name & fname1, System.Text.Encoding.GetEncoding("shift_jis"))
-            fpread2 = My.Computer.FileSystem.OpenTextFileReader(xpn_name & fname2, System.Text.Encoding.GetEncoding("shift_jis"))
-            flg = False
-            ' An empty first file never enters this loop, so it counts as a match whatever the
-            ' second file holds.
+            Try
+                fpread2 = My.Computer.FileSystem.OpenTextFileReader(xpn_name & fname2, System.Text.Encoding.GetEncoding("shift_jis"))
+            Catch
+                fpread1.Close()
+                Throw
+            End Try
+            flg = (fpread1.Peek() = -1 AndAlso fpread2.Peek() > -1)
+            ' An empty first file never enters this loop, so it counts as a match only when the
+            ' second file is empty too.
             While fpread1.Peek() > -1
                 dat1 = "" : dat2 = ""
                 dat1 = fpread1.ReadLine()
