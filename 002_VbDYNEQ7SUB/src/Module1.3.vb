@@ -18,7 +18,9 @@ Partial Module Module1
         ' From here on, any runtime error jumps to Read_Error. The two reset calls above run
         ' outside this handler.
         On Error GoTo Read_Error
-        Dim reader As System.IO.StreamReader
+        Dim reader As System.IO.StreamReader = Nothing
+        Dim wriw As System.IO.StreamWriter = Nothing
+        Dim wr As System.IO.StreamReader = Nothing
         ' The file is read as Shift_JIS, so titles and names in it must be stored in that
         ' encoding.
         reader = My.Computer.FileSystem.OpenTextFileReader(Wk_data, System.Text.Encoding.GetEncoding("shift_jis"))
@@ -99,7 +101,7 @@ Partial Module Module1
             ' The label shows three decimals; for example, 2.5 gives 標高：2.500m.
             Form1.Lbl_0609.Text = "標高：" & Format(dinf.wv_lev_F, "0.000") & "m"
         Else
-            dinf.wv_lev = 0.0
+            dinf.wv_lev_F = 0.0
             Form1.Lbl_0609.Text = "標高："
         End If
         ' Marume and keta have no default. Files older than version 6 or 7 leave them at the
@@ -955,7 +957,6 @@ Partial Module Module1
             str = reader.ReadLine()
             jj = Val(str)
             If jj > 0 Then
-                Dim wriw As System.IO.StreamWriter                                                                                                              '//Add 2015.12
                 wriw = My.Computer.FileSystem.OpenTextFileWriter(DYN_PATH & "\FLIP解析\FLIP_CAL.dat", False, System.Text.Encoding.GetEncoding("shift_jis"))     '//Add 2015.12
                 For i = 0 To jj - 1
                     str = reader.ReadLine()
@@ -964,7 +965,7 @@ Partial Module Module1
                 wriw.Close()                                                                                                                                    '//Add 2015.12
 
                 ReDim lx(200) : ReDim ly(200)
-                Dim wr As System.IO.StreamReader, f As String, ss As String
+                Dim f As String, ss As String
                 ' The copied lines are read back. Everything up to and including the first line
                 ' starting with COOR is skipped.
                 wr = My.Computer.FileSystem.OpenTextFileReader(DYN_PATH & "\FLIP解析\FLIP_CAL.dat", System.Text.Encoding.GetEncoding("shift_jis"))      '//Change 2015.12
@@ -1032,6 +1033,9 @@ Partial Module Module1
 ' rest) is not refreshed, because that copy runs only after the whole file has been read. The _S
 ' and _F records keep whatever was read before the failure.
 Read_Error:
+        If wriw IsNot Nothing Then wriw.Close()
+        If wr IsNot Nothing Then wr.Close()
+        If reader IsNot Nothing Then reader.Close()
         MsgBox("条件ﾌｧｲﾙ(.DYN)が読み込み出来ません。", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, "異常終了")
     End Sub
 End Module
