@@ -299,6 +299,7 @@ Partial Module Module1
         g.Dispose()
         Exit Sub
 error2:
+        If g IsNot Nothing Then g.Dispose()
         MsgBox("計算用ﾌｧｲﾙの出力エラー。", MsgBoxStyle.Critical Or MsgBoxStyle.MsgBoxSetForeground, "異常終了")
 
     End Sub
