@@ -501,9 +501,9 @@ Partial Module Module1
         While Not sr.EndOfStream
             aaa = sr.ReadLine()
             len = InStr(aaa, "LOOP")
-            ' The loop number is matched as text anywhere in the line, so the first LOOP line that
-            ' contains those digits at all is the one rewritten.
-            If len > 0 And InStr(aaa, dcnt_F.ws.ToString) > 0 Then
+            ' The loop number is matched as a whole space-separated field of the line, so the first
+            ' LOOP line holding that number as a field is the one rewritten.
+            If len > 0 And Array.IndexOf(aaa.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries), dcnt_F.ws.ToString) >= 0 Then
                 cp = 1
                 sw.WriteLine(aaa)
                 While Not sr.EndOfStream
@@ -542,10 +542,9 @@ chk:
         str = Mid(aaa, 1, 4)
         If str = "STNM" Or str = "STSM" Then
             If Val(Mid(aaa, 21, 10)) = 3 Then
-                ' Replace with a start of 21 returns only the text from column 21 on, with every
-                ' "3" in it turned into "1", so any other 3 after column 20 changes too. Columns 1
-                ' to 20 are put back in front.
-                aaa = Mid(aaa, 1, 20) & Replace(aaa, "3", "1", 21)
+                ' Only the field in columns 21 to 30 has its "3" turned into "1". Columns 1 to 20
+                ' and the text after column 30 are kept as they are.
+                aaa = Mid(aaa, 1, 20) & Replace(Mid(aaa, 21, 10), "3", "1") & Mid(aaa, 31)
             End If
         End If
         sw.WriteLine(aaa)
