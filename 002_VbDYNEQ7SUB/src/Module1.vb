@@ -191,12 +191,15 @@ Partial Module Module1
             ' taken.
             reader = My.Computer.FileSystem.OpenTextFileReader("marume.dat", Encoding.GetEncoding("shift_jis"))
             line = reader.ReadLine()
-            dinf.Marume = CInt(line)
+            Dim line2 As String = Nothing
             If Not reader.EndOfStream Then
-                line = reader.ReadLine()
-                dinf.keta = CInt(line)
+                line2 = reader.ReadLine()
             End If
             reader.Close()
+            dinf.Marume = CInt(line)
+            If line2 IsNot Nothing Then
+                dinf.keta = CInt(line2)
+            End If
         End If
         My.Forms.Form1.Lbl_0101.Text = "：" & Format(dinf.keta, "0") & "桁"
         ' Only Marume values 0 to 3 set this label. Any other value leaves the previous text in
