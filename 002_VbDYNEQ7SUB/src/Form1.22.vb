@@ -151,7 +151,9 @@ err_nx:
 
         Exit Sub
 
-L0:     ChDrive(DYN_PATH)
+L0:     If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.MsgBoxSetForeground Or MsgBoxStyle.Exclamation, "確認")
+        If FOut IsNot Nothing Then FOut.Close()
+        ChDrive(DYN_PATH)
         ChDir(DYN_PATH)
     End Sub
 
