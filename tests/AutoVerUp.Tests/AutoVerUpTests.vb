@@ -82,6 +82,15 @@ Public Class AutoVerUpTests
     End Sub
 
     <Fact>
+    Public Sub RefreshLoadsTheListsAnew()
+        Using server As New NoticeServer()
+            Dim lines As String() = Run(server, "refresh").Item2.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+            Assert.Equal({"7.2.0", "7.0.0"}, lines.Where(Function(l) l.StartsWith("DataGridView1")).Select(Function(l) l.Split("|"c)(1)).ToArray())
+            Assert.Equal(3, lines.Count(Function(l) l.StartsWith("DataGridView2")))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ManualUpdateOpensTheNoticePageAndEndsWithCode3()
         Using server As New NoticeServer()
             Dim r = Run(server, "manual")

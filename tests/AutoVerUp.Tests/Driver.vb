@@ -20,6 +20,10 @@ Public Module Driver
                 steps.Add(Click(Function(f) f.DataGridView2, 2, RowOf("5")))
                 steps.Add(Ui.Act(Sub() Ui.Raise(Form.LinkLabel1, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Form.LinkLabel1.Links(0)))))
                 steps.Add(Ui.Act(Sub() Form.Close()))
+            Case "refresh" ' the lists loaded once more with the refresh button
+                steps.Add(Ui.Act(Sub() Form.Button1.PerformClick()))
+                steps.Add(Ui.Act(AddressOf PrintLists))
+                steps.Add(Ui.Act(Sub() Form.Close()))
             Case "manual"
                 steps.Add(Ui.Act(Sub() Form.Button3.PerformClick()))
                 steps.Add(Ui.Answer(DialogResult.Yes))

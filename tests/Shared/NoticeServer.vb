@@ -20,7 +20,7 @@ Public Class NoticeServer
         "<input type=""hidden"" id=""code"" value=""2"">", "<input type=""hidden"" id=""title"" value=""保守のお知らせ"">", "<input type=""hidden"" id=""url"" value="""">",
         "</body></html>", ""})
     Public Shared ReadOnly Message As String = String.Join(vbCrLf, {"message", "date,2026/11/01", "code,5", "title,セミナー案内",
-        "url,HTTP://127.0.0.1:18080/seminar.htm", "message", "date,2026/11/02", "code,2", "title,メンテナンス", "url,HTTP://127.0.0.1:18080/maint.htm", ""})
+        "url,HTTP://127.0.0.1:18080/seminar.htm", "message", "date,2026/11/02", "code,2", "title,メンテナンス", "url,HTTP://127.0.0.1:18080/update.htm", ""})
 
     Public Sub New()
         listener.Prefixes.Add("http://127.0.0.1:18080/")

@@ -191,7 +191,7 @@ Public Class CalcChainTests
     Public Sub Job4_FlipFormatOutputWave()
         Dim f As Form1 = Model()
         Dim p As String = Path.Combine(Work, "flip_wave.txt")
-        File.WriteAllLines(p, {"  300", "title", "title"}.Concat(Enumerable.Range(1, 299).Select(
+        File.WriteAllLines(p, {"  300", "title", "title"}.Concat(Enumerable.Range(1, 300).Select(
             Function(i) (i * 0.02).ToString("0.00", Globalization.CultureInfo.InvariantCulture) & "," & Math.Sin(i / 10.0).ToString("0.0000", Globalization.CultureInfo.InvariantCulture))))
         f.Tsb_05.PerformClick()
         ShowPage(f.Btn_0501)
@@ -200,6 +200,7 @@ Public Class CalcChainTests
         Assert.Equal(300, twav.ws)
         Assert.Equal(0.02, twav.tim)
         Assert.Equal(Math.Sin(0.1) * 100.0, twav.dat(0), 2)
+        Assert.Equal(Math.Sin(30.0) * 100.0, twav.dat(299), 2)
         Assert.Equal(100.0, Math.Abs(twav.max_wav))
         Assert.Equal(0, dafs.cnt)
         f.Dispose()
@@ -231,6 +232,19 @@ Public Class CalcChainTests
                    Return True
                End Function)
         Assert.Equal(File.ReadAllText(InDyn("TRANS")), File.ReadAllText(saved))
+        f.Dispose()
+    End Sub
+
+    ' 4: 照査用震度の周期を範囲で指定し、その範囲に計算する周期（0.01 s 刻み）が一つもない：計算もスペクトルの画面も止まらない
+    <Fact>
+    Public Sub Job4_PeriodBandWithoutAnyPeriod()
+        Dim f As Form1 = Model(kind:=8)
+        f.Txt_0131.Text = "0.505" : f.Txt_0138.Text = "0.508" : f.Txt_0135.Text = "0.050" : f.CheckBox2.Checked = True
+        Calculate(f)
+        Assert.Equal(0.0, dfil.snd)
+        ShowPage(f.Btn_0504)
+        Ui.Run(Sub() f.Btn_0504.PerformClick(), Close(Of Dialog12)())
+        Assert.True(File.Exists(InDyn("加速度応答スペクトル3.BMP")))
         f.Dispose()
     End Sub
 

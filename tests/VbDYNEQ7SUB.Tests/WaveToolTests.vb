@@ -136,6 +136,9 @@ Public Class WaveToolTests
         Press(d.Btn_007, FileStep(WaveFile("ns.txt", 100.0)), Ui.Answer(DialogResult.OK))
         Assert.Equal("注意|2成分の波形時間が異なります。EW波を初期化しました。", Ui.Messages(1))
         Press(d.Btn_006, FileStep(WaveFile("ew.txt", 50.0)))
+        ' 補正の前の保存は、メッセージだけでファイルを作らない
+        Press(d.Btn_002, Ui.Answer(DialogResult.OK))
+        Assert.Equal("名前を付けて保存|未計算の為、保存する波形はありません。", Ui.Messages(2))
         ' 角度 90 度：EW そのもの
         d.txt_rad.Text = "90"
         Press(d.Btn_004)
@@ -169,7 +172,7 @@ Public Class WaveToolTests
         Next
         Assert.Equal(InDyn("psi_list.txt"), File.ReadAllText(log).Trim())
         Press(d.Btn_001)
-        Assert.Equal(4, Ui.Messages.Count)
+        Assert.Equal(5, Ui.Messages.Count)
     End Sub
 
     ' 4. 加速度応答スペクトル：読込、画面の中で計算（h 0.05）、保存、印刷
@@ -194,8 +197,14 @@ Public Class WaveToolTests
         Assert.InRange(peak(0), 0.95, 1.05)
         Assert.True(peak(1) > 500.0)
         Assert.Contains(Print(d.Print), Function(l) l.Contains("加速度応答スペクトル"))
+        ' 32768 件を超える波形は読まず、その後の計算は何もしない（前の波形の配列で件数だけ大きいまま計算しない）
+        Dim big As String = Path.Combine(Work, "big.txt")
+        File.WriteAllLines(big, {"40000,0.01", "1.0", "2.0"})
+        Press(d.Button3, FileStep(big), Ui.Answer(DialogResult.OK))
+        Assert.Equal("異常終了|32768件以上の波形ﾌｧｲﾙは読み込み出来ません。", Ui.Messages.Last())
+        Press(d.Btn_0601)
         Press(d.Button1)
-        Assert.Equal(1, Ui.Messages.Count)
+        Assert.Equal(2, Ui.Messages.Count)
     End Sub
 
     ' 5. 加速度フーリエスペクトル：読込、CalKh.exe（モード -1）、保存、印刷
