@@ -13,7 +13,7 @@ Public Class Dialog17
         If Opt_0106.Checked Then dinf.Marume = 2
         If Opt_0107.Checked Then dinf.Marume = 3
 
-        '表示（Form1.4.vb set_kihon_jk と同じ）
+        '表示（Form1.TabSwitching.vb set_kihon_jk と同じ）
         Form1.Lbl_0101.Text = "：" + Format(dinf.keta, "0") + "桁"
         If dinf.Marume = 0 Then
             Form1.Lbl_0102.Text = "：四捨五入"

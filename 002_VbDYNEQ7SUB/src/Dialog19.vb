@@ -1,7 +1,7 @@
 Public Class Dialog19
 
     '引き戻し解析（dinf.gyaku）と解析の指定（dinf.kaiseki）
-    '  kaiseki 0/1/2 は計算用入力データ input.dat の行 "1, 0, 0" / "1, 0, 1" / "1, 1, 0"（MODULE1.4.vb）
+    '  kaiseki 0/1/2 は計算用入力データ input.dat の行 "1, 0, 0" / "1, 0, 1" / "1, 1, 0"（Module1.AnalysisInputFile.vb）
 
     Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
 
@@ -14,7 +14,7 @@ Public Class Dialog19
         If Opt_0102.Checked Then dinf.kaiseki = 1
         If Opt_0103.Checked Then dinf.kaiseki = 2
 
-        '表示（Form1.4.vb set_kihon_jk と同じ）
+        '表示（Form1.TabSwitching.vb set_kihon_jk と同じ）
         If dinf.gyaku = 1 Then
             Form1.Opt_0108.Text = "基盤面位置-2E波（標準）"
         Else

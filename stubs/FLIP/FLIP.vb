@@ -3,7 +3,7 @@
 ' The engine is a host program and is not rebuilt. This plain stand-in runs in the FLIP解析
 ' folder and computes its results from its input with a linear 1-D shear column.
 ' Reads:
-'   FLIP_CAL.dat  the data file, in the columns the navigator reads (Form1.15.vb FLIP_1D_READ):
+'   FLIP_CAL.dat  the data file, in the columns the navigator reads (Form1.FlipDataLoad.vb FLIP_1D_READ):
 '                 COOR nodes (no. cols 1-5, y cols 21-30, up to an empty line); MATE records
 '                 (no. cols 1-5, type cols 6-10; 5 lines each, Gma cols 11-20 of line 2, density
 '                 cols 1-10 of line 3; type 7 = base, 2 lines, Vs cols 11-20 and density cols
