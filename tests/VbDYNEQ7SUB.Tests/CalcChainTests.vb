@@ -1,4 +1,4 @@
-' 計算の流れ（issue 7）：一括計算・液状化・フィルター処理・結果・印刷と、外部プログラム（stubs/ の代役）の異常終了。
+' 計算の流れ：一括計算・液状化・フィルター処理・結果・印刷と、外部プログラム（stubs/ の代役）の異常終了。
 ' モデル：3 層 + 基盤（標高 0.0, -3.0, -7.0, -12.0 m、Vs 150/200/250/500 m/s、地下水位 -1.0 m）、
 ' 入力波：600 個、0.01 s、2 Hz 正弦にガウス包絡、最大 150 gal（開放基盤波 2E）。評価版なので計算はハンドラを直接呼ぶ。
 Public Class CalcChainTests
@@ -70,9 +70,9 @@ Public Class CalcChainTests
         Ui.Run(Sub() Handler(f, "実行ToolStripMenuItem_Click"), steps.ToArray())
     End Sub
 
-    ' 1: 一括計算：解析結果の画面（サブ層 5 = 地下水位で分割、基盤行は「-」）、帳票と BMP、出力地震波とスペクトル、照査用震度
+    ' 一括計算：解析結果の画面（サブ層 5 = 地下水位で分割、基盤行は「-」）、帳票と BMP、出力地震波とスペクトル、照査用震度
     <Fact>
-    Public Sub Job1_CalculateAll()
+    Public Sub CalculateAll()
         Dim f As Form1 = Model()
         Calculate(f)
         Assert.True(f.Enabled)
@@ -102,9 +102,9 @@ Public Class CalcChainTests
         f.Dispose()
     End Sub
 
-    ' 2: 液状化（Chk_0101/Chk_0105）：modoki_a・modoki_s の結果が液状化の画面に出て、せん断応力時刻歴は各点の最大値と合う
+    ' 液状化（Chk_0101/Chk_0105）：modoki_a・modoki_s の結果が液状化の画面に出て、せん断応力時刻歴は各点の最大値と合う
     <Fact>
-    Public Sub Job2_Liquefaction()
+    Public Sub Liquefaction()
         Dim f As Form1 = Model(liquefaction:=True)
         Calculate(f)
         Assert.Equal(3, dcnt.cal_ns)
@@ -134,9 +134,9 @@ Public Class CalcChainTests
         f.Dispose()
     End Sub
 
-    ' 3: 出力波を読み込み（Btn_0500）、フィルター処理（ツールバー 9）：フィルター後の波形・フーリエスペクトル・照査用震度
+    ' 出力波を読み込み（Btn_0500）、フィルター処理（ツールバー 9）：フィルター後の波形・フーリエスペクトル・照査用震度
     <Fact>
-    Public Sub Job3_FilterTheOutputWave()
+    Public Sub FilterTheOutputWave()
         Dim f As Form1 = Model()
         f.Tsb_05.PerformClick()
         ShowPage(f.Btn_0500)
@@ -154,9 +154,9 @@ Public Class CalcChainTests
         f.Dispose()
     End Sub
 
-    ' 1: 任意指定位置の出力波（modoki_f）：標高 -3.0 m（サブ層 3 の上端）の E+F 波が出力地震波になり、地表面の波とは違う
+    ' 任意指定位置の出力波（modoki_f）：標高 -3.0 m（サブ層 3 の上端）の E+F 波が出力地震波になり、地表面の波とは違う
     <Fact>
-    Public Sub Job1_OutputWaveAtChosenLevel()
+    Public Sub OutputWaveAtChosenLevel()
         Dim f As Form1 = Model()
         Calculate(f)
         Dim surface() As Double = twav.dat.Take(600).ToArray()
@@ -170,9 +170,9 @@ Public Class CalcChainTests
         f.Dispose()
     End Sub
 
-    ' 1: 引き戻し解析（Dialog19）：確認のメッセージ、照査用震度は省略して後で戻す、input.dat の指定行、チェックリストの解析方法
+    ' 引き戻し解析（Dialog19）：確認のメッセージ、照査用震度は省略して後で戻す、input.dat の指定行、チェックリストの解析方法
     <Fact>
-    Public Sub Job1_PullBackAnalysis()
+    Public Sub PullBackAnalysis()
         Dim f As Form1 = Model()
         f.Tsb_01.PerformClick()
         f.Opt_0101.Checked = True
@@ -186,9 +186,9 @@ Public Class CalcChainTests
         f.Dispose()
     End Sub
 
-    ' 4: FLIP フォーマットの出力波（Btn_0501：件数の行、題 2 行、「時刻,値」で値は 100 倍）、スペクトルは次の計算まで空
+    ' FLIP フォーマットの出力波（Btn_0501：件数の行、題 2 行、「時刻,値」で値は 100 倍）、スペクトルは次の計算まで空
     <Fact>
-    Public Sub Job4_FlipFormatOutputWave()
+    Public Sub FlipFormatOutputWave()
         Dim f As Form1 = Model()
         Dim p As String = Path.Combine(Work, "flip_wave.txt")
         File.WriteAllLines(p, {"  300", "title", "title"}.Concat(Enumerable.Range(1, 300).Select(
@@ -206,9 +206,9 @@ Public Class CalcChainTests
         f.Dispose()
     End Sub
 
-    ' 4: 桟橋（tp 6）：応答スペクトルから照査用震度、Dialog12 のスペクトル、結果の画面から TRANS を保存
+    ' 桟橋（tp 6）：応答スペクトルから照査用震度、Dialog12 のスペクトル、結果の画面から TRANS を保存
     <Fact>
-    Public Sub Job4_ResultsSpectrumAndTransferFunction()
+    Public Sub ResultsSpectrumAndTransferFunction()
         Dim f As Form1 = Model(kind:=8)
         f.Txt_0131.Text = "0.500" : f.Txt_0135.Text = "0.050"
         Calculate(f)
@@ -235,9 +235,9 @@ Public Class CalcChainTests
         f.Dispose()
     End Sub
 
-    ' 4: 照査用震度の周期を範囲で指定し、その範囲に計算する周期（0.01 s 刻み）が一つもない：計算もスペクトルの画面も止まらない
+    ' 照査用震度の周期を範囲で指定し、その範囲に計算する周期（0.01 s 刻み）が一つもない：計算もスペクトルの画面も止まらない
     <Fact>
-    Public Sub Job4_PeriodBandWithoutAnyPeriod()
+    Public Sub PeriodBandWithoutAnyPeriod()
         Dim f As Form1 = Model(kind:=8)
         f.Txt_0131.Text = "0.505" : f.Txt_0138.Text = "0.508" : f.Txt_0135.Text = "0.050" : f.CheckBox2.Checked = True
         Calculate(f)
@@ -248,9 +248,9 @@ Public Class CalcChainTests
         f.Dispose()
     End Sub
 
-    ' 5: 帳票印刷：計算後はビューアが帳票一式を受け取る（テキストにする）。未計算ならプログラムのメッセージ
+    ' 帳票印刷：計算後はビューアが帳票一式を受け取る（テキストにする）。未計算ならプログラムのメッセージ
     <Fact>
-    Public Sub Job5_PrintReports()
+    Public Sub PrintReports()
         Dim f As Form1 = Model()
         Calculate(f)
         For Each n As String In {"JES00000", "JES00010", "JES00020", "JES00040"}
@@ -268,10 +268,10 @@ Public Class CalcChainTests
         f.Dispose()
     End Sub
 
-    ' 6: 外部プログラムの異常終了（フィルターの高さ b が 0 以下になる H = 1 m の構造形式 tp 2、CalKh.exe が 2 で終わる）：
+    ' 外部プログラムの異常終了（フィルターの高さ b が 0 以下になる H = 1 m の構造形式 tp 2、CalKh.exe が 2 で終わる）：
     ' メッセージが出て、その出力は読まない
     <Fact>
-    Public Sub Job6_FailedOutsideProgramReadsNoOutput()
+    Public Sub FailedOutsideProgramReadsNoOutput()
         Dim f As Form1 = Model(kind:=3, h:="1.000")
         Calculate(f, Ui.Answer(DialogResult.OK))
         Assert.Contains(Ui.Messages, Function(m) m.Contains("出力波形の処理にて異常終了しました。"))

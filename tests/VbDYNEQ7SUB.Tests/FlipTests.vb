@@ -67,9 +67,9 @@ Public Class FlipTests
         Return f
     End Function
 
-    ' 1: プログラム選択、FLIP解析ファイル読込み（柱状図）、土層図、Vs の編集
+    ' プログラム選択、FLIP解析ファイル読込み（柱状図）、土層図、Vs の編集
     <Fact>
-    Public Sub Job1_ChooseProgramReadFileEditVs()
+    Public Sub ChooseProgramReadFileEditVs()
         Dim f As Form1 = Navigator(40500.0)
         f.Tsb_01.PerformClick()
         f.Tsb_06.PerformClick()
@@ -90,9 +90,9 @@ Public Class FlipTests
         f.Dispose()
     End Sub
 
-    ' 2: 入力波の読込みと表示（FLIP解析ファイルの最大値・件数・間隔と一致、警告なし）
+    ' 入力波の読込みと表示（FLIP解析ファイルの最大値・件数・間隔と一致、警告なし）
     <Fact>
-    Public Sub Job2_LoadAndShowInputWave()
+    Public Sub LoadAndShowInputWave()
         Dim f As Form1 = Navigator(40500.0)
         Assert.Equal(400, dcnt_F.ws)
         Assert.Equal(200.0, dwav_F.max_wav)
@@ -106,9 +106,9 @@ Public Class FlipTests
         f.Dispose()
     End Sub
 
-    ' 3: 解析実行と結果表示（地表の最大加速度は ff.24 の波形と一致、τ ≒ Gma・γ）
+    ' 解析実行と結果表示（地表の最大加速度は ff.24 の波形と一致、τ ≒ Gma・γ）
     <Fact>
-    Public Sub Job3_RunAndShowResults()
+    Public Sub RunAndShowResults()
         Dim f As Form1 = Navigator(40500.0)
         Ui.Run(Sub() f.Btn_0607.PerformClick())
         Assert.True(f.Enabled)
@@ -132,9 +132,9 @@ Public Class FlipTests
         f.Dispose()
     End Sub
 
-    ' 4: 単重設定、土質設定（判定点 1 つ）、液状化の予測・判定（τmax は FLIP 解析結果の層から）
+    ' 単重設定、土質設定（判定点 1 つ）、液状化の予測・判定（τmax は FLIP 解析結果の層から）
     <Fact>
-    Public Sub Job4_UnitWeightSoilLiquefaction()
+    Public Sub UnitWeightSoilLiquefaction()
         Dim f As Form1 = Navigator(40500.0)
         Ui.Run(Sub() f.Btn_0607.PerformClick())
         Ui.Run(Sub() f.Btn_0609.PerformClick(), Close(Of Dialog10)(Sub(d) d.AeC_GRID1.Rows(0).Cells(1).Value = "8.000"))
@@ -153,9 +153,9 @@ Public Class FlipTests
         f.Dispose()
     End Sub
 
-    ' 5: フィルター設定、震度算出（CalKh）、処理波形表示
+    ' フィルター設定、震度算出（CalKh）、処理波形表示
     <Fact>
-    Public Sub Job5_FilterSeismicCoefficientProcessedWave()
+    Public Sub FilterSeismicCoefficientProcessedWave()
         Dim f As Form1 = Navigator(40500.0)
         Ui.Run(Sub() f.Btn_0607.PerformClick())
         Ui.Run(Sub() f.Btn_0612.PerformClick(), Close(Of Dialog8)())
@@ -166,9 +166,9 @@ Public Class FlipTests
         f.Dispose()
     End Sub
 
-    ' 6: FLIP の帳票一式の印刷、FLIP解析 → 等価線形解析 の変換
+    ' FLIP の帳票一式の印刷、FLIP解析 → 等価線形解析 の変換
     <Fact>
-    Public Sub Job6_PrintFlipReportsAndConvert()
+    Public Sub PrintFlipReportsAndConvert()
         Dim f As Form1 = Navigator(40500.0)
         Ui.Run(Sub() f.Btn_0607.PerformClick())
         Ui.Run(Sub() f.Btn_0611.PerformClick(), Close(Of Dialog5)())
@@ -189,9 +189,9 @@ Public Class FlipTests
         f.Dispose()
     End Sub
 
-    ' 7: FLIP解析の異常終了（Gma = 0 の層）：メッセージが出て、結果は読まない
+    ' FLIP解析の異常終了（Gma = 0 の層）：メッセージが出て、結果は読まない
     <Fact>
-    Public Sub Job7_FailedRunReadsNoResult()
+    Public Sub FailedRunReadsNoResult()
         Dim f As Form1 = Navigator(0.0)
         dsou_cnt_F = 0
         twav_F.ws = 0

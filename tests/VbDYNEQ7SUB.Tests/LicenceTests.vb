@@ -1,4 +1,4 @@
-' ライセンス（issue 4）：評価版での起動、Web認証の拒否、ユーザー登録、認証回避、ヘルプメニュー、終了。
+' ライセンス：評価版での起動、Web認証の拒否、ユーザー登録、認証回避、ヘルプメニュー、終了。
 ' 認証サーバー（stubs/AECLicense2）とプロテクトキー（stubs/native/AECHSP32.c）の代役は常に拒否する。
 Public Class LicenceTests
     Implements IDisposable
@@ -59,7 +59,7 @@ Public Class LicenceTests
                End Function
     End Function
 
-    ' 1. AECPRO.KEY なし：評価版メッセージ、保存・印刷・履歴・計算が無効、他は使える
+    ' AECPRO.KEY なし：評価版メッセージ、保存・印刷・履歴・計算が無効、他は使える
     <Fact>
     Public Sub StartWithoutKey_EvaluationModeDisablesSaveCalcPrint()
         Dim f As Form1 = App.Start(Ui.Answer(DialogResult.OK))
@@ -74,7 +74,7 @@ Public Class LicenceTests
         f.Dispose()
     End Sub
 
-    ' 2. Web認証の KEY とレジストリの利用者情報：login1 が拒否して評価版
+    ' Web認証の KEY とレジストリの利用者情報：login1 が拒否して評価版
     <Fact>
     Public Sub StartWithWebKey_ServerRefusesAndEvaluationModeStays()
         File.WriteAllLines(Path.Combine(Bin, "AECPRO.KEY"), {"0123456789AB", "2", "0"})
@@ -97,7 +97,7 @@ Public Class LicenceTests
         End Try
     End Sub
 
-    ' 3. バージョン情報 → ユーザー登録（正しい形のシリアル、ID、パスワード）：サーバーが拒否し、KEY はモード -1。
+    ' バージョン情報 → ユーザー登録（正しい形のシリアル、ID、パスワード）：サーバーが拒否し、KEY はモード -1。
     ' シリアルの行は描かれ、OK の後 Form1 はまた使える
     <Fact>
     Public Sub About_RegistrationRefusedWritesKeyInEvaluationMode()
@@ -185,7 +185,7 @@ Public Class LicenceTests
         f.Dispose()
     End Sub
 
-    ' 4. ヘルプ：操作説明.pdf は exe の横にある。最新バージョンの確認は AutoVerUp.exe を起動し、
+    ' ヘルプ：操作説明.pdf は exe の横にある。最新バージョンの確認は AutoVerUp.exe を起動し、
     ' 通知サーバーがないので AutoVerUp は通信エラーを出して終わる（終了コード 3 以外）→ プログラムは続く
     <Fact>
     Public Sub HelpMenu_UpdateRunsAutoVerUpAndProgramGoesOn()
@@ -198,7 +198,7 @@ Public Class LicenceTests
         f.Dispose()
     End Sub
 
-    ' 4. ヘルプ：操作説明、よくあるご質問、ユーザーページ、更新履歴（AutoVerUp.inf の 7 行目）と
+    ' ヘルプ：操作説明、よくあるご質問、ユーザーページ、更新履歴（AutoVerUp.inf の 7 行目）と
     ' バージョン情報のリンクがデスクトップの opener（stubs/xdg-open）に渡る
     <Fact>
     Public Sub HelpMenu_LinksReachTheOpener()
@@ -229,7 +229,7 @@ Public Class LicenceTests
         f.Dispose()
     End Sub
 
-    ' 4. AutoVerUp の終了コード 3（新しい版があり手動更新を選ぶ）でプログラムは終わる：最新バージョンの確認から、
+    ' AutoVerUp の終了コード 3（新しい版があり手動更新を選ぶ）でプログラムは終わる：最新バージョンの確認から、
     ' また起動時のチェックから（このときは Form1 を出さない）
     <Fact>
     Public Sub UpdateChosenInAutoVerUp_EndsTheProgram()
@@ -245,7 +245,7 @@ Public Class LicenceTests
         End Using
     End Sub
 
-    ' 5. システムの終了：評価版では保存確認なしで閉じ、起動時チェックの設定を保存、次の起動で読む
+    ' システムの終了：評価版では保存確認なしで閉じ、起動時チェックの設定を保存、次の起動で読む
     <Fact>
     Public Sub Exit_ClosesWithoutQuestionAndKeepsVersionCheckSetting()
         SaveSetting("Wdyn_xx3", "Settings", "VerCheckFlag", "False")

@@ -1,4 +1,4 @@
-' 条件ファイルの保存・読込み（savefile / openfile）と入力画面（issue 5）
+' 条件ファイルの保存・読込み（savefile / openfile）と入力画面
 Public Class SaveFileTests
     Implements IDisposable
     Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "i5_" & Guid.NewGuid().ToString("N"))

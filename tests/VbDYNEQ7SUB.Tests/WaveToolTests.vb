@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports Vb_DYNEQ7_SUB.My
 
-' 波形ツール（issue 8）：SMAC-B2フィルタ、速度のPSI値、2成分合成波-角度補正、加速度応答スペクトル、加速度フーリエスペクトル。
+' 波形ツール：SMAC-B2フィルタ、速度のPSI値、2成分合成波-角度補正、加速度応答スペクトル、加速度フーリエスペクトル。
 ' 波形ファイル（件数,時間間隔 と 600 個、0.01 s、1 Hz 正弦）をここで作り、画面のボタンとファイル選択から読む。
 ' 計算ボタンはハンドラの先頭で評価版（SP_MODE = -1）を判定する。起動（Form1_Load）がライセンスを判定して
 ' 評価版にするので、計算の試験はその判定の後ろから始める：起動を通っていない新しい AppDomain で、起動が
@@ -68,7 +68,7 @@ Public Class WaveToolTests
         Return File.ReadAllLines(InDyn("WAVE_EDIT.txt"))
     End Function
 
-    ' 1. SMAC-B2フィルタ：読込、CalKh.exe（モード 99）で補正、補正後の波形を描いて保存、印刷
+    ' SMAC-B2フィルタ：読込、CalKh.exe（モード 99）で補正、補正後の波形を描いて保存、印刷
     <Fact>
     Public Sub Dialog7_SmacB2()
         Fresh(NameOf(Smac))
@@ -94,7 +94,7 @@ Public Class WaveToolTests
         Assert.Equal(1, Ui.Messages.Count)
     End Sub
 
-    ' 2. 速度のPSI値：読込、psi.exe で速度と PSI、保存、印刷
+    ' 速度のPSI値：読込、psi.exe で速度と PSI、保存、印刷
     <Fact>
     Public Sub Dialog9_VelocityPsi()
         Fresh(NameOf(Psi))
@@ -117,7 +117,7 @@ Public Class WaveToolTests
         Assert.Equal(1, Ui.Messages.Count)
     End Sub
 
-    ' 3. 2成分合成波-角度補正：NS（100 gal）と EW（50 gal）、角度 90 度、加速度最大の角度、PSI 最大の角度、保存、印刷、詳細。
+    ' 2成分合成波-角度補正：NS（100 gal）と EW（50 gal）、角度 90 度、加速度最大の角度、PSI 最大の角度、保存、印刷、詳細。
     '    件数の違う EW はメッセージを出して NS を消す。
     <Fact>
     Public Sub Dialog14_AngleCorrection()
@@ -175,7 +175,7 @@ Public Class WaveToolTests
         Assert.Equal(5, Ui.Messages.Count)
     End Sub
 
-    ' 4. 加速度応答スペクトル：読込、画面の中で計算（h 0.05）、保存、印刷
+    ' 加速度応答スペクトル：読込、画面の中で計算（h 0.05）、保存、印刷
     <Fact>
     Public Sub Dialog16_ResponseSpectrum()
         Fresh(NameOf(Spectrum))
@@ -207,7 +207,7 @@ Public Class WaveToolTests
         Assert.Equal(2, Ui.Messages.Count)
     End Sub
 
-    ' 5. 加速度フーリエスペクトル：読込、CalKh.exe（モード -1）、保存、印刷
+    ' 加速度フーリエスペクトル：読込、CalKh.exe（モード -1）、保存、印刷
     <Fact>
     Public Sub Dialog20_FourierSpectrum()
         Fresh(NameOf(Fourier))
