@@ -453,8 +453,7 @@ Label3:
         If Dir("ORG_SMAC_OUT", FileAttribute.Normal) <> "" Then FileCopy("ORG_SMAC_OUT", "SMAC_OUT")
         Threading.Thread.Sleep(100)
         Dim str As String()
-        Dim rd As System.IO.StreamReader = Nothing
-        rd = My.Computer.FileSystem.OpenTextFileReader("SMAC_OUT2", System.Text.Encoding.GetEncoding("shift_jis"))
+        Dim rd As System.IO.StreamReader = My.Computer.FileSystem.OpenTextFileReader("SMAC_OUT2", System.Text.Encoding.GetEncoding("shift_jis"))
         With rd
             Dim i As Long
             For i = 0 To dcnt.wsns - 1
@@ -762,8 +761,7 @@ Label:
         ChDir(DYN_PATH)
         Dim FileOUT As String = Form1.SaveFileDialog2.FileName
         Dim i As Long
-        Dim wr As System.IO.StreamWriter = Nothing
-        wr = My.Computer.FileSystem.OpenTextFileWriter(FileOUT, False, System.Text.Encoding.GetEncoding("shift_jis"))
+        Dim wr As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(FileOUT, False, System.Text.Encoding.GetEncoding("shift_jis"))
         With wr
             ' Written in the layout the loader reads, so a saved wave can be loaded again.
             .WriteLine(Format(dcnt.wsns, "") + "," + Format(dwav_AS.tim, ""))
